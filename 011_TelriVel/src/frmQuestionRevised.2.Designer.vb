@@ -1,0 +1,53 @@
+Partial Class frmQuestionRevised
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents panelTop As System.Windows.Forms.Panel
+    Public WithEvents optAnswer10 As System.Windows.Forms.RadioButton
+    Public WithEvents optAnswer9 As System.Windows.Forms.RadioButton
+    Public WithEvents chkAnswer10 As System.Windows.Forms.CheckBox
+    Public WithEvents chkAnswer9 As System.Windows.Forms.CheckBox
+    Public WithEvents chkAnswer8 As System.Windows.Forms.CheckBox
+    Public WithEvents chkAnswer7 As System.Windows.Forms.CheckBox
+    Public WithEvents chkAnswer6 As System.Windows.Forms.CheckBox
+    Public WithEvents chkAnswer5 As System.Windows.Forms.CheckBox
+    Public WithEvents chkAnswer4 As System.Windows.Forms.CheckBox
+    Public WithEvents chkAnswer3 As System.Windows.Forms.CheckBox
+    Public WithEvents chkAnswer2 As System.Windows.Forms.CheckBox
+    Public WithEvents chkAnswer1 As System.Windows.Forms.CheckBox
+    Public WithEvents optAnswer8 As System.Windows.Forms.RadioButton
+    Public WithEvents optAnswer7 As System.Windows.Forms.RadioButton
+    Public WithEvents optAnswer6 As System.Windows.Forms.RadioButton
+    Public WithEvents optAnswer5 As System.Windows.Forms.RadioButton
+    Public WithEvents optAnswer4 As System.Windows.Forms.RadioButton
+    Public WithEvents optAnswer3 As System.Windows.Forms.RadioButton
+    Public WithEvents optAnswer2 As System.Windows.Forms.RadioButton
+    Public WithEvents optAnswer1 As System.Windows.Forms.RadioButton
+    Public WithEvents MsDropAndConnectCtrl2 As AxMsDropConnect.AxMsDropConnectCtrl
+    Public WithEvents MsDropAndConnectCtrl1 As AxMsDropConnect.AxMsDropConnectCtrl
+    Public WithEvents LormeBexCtrl1 As AxLormeBex.AxLormeBexControl
+    Public WithEvents MsSelectPlaceCtrl1 As AxMsSelectPlace.AxMsSelectPlaceControl
+    Public WithEvents MsBuildAndReorderListCtrl1 As AxMsBuildReorderList.AxMsBuildReorderListCt
+    Public WithEvents MsReOrderListCtrl1 As AxMsReOrderList.AxMsReOrderListControl
+    Public WithEvents MsBuildListCtrl1 As AxMsBuildList.AxMsBuildControl
+    Public WithEvents MsCreateATreeCtrl1 As AxMsCreateATree.AxMsCreateATreeControl
+    Public WithEvents lblEnhancedExplanation As AxGarteZa.AxGarteZaControl
+    Public WithEvents lblEnhancedQuestion As AxGarteZa.AxGarteZaControl
+    Public WithEvents chkMark As System.Windows.Forms.CheckBox
+    Public WithEvents txtAnswer As System.Windows.Forms.TextBox
+    Public WithEvents MsCreateATreeCtrl2 As AxMsCreateATree.AxMsCreateATreeControl
+    Public WithEvents MsBuildListCtrl2 As AxMsBuildList.AxMsBuildControl
+    Public WithEvents MsReOrderListCtrl2 As AxMsReOrderList.AxMsReOrderListControl
+    Public WithEvents MsBuildAndReorderListCtrl2 As AxMsBuildReorderList.AxMsBuildReorderListCt
+    Public WithEvents MsSelectPlaceCtrl2 As AxMsSelectPlace.AxMsSelectPlaceControl
+    Public WithEvents LormeBexCtrl2 As AxLormeBex.AxLormeBexControl
+    Public WithEvents lblEnhancedAnswer1 As AxGarteZa.AxGarteZaControl
+    Public WithEvents lblEnhancedAnswer2 As AxGarteZa.AxGarteZaControl
+    Public WithEvents lblEnhancedAnswer3 As AxGarteZa.AxGarteZaControl
+    Public WithEvents lblEnhancedAnswer4 As AxGarteZa.AxGarteZaControl
+    Public WithEvents lblEnhancedAnswer5 As AxGarteZa.AxGarteZaControl
+    Public WithEvents lblEnhancedAnswer6 As AxGarteZa.AxGarteZaControl
+    Public WithEvents lblEnhancedAnswer7 As AxGarteZa.AxGarteZaControl
+    Public WithEvents lblEnhancedAnswer8 As AxGarteZa.AxGarteZaControl
+    Public WithEvents lblEnhancedAnswer9 As AxGarteZa.AxGarteZaControl
+    Public WithEvents lblEnhancedAnswer10 As AxGarteZa.AxGarteZaControl
+End Class
