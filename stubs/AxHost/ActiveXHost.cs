@@ -1,7 +1,7 @@
 // Stand-in for System.Windows.Forms.AxHost. Mono's AxHost cannot host an ActiveX control (there is no COM
 // here: CreateHandle, Visible and the connection points throw), so the Ax wrappers derive from this class
 // instead. It is an ordinary UserControl: when created it makes the stand-in control registered (by its
-// GuidAttribute, in the StandInControls assembly) under the wrapper's CLSID, fills itself with it and calls
+// GuidAttribute, in one of the StandIn.*.dll assemblies beside the program) under the wrapper's CLSID, fills itself with it and calls
 // AttachInterfaces, so that the wrapper's own ocx is set and its forwarding code runs. COM connection points
 // don't exist here and the controls' event interfaces are empty, so no sink is connected.
 using System;
@@ -69,17 +69,9 @@ namespace AxHostStandIn
 
         private static Type FindControlType(Guid clsid)
         {
-            try
+            foreach (string file in System.IO.Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "StandIn.*.dll"))
             {
-                Assembly.Load("StandInControls");
-            }
-            catch (System.IO.FileNotFoundException)
-            {
-            }
-            foreach (Assembly assembly in AppDomain.CurrentDomain.GetAssemblies())
-            {
-                if (assembly.GetName().Name != "StandInControls")
-                    continue;
+                Assembly assembly = Assembly.LoadFrom(file);
                 foreach (Type type in assembly.GetTypes())
                     if (typeof(Control).IsAssignableFrom(type) && type.IsDefined(typeof(GuidAttribute), false)
                         && type.GUID == clsid)
