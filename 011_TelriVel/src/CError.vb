@@ -74,7 +74,7 @@ Friend Class CError
     End Property
 
 
-    Public ReadOnly Property IsApplicationError(ByVal poErr As VB.ErrObject) As Boolean
+    Default Public ReadOnly Property IsApplicationError(ByVal poErr As VB.ErrObject) As Boolean
         Get
 
             ' Zero or negative numbers, which include every ErrorCodesEnum value, count as

@@ -117,7 +117,7 @@ LearningPlanAvailable_LearningPlanNotAvailable:
 		Exit Sub
 		
 Initialize_Error: 
-		If moError.ReRaise(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			moError.RaiseError(Err, CLASS_NAME, "Initialize")
@@ -355,12 +355,12 @@ PrepareAssessTechReferences_Error:
 			' Only choice and ordered-list questions list their answers. The matching through
 			' graphic range prints none.
 			Select Case poQuestion.QuestionType
-				Case Cenumerators.QuestionTypeEnum.enuMultipleChoice, _
-						Cenumerators.QuestionTypeEnum.enuOrderedList, _
-						Cenumerators.QuestionTypeEnum.enuAllThatApply
+				Case Cenumerators.QuestionTypeEnum.enuQuesSingle, _
+						Cenumerators.QuestionTypeEnum.enuQuesReorderList, _
+						Cenumerators.QuestionTypeEnum.enuQuesMultiple
 					sReturn.Append(PrepareAnswersOutput(poQuestion.Answers) & vbNewLine)
 					
-				Case Cenumerators.QuestionTypeEnum.enuMatching To Cenumerators.QuestionTypeEnum.enuGraphic
+				Case Cenumerators.QuestionTypeEnum.enuQuesHotSpot To Cenumerators.QuestionTypeEnum.enuQuesLiveScreen
 			End Select
 			
 			
@@ -491,14 +491,14 @@ PrepareAnswerOutput_Error:
 				' For test type 1 the order comes from the test's navigation. Other types sort the
 				' question collection directly.
 				If miTestType = 1 Then
-					moTest.CustomNavigate(Cenumerators.NavOrderTypeEnum.enuobjectiveid)
+					moTest.CustomNavigate(Cenumerators.NavOrderTypeEnum.enuObjective)
 				Else
 					moTest.Questions.Sort("Objective ID")
 				End If
 				
 			Case PrintCalls.enuTestEnginePrint
 				If miTestType = 1 Then
-					moTest.CustomNavigate(Cenumerators.NavOrderTypeEnum.enurandom)
+					moTest.CustomNavigate(Cenumerators.NavOrderTypeEnum.enuCustom)
 				End If
 				
 			' Covers enuTestPrint, enuPrintCancelled and any other value: original numeric order
@@ -508,7 +508,7 @@ PrepareAnswerOutput_Error:
 					
 					moTest.Questions.UseOriginalNavOrder = True
 					
-					moTest.Questions.NavOrderTypeInUse = Cenumerators.NavOrderTypeEnum.enunumeric
+					moTest.Questions.NavOrderTypeInUse = Cenumerators.NavOrderTypeEnum.enuDefault
 					
 				Else
 					
@@ -644,7 +644,7 @@ PrepareScoreReport_Error:
 				
 				moTest.GetScoreByTest(varrGetScoreByObjective, vntAdaptivePercent)
 				
-				If moTest.TestingMode <> Cenumerators.TestingModeEnum.enuAdaptive Then
+				If moTest.TestingMode <> Cenumerators.TestingModeEnum.tstAdaptive Then
 					' Same tenths-to-percent scaling as the score report, so the overall
 					' recommendation is chosen from the same percent that is printed, e.g. 853
 					' becomes 85.
@@ -656,7 +656,7 @@ PrepareScoreReport_Error:
 				sReturn.Append(PrepareRecommendationOutput(vntReturn) & vbNewLine)
 				moTest.GetScoreByObjective(varrGetScoreByObjective)
 				For i = 1 To UBound(varrGetScoreByObjective, 2)
-					If moTest.TestingMode = Cenumerators.TestingModeEnum.enuAdaptive Then
+					If moTest.TestingMode = Cenumerators.TestingModeEnum.tstAdaptive Then
 						vntTopScoreValue = GetScoreValue(CShort(varrGetScoreByObjective(4, i)), CShort(varrGetScoreByObjective(5, i)), varrGetScoreByObjective(6, i))
 					Else
 						vntTopScoreValue = GetScoreValue(CShort(varrGetScoreByObjective(4, i)), CShort(varrGetScoreByObjective(5, i)))
@@ -717,7 +717,7 @@ PrepareRecommendationsOutput_Error:
 		
 GetElapsedTime_Error: 
 		
-		If moError.ReRaise(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			moError.RaiseError(Err, CLASS_NAME, "GetElapsedTime")
@@ -734,14 +734,14 @@ GetElapsedTime_Error:
 		
 		If miTestType = 1 Then
 			Select Case moTest.TestingMode
-				Case Cenumerators.TestingModeEnum.enuCertification
+				Case Cenumerators.TestingModeEnum.tstCert
 					sReturn = "Certification"
 					
-				Case Cenumerators.TestingModeEnum.enuStudy
+				Case Cenumerators.TestingModeEnum.tstStudy
 					sReturn = "Study"
-				Case Cenumerators.TestingModeEnum.enuCustom
+				Case Cenumerators.TestingModeEnum.tstCustom
 					sReturn = "Custom"
-				Case Cenumerators.TestingModeEnum.enuAdaptive
+				Case Cenumerators.TestingModeEnum.tstAdaptive
 					sReturn = "Adaptive"
 			End Select
 		End If
@@ -752,7 +752,7 @@ GetElapsedTime_Error:
 		
 GetTestingMode_Error: 
 		
-		If moError.ReRaise(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			moError.RaiseError(Err, CLASS_NAME, "GetTestingMode")
@@ -781,7 +781,7 @@ GetTestingMode_Error:
 		
 GetScoreValue_Error: 
 		
-		If moError.ReRaise(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			moError.RaiseError(Err, CLASS_NAME, "GetScoreValue")
@@ -858,7 +858,7 @@ PrepareTestEngineTestOutput_Error:
 		' the caller.
 		moError.CacheErr(Err.Number, Err.Source, Err.Description)
 		
-		If moError.ReRaise(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			moError.RaiseError(Err, CLASS_NAME, "PrepareTestEngineTestOutput")
@@ -898,7 +898,7 @@ PrepareTestEngineTestOutput_Error:
 				k = k + 1
 			End If
 			
-			If moTest.TestingMode <> Cenumerators.TestingModeEnum.enuAdaptive Then
+			If moTest.TestingMode <> Cenumerators.TestingModeEnum.tstAdaptive Then
 				' Outside adaptive mode the test score comes back in tenths of a percent. CShort
 				' rounds half to even, so 853 prints 85 and 845 prints 84.
 				vntScore = CShort(vntTempScore / 10)
@@ -917,7 +917,7 @@ PrepareTestEngineTestOutput_Error:
 			moTest.GetScoreByObjective(varrGetScore)
 			
 			For i = 1 To UBound(varrGetScore, 2)
-				If moTest.TestingMode = Cenumerators.TestingModeEnum.enuAdaptive Then
+				If moTest.TestingMode = Cenumerators.TestingModeEnum.tstAdaptive Then
 					vntScore = GetScoreValue(CShort(varrGetScore(4, i)), CShort(varrGetScore(5, i)), varrGetScore(6, i))
 				Else
 					vntScore = GetScoreValue(CShort(varrGetScore(4, i)), CShort(varrGetScore(5, i)))

@@ -305,7 +305,7 @@ Friend Class CPrivateLabel
 		
 ErrorHandler: 
 		With moError
-			If .ErrCheck(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				Call .RaiseError(Err, CLASS_NAME, "Retrieve")
@@ -397,7 +397,7 @@ ErrorHandler:
 		
 ErrorHandler: 
 		With moError
-			If .ErrCheck(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				Call .RaiseError(Err, CLASS_NAME, "GetCustomizedMenuItems")

@@ -62,7 +62,7 @@ Friend Class CUserProfile
 			
 ErrorHandler: 
 			With moError
-				If .ErrCheck(Err) Then
+				If .IsApplicationError(Err) Then
 					.ReRaiseErr(Err)
 				Else
 					Call .RaiseError(Err, CLASS_NAME, "ProfileExists")
@@ -174,7 +174,7 @@ ErrorHandler:
 			
 ErrorHandler: 
 			With moError
-				If .ErrCheck(Err) Then
+				If .IsApplicationError(Err) Then
 					.ReRaiseErr(Err)
 				Else
 					Call .RaiseError(Err, CLASS_NAME, "LastLoggedInUser")
@@ -205,7 +205,7 @@ ErrorHandler:
 			
 ErrorHandler: 
 			With moError
-				If .ErrCheck(Err) Then
+				If .IsApplicationError(Err) Then
 					.ReRaiseErr(Err)
 				Else
 					Call .RaiseError(Err, CLASS_NAME, "LastLoggedInUser")
@@ -274,7 +274,7 @@ ErrorHandler:
 		
 ErrorHandler: 
 		With moError
-			If .ErrCheck(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				Call .RaiseError(Err, CLASS_NAME, "RetrieveSettings")
@@ -319,7 +319,7 @@ ErrorHandler:
 		
 ErrorHandler: 
 		With moError
-			If .ErrCheck(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				Call .RaiseError(Err, CLASS_NAME, "SaveSettings")
@@ -364,7 +364,7 @@ ErrorHandler:
 		
 ErrorHandler: 
 		With moError
-			If .ErrCheck(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				Call .RaiseError(Err, CLASS_NAME, "UpdateSettings")

@@ -155,7 +155,7 @@ Partial Friend Class frmMsTestOptionsRevised
 
 ERR_HANDLER:
         ' Display has no caller-facing handler of its own, so errors are passed up to the caller.
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "Display")
@@ -223,7 +223,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "FillOptions")
@@ -275,7 +275,7 @@ ERR_HANDLER:
 ERR_HANDLER:
         ' This is a top-level event handler, so errors are shown to the user here instead of being
         ' raised.
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, MsgBoxStyle.OkCancel, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "DoCancelButtonClickedAction", MsgBoxStyle.Information)
@@ -345,7 +345,7 @@ ERR_HANDLER:
         'If it worked, display to the user
         If lRetVal = 0 And goTest.Questions.Count > 0 Then
             'Don't start the timer if the test is untimed
-            If goTest.TimerMode <> ATNet_TestTimerMode.ATNet_Timer_Off Then
+            If goTest.TimerMode <> Cenumerators.TimerModeEnum.timrOff Then
                 ' The start time is stored as text in the current culture's date format.
                 goTest.TimerStartTime = CStr(Now)
                 frmMain.Timer1.Enabled = True
@@ -377,7 +377,7 @@ ERR_HANDLER:
         moError.CacheErr(Err.Number, Err.Source, Err.Description)
         frmBusy.UnDisplay()
         moError.RestoreError(Err)
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, MsgBoxStyle.Exclamation, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "DoStartButtonClickedAction", MsgBoxStyle.Information)
@@ -490,7 +490,7 @@ ERR_HANDLER:
         Exit Sub
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, MsgBoxStyle.OkCancel, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "frmMsTestOptionsRevised_Layout", MsgBoxStyle.Information)
@@ -515,7 +515,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, MsgBoxStyle.OkCancel, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "lstObjectives_Click", MsgBoxStyle.Information)
@@ -596,7 +596,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, MsgBoxStyle.OkCancel, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "DoCustomMissedQuestsOptionAction", MsgBoxStyle.Information)
@@ -626,7 +626,7 @@ ERR_HANDLER:
             Exit Sub
 
 ERR_HANDLER:
-            If moError.IsReRaiseError(Err) Then
+            If moError.IsApplicationError(Err) Then
                 moError.DisplayApplicationMessage(Err.Number, MsgBoxStyle.OkCancel, 0, Err.Description)
             Else
                 moError.DisplayErrMessage(Err, CLASS_NAME, "OptCustomObjectivesAll_Click", MsgBoxStyle.Information)
@@ -675,7 +675,7 @@ ERR_HANDLER:
         Exit Sub
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, MsgBoxStyle.OkCancel, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "DoStudyMissedQuestsOptionClickedAction", MsgBoxStyle.Information)
@@ -732,7 +732,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, MsgBoxStyle.OkCancel, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "TabStrip1_Click", MsgBoxStyle.Information)
@@ -813,7 +813,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "CheckDefaultQuestions")
@@ -926,7 +926,7 @@ ERR_HANDLER:
         '   End of GetObjectiveArray
         '*********************************************************************
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "GetObjectiveArray")
@@ -952,7 +952,7 @@ ERR_HANDLER:
         Exit Function
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "GetRandomize")
@@ -990,7 +990,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "GetTimerLength")
@@ -1021,7 +1021,7 @@ ERR_HANDLER:
         Exit Function
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "GetChangeAnswers")
@@ -1054,7 +1054,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "GetDisplayAnswerMode")
@@ -1110,7 +1110,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "GetDefaultQuestions")
@@ -1129,7 +1129,7 @@ ERR_HANDLER:
                 ' 3 is the code cboTimerSettings uses for "On".
                 GetTimerMode = 3
             Case Module1.STUDY_OPTIONS_MODE 'study mode
-                GetTimerMode = ATNet_TestTimerMode.ATNet_Timer_Off
+                GetTimerMode = Cenumerators.TimerModeEnum.timrOff
             Case 3  'custom
                 GetTimerMode = VB6.GetItemData(cboTimerSettings, cboTimerSettings.SelectedIndex)
         End Select
@@ -1140,7 +1140,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "GetTimerMode")
@@ -1164,7 +1164,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "GetGraphicsInline")
@@ -1207,7 +1207,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "FillCertText")
@@ -1252,7 +1252,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "FillCertAdaptiveText")
@@ -1302,7 +1302,7 @@ ERR_HANDLER:
         '   End of FillCustomText
         '******************************************************************************
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "FillCustomText")
@@ -1358,7 +1358,7 @@ ERR_HANDLER:
         '   End of FillStudyText
         '******************************************************************************
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "FillStudyText")
@@ -1378,17 +1378,17 @@ ERR_HANDLER:
 
         ' InStr finds the code's digits anywhere in psModes. If one permission code's digits
         ' appear inside another code, the shorter one also counts as permitted.
-        If InStr(1, psModes, CStr(ATNet_ModePermission.ATNet_Mode_Exam)) <= 0 Then
+        If InStr(1, psModes, CStr(Cenumerators.TestingModeEnum.tstCert)) <= 0 Then
             RemoveTabItem(CERT_CAPTION)
         End If
 
-        If InStr(1, psModes, CStr(ATNet_ModePermission.ATNet_Mode_Custom)) <= 0 Then
+        If InStr(1, psModes, CStr(Cenumerators.TestingModeEnum.tstCustom)) <= 0 Then
             RemoveTabItem(CUSTOM_CAPTION)
         End If
-        If InStr(1, psModes, CStr(ATNet_ModePermission.ATNet_Mode_Study)) <= 0 Then
+        If InStr(1, psModes, CStr(Cenumerators.TestingModeEnum.tstStudy)) <= 0 Then
             RemoveTabItem(STUDY_CAPTION)
         End If
-        If InStr(1, psModes, CStr(ATNet_ModePermission.ATNet_Mode_Adaptive)) <= 0 Or iCaseStudyCount > 0 Then
+        If InStr(1, psModes, CStr(Cenumerators.TestingModeEnum.tstAdaptive)) <= 0 Or iCaseStudyCount > 0 Then
             RemoveTabItem(ADAPTIVE_CAPTION)
         End If
         ' This selects whatever tab is now first. If every tab was removed, the call fails and the
@@ -1402,7 +1402,7 @@ ERR_HANDLER:
         '   End of ProcessPermittedModes
         '*********************************************************************
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "ProcessPermittedModes")
@@ -1434,7 +1434,7 @@ ERR_HANDLER:
         '   End of RemoveTabItem
         '*********************************************************************
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "RemoveTabItem")
@@ -1465,7 +1465,7 @@ ERR_HANDLER:
         '   End of GetMissedQuestionMode
         '*********************************************************************
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "GetMissedQuestionMode")
@@ -1520,7 +1520,7 @@ ERR_HANDLER:
         End If
 
         'Check the custom timer
-        If VB6.GetItemData(cboTimerSettings, cboTimerSettings.SelectedIndex) <> ATNet_TestTimerMode.ATNet_Timer_Off Then
+        If VB6.GetItemData(cboTimerSettings, cboTimerSettings.SelectedIndex) <> Cenumerators.TimerModeEnum.timrOff Then
             If txtTimerLength.Text = vbNullString Then
                 Dim sMsg As String
                 sMsg = "Please enter the desired number of minutes for the timer."
@@ -1549,7 +1549,7 @@ ERR_HANDLER:
         '*********************************************************************
 
 ERR_HANDLER:
-        If moError.IsReRaiseError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "CheckTimer")

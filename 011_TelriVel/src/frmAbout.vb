@@ -65,7 +65,7 @@ Friend Class frmAbout
 Routine_Error:
 		' The error goes back to the caller. ErrorHandlerDo decides whether it is re-raised as is
 		' or raised again with this class and procedure name.
-		If moError.ErrorHandlerDo(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			moError.RaiseError(Err, CLASS_NAME, "DisplayForApplication")
@@ -148,7 +148,7 @@ Routine_Error:
 		' Error Handler
 		
 Routine_Error:
-		If moError.ErrorHandlerDo(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			moError.RaiseError(Err, CLASS_NAME, "DisplayForCurrentTest")
@@ -168,7 +168,7 @@ Routine_Error:
 		' Error Handler
 		
 wak_Error:
-		If moError.ErrorHandlerDo(Err) Then
+		If moError.IsApplicationError(Err) Then
 			' An event handler has no caller to raise to, so errors are shown to the user instead.
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
@@ -189,7 +189,7 @@ wak_Error:
 		' Error Handler
 		
 wak_Error:
-		If moError.ErrorHandlerDo(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
 			moError.DisplayErrMessage(Err, CLASS_NAME, "btnHomePage_Click", MsgBoxStyle.Information)

@@ -107,7 +107,7 @@ Friend Class frmCaseStudy
         Else
             btnExhibits.Enabled = False
         End If
-        If goTest.TestingMode = VeldaNix.TestingModeConstants.clrStudentMode Then
+        If goTest.TestingMode = VeldaNix.Cenumerators.TestingModeEnum.tstStudy Then
         End If
 
         lobjCaseStudy = Nothing
@@ -119,7 +119,7 @@ Friend Class frmCaseStudy
         Exit Sub
 
 ProcErr:
-        With moError : If .ErrInErrHandler(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
+        With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
         Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "BuildTabs", 64)
         End If : End With
 
@@ -141,7 +141,7 @@ ProcErr:
         Exit Sub
 
 ProcErr:
-        With moError : If .ErrInErrHandler(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
+        With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
             Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "frmCaseStudy_FormClosed", 64)
             End If : End With
     End Sub
@@ -177,7 +177,7 @@ ProcErr:
         Exit Sub
 		
 ProcErr: 
-		With moError: If .ErrInErrHandler(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "frmCaseStudy_Layout", 64)
+		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "frmCaseStudy_Layout", 64)
         End With
 	End Sub
 	
@@ -198,7 +198,7 @@ ProcErr:
         Exit Sub
 
 ProcErr:
-        With moError : If .ErrInErrHandler(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
+        With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
             Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "frmCaseStudy_Load", 64)
             End If : End With
     End Sub
@@ -210,7 +210,7 @@ ProcErr:
         Exit Sub
 
 ProcErr:
-        With moError : If .ErrInErrHandler(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
+        With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
             Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "btnQuestion_Click", 64)
             End If : End With
     End Sub
@@ -225,7 +225,7 @@ ProcErr:
 		Exit Sub
 		
 ProcErr: 
-		With moError: If .ErrInErrHandler(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "btnExhibits_Click", 64)
+		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "btnExhibits_Click", 64)
         End With
 	End Sub
 	
@@ -235,7 +235,7 @@ ProcErr:
 		Exit Sub
 		
 ProcErr: 
-		With moError: If .ErrInErrHandler(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "btnPrint_Click", 64)
+		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "btnPrint_Click", 64)
         End With
 	End Sub
 	
@@ -281,7 +281,7 @@ ProcErr:
         Exit Sub
 
 ProcErr:
-        With moError : If .ErrInErrHandler(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
+        With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
             Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "tabstripCaseStudy_Click", 64)
             End If : End With
 
@@ -388,7 +388,7 @@ ProcErr:
 		Exit Sub
 		
 ProcErr: 
-		With moError: If .ErrInErrHandler(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "DoSubscenarioCtrlOptionClickedAction", 64)
+		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "DoSubscenarioCtrlOptionClickedAction", 64)
         End With
 	End Sub
 	
@@ -502,7 +502,7 @@ ProcErr:
 		Exit Sub
 		
 ProcErr: 
-		With moError: If .ErrInErrHandler(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "SetupSubScenarioOptions", 64)
+		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "SetupSubScenarioOptions", 64)
         End With
 	End Sub
 	
@@ -614,7 +614,7 @@ ProcErr:
         Exit Sub
 
 ProcErr:
-        With moError : If .ErrInErrHandler(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
+        With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
             Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "SaveFormatInfo", 64)
             End If : End With
     End Sub
@@ -692,7 +692,7 @@ ProcErr:
 		Exit Sub
 		
 ProcErr: 
-		With moError: If .ErrInErrHandler(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "ResizeRichTextbox", 64)
+		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "ResizeRichTextbox", 64)
         End With
     End Sub
 	
@@ -712,7 +712,7 @@ ProcErr:
         Exit Sub
 
 ProcErr:
-        With moError : If .ErrInErrHandler(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
+        With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
             Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "RemoveAllFormatting", 64)
             End If : End With
     End Sub

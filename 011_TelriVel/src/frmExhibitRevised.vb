@@ -111,7 +111,7 @@ Friend Class frmExhibitRevised
 
 ErrHn:
 		With moError
-			If .IsFatal(Err) Then
+			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
 				.DisplayErrMessage(Err, CLASS_NAME, "BuildTabs", 64)
@@ -130,7 +130,7 @@ ErrHn:
 
 ErrHn:
 		With moError
-			If .IsFatal(Err) Then
+			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
 				.DisplayErrMessage(Err, CLASS_NAME, "frmExhibitRevised_FormClosed", 64)
@@ -185,7 +185,7 @@ ErrHn:
 
 ErrHn:
 		With moError
-			If .IsFatal(Err) Then
+			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
 				.DisplayErrMessage(Err, CLASS_NAME, "frmExhibitRevised_Layout", 64)
@@ -211,7 +211,7 @@ ErrHn:
 
 ErrHn:
 		With moError
-			If .IsFatal(Err) Then
+			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
 				.DisplayErrMessage(Err, CLASS_NAME, "frmExhibitRevised_Load", 64)
@@ -227,7 +227,7 @@ ErrHn:
 		Exit Sub
 ErrHn:
 		With moError
-			If .IsFatal(Err) Then
+			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
 				.DisplayErrMessage(Err, CLASS_NAME, "btnQuestion_Click", 64)
@@ -247,7 +247,7 @@ ErrHn:
 		Exit Sub
 ErrHn:
 		With moError
-			If .IsFatal(Err) Then
+			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
 				.DisplayErrMessage(Err, CLASS_NAME, "btnCaseStudy_Click", 64)
@@ -295,7 +295,7 @@ ErrHn:
 		Exit Sub
 ErrHn:
 		With moError
-			If .IsFatal(Err) Then
+			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
 				.DisplayErrMessage(Err, CLASS_NAME, "tabstripExhibit_Click", 64)
@@ -321,7 +321,7 @@ ErrHn:
 
 ErrHn:
 		With moError
-			If .IsFatal(Err) Then
+			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
 				.DisplayErrMessage(Err, CLASS_NAME, "SetupPicPortals", 64)

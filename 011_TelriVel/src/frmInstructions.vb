@@ -86,7 +86,7 @@ ErrorHandler:
         With moError
             ' Errors go through moError, which either rethrows them as caught or raises them
             ' tagged with this class and method name.
-            If .ErrCatch(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "Display")

@@ -103,7 +103,7 @@ Friend Class frmMain
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "MDIForm_Load", 64)
@@ -118,7 +118,7 @@ ErrorHandler:
         With goUserProfile
             Call .Initialize(gsDbConnectStr, gsDbAltConnectStr)
             Call .RetrieveSettings("BrataRex")
-            If .PassivePoll("BrataRex") Then
+            If .ProfileExists("BrataRex") Then
                 If .Password = Trim$("BrataRex") Then
                     ' Every path that finishes returns True. A profile with a different password,
                     ' or no profile at all, is first written with the default settings. Failures
@@ -137,7 +137,7 @@ ErrorHandler:
         Exit Function
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "ProcessLoginInformation")
@@ -165,7 +165,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "frmMain_FormClosing", 64)
@@ -219,7 +219,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "frmMain_FormClosed", 64)
@@ -234,7 +234,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuAbout_Click", 64)
@@ -249,7 +249,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuAbout_Click", 64)
@@ -264,7 +264,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuAnswer_Click", 64)
@@ -306,7 +306,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuGoTo_Click", 64)
@@ -321,7 +321,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuLogoff_Click", 64)
@@ -337,7 +337,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuMsgBoardPolicy_Click", 64)
@@ -352,7 +352,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuNext_Click", 64)
@@ -367,7 +367,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuOpen_Click", 64)
@@ -403,7 +403,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "TestStartNewTest")
@@ -417,7 +417,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrevious_Click", 64)
@@ -459,7 +459,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrint_Click", 64)
@@ -474,7 +474,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel1_Click", 64)
@@ -489,7 +489,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel2_Click", 64)
@@ -504,7 +504,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel3_Click", 64)
@@ -519,7 +519,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel4_Click", 64)
@@ -534,7 +534,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel5_Click", 64)
@@ -549,7 +549,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuQuestionList_Click", 64)
@@ -564,7 +564,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuScore_Click", 64)
@@ -579,7 +579,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuScore_Click", 64)
@@ -594,7 +594,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuSortObjectives_Click", 64)
@@ -609,7 +609,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuSortQuestions_Click", 64)
@@ -624,7 +624,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuTestOptions_Click", 64)
@@ -639,7 +639,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "mnuUserProfile_Click", 64)
@@ -672,7 +672,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 Call .DisplayErrMessage(Err, CLASS_NAME, "Timer1_Timer", 64)
@@ -692,7 +692,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "NavigatePrevious")
@@ -708,7 +708,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "NavigateNext")
@@ -724,7 +724,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "NavigateGoTo")
@@ -745,7 +745,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "NavigateQuestionList")
@@ -759,14 +759,14 @@ ErrorHandler:
         Call frmQuestionRevised.ProcessQuestion()
         ' In Regent mode the answer is stored, but the question is not redisplayed with its
         ' answer.
-        If goTest.TestingMode <> TestingModeEnum.enuTestAsRegent Then
+        If goTest.TestingMode <> TestingModeEnum.tstFull Then
             Call frmQuestionRevised.Display(True, True, "", False, False)
         End If
 
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "NavigateAnswer")
@@ -785,7 +785,7 @@ ErrorHandler:
 
         If Not goTest.TestOver Then
             ' Case-print mode ends the test without asking.
-            If goTest.TestingMode <> TestingModeEnum.enuTestModeCasePrint Then
+            If goTest.TestingMode <> TestingModeEnum.tstFull Then
                 ' 33 is OKCancel (1) plus Question (32), which is why the reply is compared with
                 ' Ok rather than Yes.
                 iResponse = Me.AskUser("Are you sure you want to end your test?", 33, "End Test?")
@@ -824,7 +824,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "TestScoreTest")
@@ -837,7 +837,7 @@ ErrorHandler:
 
         ' no index needed - just set original boolean to true
         goTest.Questions.UseOriginalNavOrder = True
-        goTest.Questions.NavOrderTypeInUse = NavOrderTypeEnum.enuNavOrderDefault
+        goTest.Questions.NavOrderTypeInUse = NavOrderTypeEnum.enuDefault
         ' The two sort items are kept mutually exclusive by checking one and clearing the other,
         ' both here and in NavigateSortByObjectives.
         Me.mnuSortObjectives.Checked = False
@@ -849,7 +849,7 @@ ErrorHandler:
             sMsg = "Navigation order has been changed to "
             ' The message appears only when default order is in use, which the lines above have
             ' just set.
-            If goTest.Questions.NavOrderTypeInUse = NavOrderTypeEnum.enuNavOrderDefault Then
+            If goTest.Questions.NavOrderTypeInUse = NavOrderTypeEnum.enuDefault Then
                 MsgBox(sMsg & "Default Order.")
             End If
         ElseIf ActiveMdiChild.Name = "frmQuestionListRevised" Then
@@ -859,7 +859,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "NavigateSortByQuestions")
@@ -872,7 +872,7 @@ ErrorHandler:
 
         ' build navigation order - as long as bvsort is set to 1, the new
         ' qorder will be rearranged by the new objective order at start-up.
-        Call goTest.CustomNavigate(NavOrderTypeEnum.enuNavOrderObjectives, "")
+        Call goTest.CustomNavigate(NavOrderTypeEnum.enuObjective, "")
         Me.mnuSortObjectives.Checked = True
         Me.mnuSortQuestions.Checked = False
 
@@ -885,7 +885,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "NavigateSortByObjectives")
@@ -901,7 +901,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "NavigateReviewMarked")
@@ -917,7 +917,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "OptionsUserProfile")
@@ -948,7 +948,7 @@ ErrorHandler:
             With goUserProfile
                 ' Only this branch passes the score and objective history arrays to Initialize.
                 Call moPrintSpooler.Initialize(goTest, _
-                  PrivCenumerators.ApplicationTypesEnum.enuLocalWare, _
+                  Cenumerators.ApplicationTypesEnum.enuLocalWare, _
                   My.Application.Info.DirectoryPath, _
                   .FirstName, .LastName, pvarrScoreHistory, pvarrScoreHistoryObjectives, pvarrLearningPlan)
             End With
@@ -960,7 +960,7 @@ ErrorHandler:
             With goUserProfile
                 ' this is used for active test printing if not launched from the Score Test
                 Call moPrintSpooler.Initialize(goTest, _
-                  PrivCenumerators.ApplicationTypesEnum.enuLocalWare, _
+                  Cenumerators.ApplicationTypesEnum.enuLocalWare, _
                   My.Application.Info.DirectoryPath, _
                   .FirstName, .LastName, , , pvarrLearningPlan)
 
@@ -979,7 +979,7 @@ ErrorHandler:
             .CacheErr(Err.Number, Err.Source, Err.Description)
             moPrintSpooler = Nothing
             Call .RestoreError(Err)
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "MenuPrint")
@@ -1024,7 +1024,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "DoMenuPrivateLabelAction")
@@ -1058,7 +1058,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "SizeChildForm")
@@ -1124,7 +1124,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "RemoveExistingTest")
@@ -1174,14 +1174,14 @@ ErrorHandler:
                     Me.mnuOpen.Text = "&Cancel Test without Scoring"
                     ' STARTTEST also needs goTest, for TestingMode and DisplayAnswerMode.
                     Select Case goTest.TestingMode
-                        Case TestingModeEnum.enuTestAsRegent
+                        Case TestingModeEnum.tstFull
                             Me.mnuOptions.Enabled = False
                             Me.mnuTestOptions.Enabled = False
                             Me.mnuAnswer.Enabled = False
                             Me.mnuPrint.Enabled = False
                             Me.mnuPrint.Visible = True
                             Me.mnuEdit.Enabled = False
-                        Case TestingModeEnum.enuTestModeCasePrint
+                        Case TestingModeEnum.tstFull
                             Me.mnuOptions.Enabled = False
                             Me.mnuTestOptions.Enabled = False
                             Me.mnuAnswer.Enabled = False
@@ -1195,7 +1195,7 @@ ErrorHandler:
                             Me.mnuPrevious.Enabled = False
                             Me.mnuEdit.Enabled = False
                         Case Else
-                            If goTest.DisplayAnswerMode = DisplayAnswerModeEnum.enuDisplayAnswerNever Then
+                            If goTest.DisplayAnswerMode = DisplayAnswerModeEnum.ansrWhenComplete Then
                                 Me.mnuAnswer.Enabled = False
                             Else : Me.mnuAnswer.Enabled = True
                             End If
@@ -1254,7 +1254,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "MenuEnable")
@@ -1283,7 +1283,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "SetCaption")
@@ -1300,7 +1300,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "TestLogoff")
@@ -1318,7 +1318,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "DoHelpAboutAction")
@@ -1334,7 +1334,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "DoHelpAboutCurrentTestAction")
@@ -1388,7 +1388,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "LoadPrivateLabelCustomizedMenuItems")
@@ -1417,7 +1417,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "DoMenuShowHelpAction")
@@ -1430,7 +1430,7 @@ ErrorHandler:
 
         goTest = New CTest
         With goTest
-            Call .Initialize(psTestFile, "LocalIface", DSNTypeEnum.enuAltDsnType, "")
+            Call .Initialize(psTestFile, "LocalIface", DSNTypeEnum.enuFile, "")
             Call .Retrieve(1, False, "VB")
             Call .RetrieveReferenceProducts("VB")
             ' goTest must be assigned before this call, because GetPrevSessionTestRecord reads
@@ -1460,7 +1460,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "RetrieveTest")
@@ -1491,7 +1491,7 @@ ErrorHandler:
         Exit Function
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "AskUser")
@@ -1512,7 +1512,7 @@ ErrorHandler:
             iStatus = .Retrieve(goUserProfile.UniqueID, "VB")
             ' The previous-session lookup runs only on a successful retrieve; any other status
             ' returns Nothing. Both goTest and goUserProfile must already exist.
-            If iStatus = CDbAccess.DbStatusEnum.DB_RETRIEVE_SUCCESSFUL Then
+            If iStatus = ReturnTypeEnum.enuSUCCESS Then
                 lTestID = goTest.ID
                 ' for a MedCS thin client test, previous session will almost certainly
                 ' be an online instance
@@ -1528,7 +1528,7 @@ ErrorHandler:
         Exit Function
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "GetPrevSessionTestRecord")
@@ -1557,7 +1557,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         With moError
-            If .PassivePoll(Err) = True Then
+            If .IsApplicationError(Err) = True Then
                 Call .ReRaiseErr(Err)
             Else
                 Call .RaiseError(Err, CLASS_NAME, "RetrieveTestScoreInfo")

@@ -36,7 +36,7 @@ ErrorHandler:
         ' Errors already raised pass up unchanged, and new ones are wrapped with the class and
         ' method name. Event handlers show a message instead, because no caller of theirs would
         ' catch a re-raise.
-        If moError.ErrorRaised(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "Display")
@@ -53,7 +53,7 @@ ErrorHandler:
 
         Exit Sub
 ErrorHandler: 
-        If moError.ErrorRaised(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "btnCancel_Click", 64)
@@ -183,7 +183,7 @@ ErrorHandler:
 
         Exit Sub
 ErrorHandler: 
-        If moError.ErrorRaised(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "btnGoTo_Click", 64)
@@ -228,7 +228,7 @@ ErrorHandler:
 
         Exit Sub
 ErrorHandler: 
-        If moError.ErrorRaised(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "frmMsGoTo_Layout", 64)
@@ -247,7 +247,7 @@ ErrorHandler:
 
         GoTo EventExitSub
 ErrorHandler: 
-        If moError.ErrorRaised(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "txtQuestionID_KeyPress", 64)
@@ -275,7 +275,7 @@ EventExitSub:
 
         GoTo EventExitSub
 ErrorHandler: 
-        If moError.ErrorRaised(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "txtQuestionNumber_KeyPress", 64)
@@ -302,7 +302,7 @@ EventExitSub:
 
         Exit Sub
 ErrorHandler: 
-        If moError.ErrorRaised(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "AdvancePointerToQuestion")
@@ -362,7 +362,7 @@ ErrorHandler:
 
         Exit Function
 ErrorHandler: 
-        If moError.ErrorRaised(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "GetFirstUnanswered")
@@ -398,7 +398,7 @@ ErrorHandler:
 
         Exit Function
 ErrorHandler: 
-        If moError.ErrorRaised(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "PassesCaseStudyNavRestriction")

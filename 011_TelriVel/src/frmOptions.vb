@@ -76,7 +76,7 @@ Partial Friend Class frmOptions
 		
 ErrorHandler: 
 		With moError
-			If .HandleErr(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				.RaiseError(Err, CLASS_NAME, "Display")
@@ -95,7 +95,7 @@ ErrorHandler:
 ErrorHandler: 
 		
 		With moError
-			If .HandleErr(Err) Then
+			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
 				.DisplayErrMessage(Err, CLASS_NAME, "btnCancel_Click", 64)
@@ -114,7 +114,7 @@ ErrorHandler:
 ErrorHandler: 
 		
 		With moError
-			If .HandleErr(Err) Then
+			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
 				.DisplayErrMessage(Err, CLASS_NAME, "btnCancelTest_Click", 64)
@@ -189,7 +189,7 @@ ErrorHandler:
 ErrorHandler: 
 		
 		With moError
-			If .HandleErr(Err) Then
+			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 48, 0, Err.Description)
 			Else
 				.DisplayErrMessage(Err, CLASS_NAME, "btnChangeOptions_Click", 64)
@@ -219,7 +219,7 @@ ErrorHandler:
 ErrorHandler: 
 		
 		With moError
-			If .HandleErr(Err) Then
+			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
 				.DisplayErrMessage(Err, CLASS_NAME, "cboTimerSettings_Click", 64)
@@ -265,7 +265,7 @@ ErrorHandler:
 
 ErrorHandler:
 		With moError
-			If .HandleErr(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				.RaiseError(Err, CLASS_NAME, "FillCombos")
@@ -308,7 +308,7 @@ ErrorHandler:
 
 ErrorHandler:
 		With moError
-			If .HandleErr(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				.RaiseError(Err, CLASS_NAME, "CheckTimer")

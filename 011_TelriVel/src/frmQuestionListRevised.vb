@@ -121,7 +121,7 @@ ErrHnd:
 
         ' The button caption names the order a click switches to; btnSortBy_Click tests the same
         ' condition.
-        If .NavOrderTypeInUse = VeldaNix.NavOrderTypeEnum.enuNavByQuestion Then
+        If .NavOrderTypeInUse = VeldaNix.Cenumerators.NavOrderTypeEnum.enuDefault Then
             btnSortBy.Text = "&Sort By Objective"
             lblSort.Text = "Sorted by: Question"
         Else
@@ -257,7 +257,7 @@ ErrHnd:
 
             ' Timer controls show only in timed mode before scoring; after scoring they are always
             ' hidden.
-            If Module1.goTest.TimerMode <> VeldaNix.TimingModeEnum.enuNoTiming Then
+            If Module1.goTest.TimerMode <> VeldaNix.Cenumerators.TimerModeEnum.timrOff Then
                 lblTimer.Visible = True
                 prbTimer.Visible = True
                 lblTimerHeading.Visible = True
@@ -450,7 +450,7 @@ ErrHnd:
 
     On Error GoTo ErrHnd
 
-    If Module1.goTest.Questions.NavOrderTypeInUse = VeldaNix.NavOrderTypeEnum.enuNavByQuestion Then
+    If Module1.goTest.Questions.NavOrderTypeInUse = VeldaNix.Cenumerators.NavOrderTypeEnum.enuDefault Then
         Call frmMain.NavigateSortByObjectives()
     Else
         Call frmMain.NavigateSortByQuestions()
@@ -746,7 +746,7 @@ ErrHnd:
     grdQuestionList.Clear()
     ' A row index of -1 sets every row's height. In objective order the heights are left to the
     ' header rows set below.
-    If Module1.goTest.Questions.NavOrderTypeInUse <> VeldaNix.NavOrderTypeEnum.enuNavByObjective Then
+    If Module1.goTest.Questions.NavOrderTypeInUse <> VeldaNix.Cenumerators.NavOrderTypeEnum.enuObjective Then
         With grdQuestionList
             .set_RowHeight(-1, .RowHeightMin)
         End With
@@ -793,7 +793,7 @@ ErrHnd:
             'Handle the objective line
             With oQuestion
                 'Check to see if we are in objective sort
-                If (.ObjectiveID <> sObjectiveID) And Module1.goTest.Questions.NavOrderTypeInUse = VeldaNix.NavOrderTypeEnum.enuNavByObjective Then
+                If (.ObjectiveID <> sObjectiveID) And Module1.goTest.Questions.NavOrderTypeInUse = VeldaNix.Cenumerators.NavOrderTypeEnum.enuObjective Then
 
                     ' In objective order a bold header row goes above the first question of each
                     ' objective, and the question then moves to a new row below it.
@@ -819,7 +819,7 @@ ErrHnd:
 
 
                 'Handle the case study line
-                If .CaseStudyID <> sCaseStudyID And .CaseStudyID <> "" And Not (Module1.goTest.Questions.NavOrderTypeInUse = VeldaNix.NavOrderTypeEnum.enuNavByObjective) Then
+                If .CaseStudyID <> sCaseStudyID And .CaseStudyID <> "" And Not (Module1.goTest.Questions.NavOrderTypeInUse = VeldaNix.Cenumerators.NavOrderTypeEnum.enuObjective) Then
 
                     ' Case study headers appear only outside objective order, above the first
                     ' question of each case study; questions with no case study get none.
@@ -1014,7 +1014,7 @@ ErrHnd:
     Dim sQuestionID As String
 
     ' Pretest mode allows no marking, and SetGridRowMarked leaves the column empty too.
-    If Module1.goTest.TestingMode = VeldaNix.TestingModeEnum.enuPretestMode Then Exit Sub
+    If Module1.goTest.TestingMode = VeldaNix.Cenumerators.TestingModeEnum.tstAdaptive Then Exit Sub
 
     grdQuestionList.Col = 2
 
@@ -1023,7 +1023,7 @@ ErrHnd:
     If grdQuestionList.Text <> "" Then
 
         'Find that question in the Test
-        If Module1.goTest.Questions.NavOrderTypeInUse = VeldaNix.NavOrderTypeEnum.enuNavByQuestion Then
+        If Module1.goTest.Questions.NavOrderTypeInUse = VeldaNix.Cenumerators.NavOrderTypeEnum.enuDefault Then
             sQuestionID = Module1.goTest.Questions.GetIDForQuestionNumber(CShort(grdQuestionList.Text), False, "")
         Else
             sQuestionID = Module1.goTest.Questions.GetIDForQuestionNumber(CShort(grdQuestionList.Text), True, "VB")
@@ -1160,7 +1160,7 @@ ErrHnd:
 
     Dim oQuestion As VeldaNix.CQuestion
 
-    If Module1.goTest.TestingMode = VeldaNix.TestingModeEnum.enuPretestMode Then Exit Sub
+    If Module1.goTest.TestingMode = VeldaNix.Cenumerators.TestingModeEnum.tstAdaptive Then Exit Sub
 
     grdQuestionList.Col = 1
     oQuestion = Module1.goTest.Questions.Item(psQuestionID, "")

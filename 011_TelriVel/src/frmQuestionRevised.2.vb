@@ -76,7 +76,7 @@ Partial Friend Class frmQuestionRevised
 		Dim lsNextQuestionID As String
 
         'An answer is required before moving on in the pre-licensing exam.
-		If goTest.TestingMode = TestingModeConstants.PrePLAExam And Not goTest.TestOver Then
+		If goTest.TestingMode = Cenumerators.TestingModeEnum.tstAdaptive And Not goTest.TestOver Then
             ProcessHotKeyBugFix()
 
 			If IsNothing(mvAnswerArray) Then
@@ -135,7 +135,7 @@ Partial Friend Class frmQuestionRevised
                 '********************************************************************************
                 If goTest.Questions.GetCurrentQuestionID("") = msQuestionID Then
                     'No further question to move to.
-                    If goTest.TestingMode = TestingModeConstants.PrePLAExam Then
+                    If goTest.TestingMode = Cenumerators.TestingModeEnum.tstAdaptive Then
                         frmMain.TestScoreTest()
                     Else
                         frmQuestionListRevised.Display(msQuestionID)
@@ -159,7 +159,7 @@ Partial Friend Class frmQuestionRevised
         With moError
             ' Errors that HandleError accepts are passed on unchanged. The rest are raised again
             ' with this class and method name.
-            If .HandleError(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "AdvanceQuestion")

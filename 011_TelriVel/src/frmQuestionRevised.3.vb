@@ -22,20 +22,20 @@ Partial Friend Class frmQuestionRevised
 			' same groups, or a display routine gets an array that was never filled. A type in
 			' neither group leaves the answer area cleared and empty.
 			Select Case .questionType
-				Case CEnumerators.QuestionTypeEnum.Multiple_Choice_Statment, CEnumerators.QuestionTypeEnum.Numeric_Multiple_Choice_Statement, CEnumerators.QuestionTypeEnum.Fill_In_The_Blank_Statement, CEnumerators.QuestionTypeEnum.Hot_Spot
+				Case CEnumerators.QuestionTypeEnum.enuQuesSingle, CEnumerators.QuestionTypeEnum.enuQuesMultiple, CEnumerators.QuestionTypeEnum.enuQuesBlank, CEnumerators.QuestionTypeEnum.enuQuesHotSpot
 					' vAnswerArrayString is set only through this call.
 					.GetAnswerText(vAnswerArrayString, False, "VB")
-				Case CEnumerators.QuestionTypeEnum.Build_List_Statement, CEnumerators.QuestionTypeEnum.Reorder_List_Statement, CEnumerators.QuestionTypeEnum.Select_Place_Statement, CEnumerators.QuestionTypeEnum.Create_A_Tree_Statement, CEnumerators.QuestionTypeEnum.Reorder_Cluster_Statement, CEnumerators.QuestionTypeEnum.Executive_Order_Memo_Statement, CEnumerators.QuestionTypeEnum.Table_Statement, CEnumerators.QuestionTypeEnum.Bullet_Select_Statement, CEnumerators.QuestionTypeEnum.Exhibit_Statement, CEnumerators.QuestionTypeEnum.Richtext_Statement, CEnumerators.QuestionTypeEnum.Email_Statement
+				Case CEnumerators.QuestionTypeEnum.enuQuesBuildList, CEnumerators.QuestionTypeEnum.enuQuesReorderList, CEnumerators.QuestionTypeEnum.enuQuesSelectAndPlace, CEnumerators.QuestionTypeEnum.enuQuesCreateTree, CEnumerators.QuestionTypeEnum.enuQuesBuildAndReorder, CEnumerators.QuestionTypeEnum.enuQuesDropAndConnect, CEnumerators.QuestionTypeEnum.enuQuesConsole, CEnumerators.QuestionTypeEnum.enuQuesMultipleHotspot, CEnumerators.QuestionTypeEnum.enuQuesHotArea, CEnumerators.QuestionTypeEnum.enuQuesLiveScreen
 					vAnswerArrayXML = .GetXMLAnswerText(True, "VB")
 			End Select
 			Select Case .questionType
-				Case CEnumerators.QuestionTypeEnum.Fill_In_The_Blank_Statement
+				Case CEnumerators.QuestionTypeEnum.enuQuesBlank
 					DisplayAnswerQuesBlank(vAnswerArrayString)
-				Case CEnumerators.QuestionTypeEnum.Hot_Spot
+				Case CEnumerators.QuestionTypeEnum.enuQuesHotSpot
 					DisplayAnswerQuesHotSpot(vAnswerArrayString)
-				Case CEnumerators.QuestionTypeEnum.Multiple_Choice_Statment, CEnumerators.QuestionTypeEnum.Numeric_Multiple_Choice_Statement
+				Case CEnumerators.QuestionTypeEnum.enuQuesSingle, CEnumerators.QuestionTypeEnum.enuQuesMultiple
 					DisplayAnswerQuesChoice(vAnswerArrayString)
-				Case CEnumerators.QuestionTypeEnum.Build_List_Statement, CEnumerators.QuestionTypeEnum.Reorder_List_Statement, CEnumerators.QuestionTypeEnum.Select_Place_Statement, CEnumerators.QuestionTypeEnum.Create_A_Tree_Statement, CEnumerators.QuestionTypeEnum.Reorder_Cluster_Statement, CEnumerators.QuestionTypeEnum.Executive_Order_Memo_Statement, CEnumerators.QuestionTypeEnum.Table_Statement, CEnumerators.QuestionTypeEnum.Bullet_Select_Statement, CEnumerators.QuestionTypeEnum.Exhibit_Statement, CEnumerators.QuestionTypeEnum.Richtext_Statement, CEnumerators.QuestionTypeEnum.Email_Statement
+				Case CEnumerators.QuestionTypeEnum.enuQuesBuildList, CEnumerators.QuestionTypeEnum.enuQuesReorderList, CEnumerators.QuestionTypeEnum.enuQuesSelectAndPlace, CEnumerators.QuestionTypeEnum.enuQuesCreateTree, CEnumerators.QuestionTypeEnum.enuQuesBuildAndReorder, CEnumerators.QuestionTypeEnum.enuQuesDropAndConnect, CEnumerators.QuestionTypeEnum.enuQuesConsole, CEnumerators.QuestionTypeEnum.enuQuesMultipleHotspot, CEnumerators.QuestionTypeEnum.enuQuesHotArea, CEnumerators.QuestionTypeEnum.enuQuesLiveScreen
 					DisplayAnswerQuesChoiceXml(vAnswerArrayXML)
 			End Select
 		End With

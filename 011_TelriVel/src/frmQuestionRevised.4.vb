@@ -14,7 +14,7 @@ Partial Friend Class frmQuestionRevised
 ' class and method name.
 ErrHnd: 
 		With moError
-			If .ErrIs(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				.RaiseError(Err, CLASS_NAME, "HideExplanation")
@@ -62,7 +62,7 @@ ErrHnd:
 		Exit Sub
 ErrHnd: 
 		With moError
-			If .ErrIs(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				.RaiseError(Err, CLASS_NAME, "DisplayAnswerQuesBlank")
@@ -206,7 +206,7 @@ ErrHnd:
 		Exit Sub
 ErrHnd: 
 		With moError
-			If .ErrIs(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				.RaiseError(Err, CLASS_NAME, "DisplayAnswerQuesHotSpot")

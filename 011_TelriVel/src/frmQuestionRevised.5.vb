@@ -40,7 +40,7 @@ Partial Friend Class frmQuestionRevised
 		' There is no Case Else. A question type not listed here gets only the reset above and no
 		' answer control.
 		Select Case goTest.Questions.Item(msQuestionID).QuestionType
-			Case QuestionTypeEnum.qtMultiCol
+			Case QuestionTypeEnum.enuQuesBuildList
 				With MsBuildListCtrl1
 					If imgQuestionGraphic.Visible Then
 						' Top is the divider's top plus 120 twips, plus the graphic's height and a
@@ -108,7 +108,7 @@ Partial Friend Class frmQuestionRevised
 						.Focus()
 					End If
 				End With
-			Case QuestionTypeEnum.qtMultiBox
+			Case QuestionTypeEnum.enuQuesReorderList
 				With MsReOrderListCtrl1
 					If imgQuestionGraphic.Visible Then
 						.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(lblLabelUsedAsTopDividerLine.Top) + 120 + (VB6.PixelsToTwipsY(imgQuestionGraphic.Height) + 150))
@@ -156,7 +156,7 @@ Partial Friend Class frmQuestionRevised
 						.Focus()
 					End If
 				End With
-			Case QuestionTypeEnum.qtBuildAndReOrderList
+			Case QuestionTypeEnum.enuQuesBuildAndReorder
 				With MsBuildAndReorderListCtrl1
 					If imgQuestionGraphic.Visible Then
 						.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(lblLabelUsedAsTopDividerLine.Top) + 120 + (VB6.PixelsToTwipsY(imgQuestionGraphic.Height) + 150))
@@ -204,7 +204,7 @@ Partial Friend Class frmQuestionRevised
 						.Focus()
 					End If
 				End With
-			Case QuestionTypeEnum.qtCreateATree
+			Case QuestionTypeEnum.enuQuesCreateTree
 				With MsCreateATreeCtrl1
 					If imgQuestionGraphic.Visible Then
 						.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(lblLabelUsedAsTopDividerLine.Top) + 120 + (VB6.PixelsToTwipsY(imgQuestionGraphic.Height) + 150))
@@ -252,7 +252,7 @@ Partial Friend Class frmQuestionRevised
 						.Focus()
 					End If
 				End With
-			Case QuestionTypeEnum.qtDropAndConnect
+			Case QuestionTypeEnum.enuQuesDropAndConnect
 				With MsDropAndConnectCtrl1
 					If imgQuestionGraphic.Visible Then
 						.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(lblLabelUsedAsTopDividerLine.Top) + 120 + (VB6.PixelsToTwipsY(imgQuestionGraphic.Height) + 150))
@@ -302,7 +302,7 @@ Partial Friend Class frmQuestionRevised
 						.Focus()
 					End If
 				End With
-			Case QuestionTypeEnum.qtSelectAndPlace
+			Case QuestionTypeEnum.enuQuesSelectAndPlace
 				With MsSelectPlaceCtrl1
 					' SelectAndPlace, Console, HotSpot, HotArea and LiveScreen do not move down
 					' for a visible question graphic. They always start 120 twips below the
@@ -357,7 +357,7 @@ Partial Friend Class frmQuestionRevised
 						.Focus()
 					End If
 				End With
-			Case QuestionTypeEnum.qtConsole
+			Case QuestionTypeEnum.enuQuesConsole
 				With MsConsoleCtrl1
 					.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(lblLabelUsedAsTopDividerLine.Top) + 120)
 					.Left = VB6.TwipsToPixelsX(120)
@@ -407,7 +407,7 @@ Partial Friend Class frmQuestionRevised
 						.Focus()
 					End If
 				End With
-			Case QuestionTypeEnum.qtHotSpot
+			Case QuestionTypeEnum.enuQuesMultipleHotspot
 				With LormeBexCtrl1
 					.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(lblLabelUsedAsTopDividerLine.Top) + 120)
 					.Left = VB6.TwipsToPixelsX(50)
@@ -467,7 +467,7 @@ Partial Friend Class frmQuestionRevised
 						.Focus()
 					End If
 				End With
-			Case QuestionTypeEnum.qtHotArea
+			Case QuestionTypeEnum.enuQuesHotArea
 				With MsHotAreaCtrl1
 					.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(lblLabelUsedAsTopDividerLine.Top) + 120)
 					.Left = VB6.TwipsToPixelsX(120)
@@ -520,7 +520,7 @@ Partial Friend Class frmQuestionRevised
 						.Focus()
 					End If
 				End With
-			Case QuestionTypeEnum.qtLiveScreen
+			Case QuestionTypeEnum.enuQuesLiveScreen
 				With MsLiveScreenCtrl1
 					.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(lblLabelUsedAsTopDividerLine.Top) + 120)
 					.Left = VB6.TwipsToPixelsX(120)
@@ -574,7 +574,7 @@ Partial Friend Class frmQuestionRevised
 ' when it holds fewer entries than the case reads.
 DisplayAnswerQuesChoiceXml_Err: 
 		With moError
-			If .ErrThrown(Err) Then
+			If .IsApplicationError(Err) Then
 				Call .ReRaiseErr(Err)
 			Else
 				Call .RaiseError(Err, CLASS_NAME, PROC_NAME)

@@ -46,25 +46,25 @@ Partial Friend Class frmQuestionRevised
         '   and the main tab.  here i call the leave event of the question in order to fix the bug
 
         Select Case miGotFocusQuestionType
-            Case QuestionType.MultipleChoice, QuestionType.EnhancedText
+            Case Cenumerators.QuestionTypeEnum.enuQuesHotSpot, Cenumerators.QuestionTypeEnum.enuQuesMultipleHotspot
                 LormeBexCtrl1_Leave(LormeBexCtrl1, New System.EventArgs())
-            Case QuestionType.DragAndDrop
+            Case Cenumerators.QuestionTypeEnum.enuQuesDropAndConnect
                 MsDropAndConnectCtrl1_Leave(MsDropAndConnectCtrl1, New System.EventArgs())
-            Case QuestionType.CreateATree
+            Case Cenumerators.QuestionTypeEnum.enuQuesCreateTree
                 MsCreateATreeCtrl1_Leave(MsCreateATreeCtrl1, New System.EventArgs())
-            Case QuestionType.SelectPlace
+            Case Cenumerators.QuestionTypeEnum.enuQuesSelectAndPlace
                 MsSelectPlaceCtrl1_Leave(MsSelectPlaceCtrl1, New System.EventArgs())
-            Case QuestionType.BuildList
+            Case Cenumerators.QuestionTypeEnum.enuQuesBuildList
                 MsBuildListCtrl1_Leave(MsBuildListCtrl1, New System.EventArgs())
-            Case QuestionType.ReOrderList
+            Case Cenumerators.QuestionTypeEnum.enuQuesReorderList
                 MsReOrderListCtrl1_Leave(MsReOrderListCtrl1, New System.EventArgs())
-            Case QuestionType.BuildAndReOrderList
+            Case Cenumerators.QuestionTypeEnum.enuQuesBuildAndReorder
                 MsBuildAndReorderListCtrl1_Leave(MsBuildAndReorderListCtrl1, New System.EventArgs())
-            Case QuestionType.Console
+            Case Cenumerators.QuestionTypeEnum.enuQuesConsole
                 MsConsoleCtrl1_Leave(MsConsoleCtrl1, New System.EventArgs())
-            Case QuestionType.HotArea
+            Case Cenumerators.QuestionTypeEnum.enuQuesHotArea
                 MsHotAreaCtrl1_Leave(MsHotAreaCtrl1, New System.EventArgs())
-            Case QuestionType.LiveScreen
+            Case Cenumerators.QuestionTypeEnum.enuQuesLiveScreen
                 MsLiveScreenCtrl1_Leave(MsLiveScreenCtrl1, New System.EventArgs())
         End Select
 
@@ -314,7 +314,7 @@ Err_Handler:
         With moError
             ' If Save returns True, the error is shown as an application message. Otherwise the
             ' full error dialog names this class and this handler.
-            If .Save(Err) Then
+            If .IsApplicationError(Err) Then
                 .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 ' This string must match the handler's name so that reports point to the right
@@ -343,7 +343,7 @@ Err_Handler:
 Err_Handler:
 
         With moError
-            If .Save(Err) Then
+            If .IsApplicationError(Err) Then
                 .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 ' This string must match the handler's name.
@@ -370,7 +370,7 @@ Err_Handler:
 Err_Handler:
 
         With moError
-            If .Save(Err) Then
+            If .IsApplicationError(Err) Then
                 .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 ' This string must match the handler's name.

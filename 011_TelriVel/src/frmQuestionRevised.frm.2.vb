@@ -22,7 +22,7 @@ Partial Friend Class frmQuestionRevised
 		On Error GoTo ERROR_HANDLER
 		
 		Select Case goTest.Questions(msQuestionID, "").QuestionType
-			Case Cenumerators.QuestionTypeEnum.ciHotspot, Cenumerators.QuestionTypeEnum.ciDragAndDropCategory
+			Case Cenumerators.QuestionTypeEnum.enuQuesHotSpot, Cenumerators.QuestionTypeEnum.enuQuesMultipleHotspot
 				'this will instanciate the Hotspot Control and assign its properties
 				With LormeBexCtrl1
 					.ResetThisCtrl()
@@ -39,7 +39,7 @@ Partial Friend Class frmQuestionRevised
 						.EnabledState = True
 					End With
 				End If
-			Case Cenumerators.QuestionTypeEnum.ciDragAndConnectLabels
+			Case Cenumerators.QuestionTypeEnum.enuQuesDropAndConnect
 				With MsDropAndConnectCtrl1
 					.ResetThisCtrl()
 					.Visible = False
@@ -53,7 +53,7 @@ Partial Friend Class frmQuestionRevised
 						.EnabledState = True
 					End With
 				End If
-			Case Cenumerators.QuestionTypeEnum.ciBuildATree
+			Case Cenumerators.QuestionTypeEnum.enuQuesCreateTree
 				'This will initialize the create a tree control and assign its properties
 				With MsCreateATreeCtrl1
 					.ResetThisCtrl()
@@ -68,7 +68,7 @@ Partial Friend Class frmQuestionRevised
 						.EnabledState = True
 					End With
 				End If
-			Case Cenumerators.QuestionTypeEnum.ciSelectPlace
+			Case Cenumerators.QuestionTypeEnum.enuQuesSelectAndPlace
 				'This will initialize the select place control and assign its properties
 				With MsSelectPlaceCtrl1
 					.ResetThisCtrl()
@@ -83,7 +83,7 @@ Partial Friend Class frmQuestionRevised
 						.EnabledState = True
 					End With
 				End If
-			Case Cenumerators.QuestionTypeEnum.ciBuildList
+			Case Cenumerators.QuestionTypeEnum.enuQuesBuildList
 				With MsBuildListCtrl1
 					.ResetThisCtrl()
 					.Visible = False
@@ -97,7 +97,7 @@ Partial Friend Class frmQuestionRevised
 						.EnabledState = True
 					End With
 				End If
-			Case Cenumerators.QuestionTypeEnum.ciReOrderList
+			Case Cenumerators.QuestionTypeEnum.enuQuesReorderList
 				With MsReOrderListCtrl1
 					.ResetThisCtrl()
 					.Visible = False
@@ -111,7 +111,7 @@ Partial Friend Class frmQuestionRevised
 						.EnabledState = True
 					End With
 				End If
-			Case Cenumerators.QuestionTypeEnum.ciBuildAndReOrderList
+			Case Cenumerators.QuestionTypeEnum.enuQuesBuildAndReorder
 				With MsBuildAndReorderListCtrl1
 					.ResetThisCtrl()
 					.Visible = False
@@ -126,7 +126,7 @@ Partial Friend Class frmQuestionRevised
 					End With
 				End If
 				
-			Case Cenumerators.QuestionTypeEnum.ciSimulation
+			Case Cenumerators.QuestionTypeEnum.enuQuesConsole
 				With MsConsoleCtrl1
 					.ResetThisCtrl()
 					.Visible = False
@@ -140,7 +140,7 @@ Partial Friend Class frmQuestionRevised
 						.EnabledState = True
 					End With
 				End If
-			Case Cenumerators.QuestionTypeEnum.ciHotVideo
+			Case Cenumerators.QuestionTypeEnum.enuQuesHotArea
 				With MsHotAreaCtrl1
 					.ResetThisCtrl()
 					.Visible = False
@@ -154,7 +154,7 @@ Partial Friend Class frmQuestionRevised
 						.EnabledState = True
 					End With
 				End If
-			Case Cenumerators.QuestionTypeEnum.ciLiveScreen
+			Case Cenumerators.QuestionTypeEnum.enuQuesLiveScreen
 				With MsLiveScreenCtrl1
 					.ResetThisCtrl()
 					.Visible = False
@@ -175,7 +175,7 @@ Partial Friend Class frmQuestionRevised
 ERROR_HANDLER: 
 		' When PassErr accepts the error it is re-raised to the caller unchanged; otherwise it is
 		' reported under this class and procedure name and the routine exits.
-		If moError.PassErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "InitNewQuestControl")
@@ -220,7 +220,7 @@ ERROR_HANDLER:
 		Exit Sub
 		
 ERROR_HANDLER: 
-		If moError.PassErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "HideAllNewQuestControls")
@@ -258,7 +258,7 @@ ERROR_HANDLER:
 		Exit Sub
 		
 ERROR_HANDLER: 
-		If moError.PassErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "DisplayCorrectAnswerHeader")
@@ -285,7 +285,7 @@ ERROR_HANDLER:
 		' Hotspot and drag-and-drop category questions have no case here, so nothing is recorded
 		' for them by this routine.
 		Select Case goTest.Questions(msQuestionID, "").QuestionType
-			Case Cenumerators.QuestionTypeEnum.ciDragAndConnectLabels
+			Case Cenumerators.QuestionTypeEnum.enuQuesDropAndConnect
 				' The array is created only when it is Nothing, and then with upper bound 1. An
 				' existing array is kept, and only element 1 is overwritten with the answer read
 				' from the first control of the pair.
@@ -295,35 +295,35 @@ ERROR_HANDLER:
 				
 				'This will record the users answer
 				mvAnswerArray(1) = MsDropAndConnectCtrl1.CompileAnswer()
-			Case Cenumerators.QuestionTypeEnum.ciBuildATree
+			Case Cenumerators.QuestionTypeEnum.enuQuesCreateTree
 				If IsNothing(mvAnswerArray) = True Then
 					ReDim mvAnswerArray(1)
 				End If
 				
 				'This will record the users answer
 				mvAnswerArray(1) = MsCreateATreeCtrl1.CompileAnswer()
-			Case Cenumerators.QuestionTypeEnum.ciSelectPlace
+			Case Cenumerators.QuestionTypeEnum.enuQuesSelectAndPlace
 				If IsNothing(mvAnswerArray) = True Then
 					ReDim mvAnswerArray(1)
 				End If
 				
 				'This will record the users answer
 				mvAnswerArray(1) = MsSelectPlaceCtrl1.CompileAnswer
-			Case Cenumerators.QuestionTypeEnum.ciBuildList
+			Case Cenumerators.QuestionTypeEnum.enuQuesBuildList
 				If IsNothing(mvAnswerArray) = True Then
 					ReDim mvAnswerArray(1)
 				End If
 				
 				'This will record the users answer
 				mvAnswerArray(1) = MsBuildListCtrl1.CompileAnswer()
-			Case Cenumerators.QuestionTypeEnum.ciReOrderList
+			Case Cenumerators.QuestionTypeEnum.enuQuesReorderList
 				If IsNothing(mvAnswerArray) = True Then
 					ReDim mvAnswerArray(1)
 				End If
 				
 				'This will record the users answer
 				mvAnswerArray(1) = MsReOrderListCtrl1.CompileAnswer()
-			Case Cenumerators.QuestionTypeEnum.ciBuildAndReOrderList
+			Case Cenumerators.QuestionTypeEnum.enuQuesBuildAndReorder
 				If IsNothing(mvAnswerArray) = True Then
 					ReDim mvAnswerArray(1)
 				End If
@@ -331,21 +331,21 @@ ERROR_HANDLER:
 				'This will record the users answer
 				mvAnswerArray(1) = MsBuildAndReorderListCtrl1.CompileAnswer()
 				
-			Case Cenumerators.QuestionTypeEnum.ciSimulation
+			Case Cenumerators.QuestionTypeEnum.enuQuesConsole
 				If IsNothing(mvAnswerArray) = True Then
 					ReDim mvAnswerArray(1)
 				End If
 				
 				'This will record the users answer
 				mvAnswerArray(1) = MsConsoleCtrl1.CompileAnswer()
-			Case Cenumerators.QuestionTypeEnum.ciHotVideo
+			Case Cenumerators.QuestionTypeEnum.enuQuesHotArea
 				If IsNothing(mvAnswerArray) = True Then
 					ReDim mvAnswerArray(1)
 				End If
 				
 				'This will record the users answer
 				mvAnswerArray(1) = MsHotAreaCtrl1.CompileAnswer()
-			Case Cenumerators.QuestionTypeEnum.ciLiveScreen
+			Case Cenumerators.QuestionTypeEnum.enuQuesLiveScreen
 				If IsNothing(mvAnswerArray) = True Then
 					ReDim mvAnswerArray(1)
 				End If
@@ -357,7 +357,7 @@ ERROR_HANDLER:
 		Exit Sub
 		
 ERROR_HANDLER: 
-		If moError.PassErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "RecordXmlAnswer")
@@ -436,7 +436,7 @@ ERROR_HANDLER:
 		Exit Sub
 		
 ERROR_HANDLER: 
-		If moError.PassErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "UpdateTimer")
@@ -500,7 +500,7 @@ ERROR_HANDLER:
 		Exit Sub
 		
 ERROR_HANDLER: 
-		If moError.PassErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "EnableButtons")
@@ -535,7 +535,7 @@ ERROR_HANDLER:
 		
 		Exit Sub
 ERROR_HANDLER: 
-		If moError.PassErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "DisplaySortLabel")
@@ -608,7 +608,7 @@ ERROR_HANDLER:
 		lobjMsQuestion = goTest.Questions.Item(msQuestionID, "")
 		
 		' These types never show the inline graphic or enable the jump button from here.
-		If lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.ciHotspot Or lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.ciSelectPlace Or lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.ciSimulation Or lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.ciGeneric Or lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.ciDragAndDropCategory Or lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.ciHotVideo Or lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.ciLiveScreen Then
+		If lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.enuQuesHotSpot Or lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.enuQuesSelectAndPlace Or lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.enuQuesConsole Or lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.enuQuesCommandLine Or lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.enuQuesMultipleHotspot Or lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.enuQuesHotArea Or lobjMsQuestion.QuestionType = Cenumerators.QuestionTypeEnum.enuQuesLiveScreen Then
 			Exit Sub
 		End If
 		
@@ -676,7 +676,7 @@ ERROR_HANDLER:
 		Exit Sub
 		
 ERROR_HANDLER: 
-		If moError.PassErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "DisplayQuestionGraphic")
@@ -701,7 +701,7 @@ ERROR_HANDLER:
 		Exit Sub
 		
 ERROR_HANDLER: 
-		If moError.PassErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "LengthenTopFrameSize")
@@ -745,7 +745,7 @@ ERROR_HANDLER:
 		Exit Sub
 		
 ERROR_HANDLER: 
-		If moError.PassErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "ClearReferences")
@@ -787,7 +787,7 @@ ERROR_HANDLER:
 		Exit Function
 		
 ERROR_HANDLER: 
-		If moError.PassErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "GetReferenceLinkFile")
@@ -823,7 +823,7 @@ ERROR_HANDLER:
 		Exit Sub
 		
 ERROR_HANDLER: 
-		If moError.PassErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "DisplayMarked")

@@ -109,7 +109,7 @@ Partial Friend Class frmQuestionRevised
         Exit Sub
 
 frmQuestionRevised_LayoutErr:
-        If moError.ErrHandler(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "frmQuestionRevised_Layout", 64)
@@ -122,7 +122,7 @@ frmQuestionRevised_LayoutErr:
         On Error GoTo ProcessQuestionErr
 
         ' The hot-key routine runs in every testing mode except practice mode.
-        If goTest.TestingMode <> TestingModeEnum.aPracticeMode Then
+        If goTest.TestingMode <> Cenumerators.TestingModeEnum.tstFull Then
             ProcessHotKeyBugFix()
         End If
         ' The focus type is cleared so an Enter from the previous question does not carry over to
@@ -137,7 +137,7 @@ frmQuestionRevised_LayoutErr:
 
 ProcessQuestionErr:
         ' Unlike the event handlers, this routine re-raises, so the caller sees the failure.
-        If moError.ErrHandler(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "ProcessQuestion")
@@ -192,7 +192,7 @@ ProcessQuestionErr:
         Exit Sub
 
 RecordAnswerErr:
-        If moError.ErrHandler(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "RecordAnswer")
@@ -227,7 +227,7 @@ RecordAnswerErr:
         Exit Function
 
 GetIDFromHtmlErr:
-        If moError.ErrHandler(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "GetIDFromHtml")
@@ -250,10 +250,10 @@ GetIDFromHtmlErr:
         ' A hotspot answer is replaced by one compiled answer. A PlayBall answer overwrites only
         ' slot 1 and keeps any later slots.
         liQuestionType = goTest.Questions.Item(msQuestionID, "").QuestionType
-        If liQuestionType = VeldaNix.Cenumerators.QuestionTypeEnum.astrHotSpot Then
+        If liQuestionType = VeldaNix.Cenumerators.QuestionTypeEnum.enuQuesHotSpot Then
             mvAnswerArray = Nothing
             RecordAnswer("Add", LormeBexCtrl1.CompileAnswer())
-        ElseIf liQuestionType = VeldaNix.Cenumerators.QuestionTypeEnum.astrPlayBall Then
+        ElseIf liQuestionType = VeldaNix.Cenumerators.QuestionTypeEnum.enuQuesMultipleHotspot Then
             If VB.IsNothing(mvAnswerArray) Then ReDim mvAnswerArray(1)
             mvAnswerArray(1) = LormeBexCtrl1.CompileAnswer()
         End If
@@ -261,7 +261,7 @@ GetIDFromHtmlErr:
         Exit Sub
 
 LormeBexCtrl1_LeaveErr:
-        If moError.ErrHandler(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "LormeBexCtrl1_Leave", 64)
@@ -281,7 +281,7 @@ LormeBexCtrl1_LeaveErr:
         Dim lfX As Single = VB6.PixelsToTwipsX(eventArgs.X)
         Dim lfY As Single = VB6.PixelsToTwipsY(eventArgs.Y)
 
-        If miQuestionType = VeldaNix.Cenumerators.QuestionTypeEnum.astrHotSpot Then
+        If miQuestionType = VeldaNix.Cenumerators.QuestionTypeEnum.enuQuesHotSpot Then
         End If
 
     End Sub
@@ -366,7 +366,7 @@ LormeBexCtrl1_LeaveErr:
 
 DoReferenceLabelClickedActionErr:
         Me.Cursor = System.Windows.Forms.Cursors.Default
-        If moError.ErrHandler(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "DoReferenceLabelClickedAction", 64)
@@ -385,7 +385,7 @@ DoReferenceLabelClickedActionErr:
         Exit Sub
 
 lblSort_ClickErr:
-        If moError.ErrHandler(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "lblSort_Click", 64)
@@ -495,7 +495,7 @@ lblSort_ClickErr:
         Exit Sub
 
 DoAnswerOptionButtonClickedActionErr:
-        If moError.ErrHandler(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "DoAnswerOptionButtonClickedAction", 64)
@@ -519,7 +519,7 @@ DoAnswerOptionButtonClickedActionErr:
         Exit Sub
 
 MsReOrderListCtrl1_LeaveErr:
-        If moError.ErrHandler(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "MsReOrderListCtrl1_Leave", 64)
@@ -542,7 +542,7 @@ MsReOrderListCtrl1_LeaveErr:
         Exit Sub
 
 MsSelectPlaceCtrl1_LeaveErr:
-        If moError.ErrHandler(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "MsSelectPlaceCtrl1_Leave", 64)
@@ -563,7 +563,7 @@ MsSelectPlaceCtrl1_LeaveErr:
         Exit Sub
 
 txtAnswer_TextChangedErr:
-        If moError.ErrHandler(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "txtAnswer_TextChanged", 64)

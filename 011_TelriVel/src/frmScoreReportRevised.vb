@@ -78,7 +78,7 @@ Friend Class frmScoreReportRevised
 		tabstripScoreReport.Tabs.Item(ScoreRepTabIndexEnum.enuScoreTabNdx).Selected = True
 		Exit Sub
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "Display")
@@ -113,7 +113,7 @@ ErrorHandler:
 		
 		Exit Sub
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
 			Call moError.DisplayErrMessage(Err, CLASS_NAME, "DoPrintButtonClickedAction", vbInformation)
@@ -145,7 +145,7 @@ ErrorHandler:
 		
 		
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
 			Call moError.DisplayErrMessage(Err, CLASS_NAME, "DoRetakeButtonClickedAction", vbInformation)
@@ -170,7 +170,7 @@ ErrorHandler:
 		Exit Sub
 		
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
 			Call moError.DisplayErrMessage(Err, CLASS_NAME, "DoReviewAnswersButtonClickedAction", vbInformation)
@@ -198,7 +198,7 @@ ErrorHandler:
 		Exit Sub
 		
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
 			Call moError.DisplayErrMessage(Err, CLASS_NAME, "DoTakeDifferentTestButtonClickedAction", vbInformation)
@@ -250,7 +250,7 @@ ErrorHandler:
 		
 		Exit Sub
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
 			Call moError.DisplayErrMessage(Err, CLASS_NAME, "frmScoreReportRevised_Layout", vbInformation)
@@ -301,18 +301,18 @@ ErrorHandler:
 		mvarrScoreHistoryInfo(4) = goTest.TestEndTime
 		mvarrScoreHistoryInfo(5) = lblElapsed.Text
 		Select Case goTest.TestingMode
-			Case TestingModeEnum.enuCertificationMode
+			Case Cenumerators.TestingModeEnum.tstCert
 				lblTestMode.Text = "Certification"
-			Case TestingModeEnum.enuStudyMode
+			Case Cenumerators.TestingModeEnum.tstStudy
 				lblTestMode.Text = "Study"
-			Case TestingModeEnum.enuCustomMode
+			Case Cenumerators.TestingModeEnum.tstCustom
 				lblTestMode.Text = "Custom"
-			Case TestingModeEnum.enuAdaptiveMode
+			Case Cenumerators.TestingModeEnum.tstAdaptive
 				lblTestMode.Text = "Adaptive"
 		End Select
 		mvarrScoreHistoryInfo(6) = lblTestMode.Text
 		mvarrScoreHistoryInfo(13) = goTest.VendorTest
-		If goTest.TestingMode = TestingModeEnum.enuAdaptiveMode Then
+		If goTest.TestingMode = Cenumerators.TestingModeEnum.tstAdaptive Then
 			btnReviewAnswersOnScoreTab.Visible = False
 			btnReviewAnswersOnLPTab.Visible = False
 			Call LoadAdaptiveScores(varScoreHistoryInfo, iPercentScore)
@@ -327,7 +327,7 @@ ErrorHandler:
 		
 		Exit Sub
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
 			Call moError.DisplayErrMessage(Err, CLASS_NAME, "LoadNonHistoricalView", vbInformation)
@@ -378,7 +378,7 @@ ErrorHandler:
 		
 		Exit Sub
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
 			Call moError.DisplayErrMessage(Err, CLASS_NAME, "LoadHistoricalView", vbInformation)
@@ -409,7 +409,7 @@ ErrorHandler:
 		' Restores the normal cursor, which would otherwise stay as the wait cursor if Execute
 		' failed.
 		Me.Cursor = System.Windows.Forms.Cursors.Default
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
 			Call moError.DisplayErrMessage(Err, CLASS_NAME, "grdLearningPlan_Click", vbInformation)
@@ -424,7 +424,7 @@ ErrorHandler:
 		Dim iMinutes As Short
 		' Measured from TimerStartTime, not TestStartTime, so it needs the end time that EndTest
 		' sets.
-		lTotalSecondsDiff = DateDiff(Microsoft.VisualBasic.DateInterval.Second, goTest.TimerStartTime, goTest.TestEndTime)
+		lTotalSecondsDiff = DateDiff(Microsoft.VisualBasic.DateInterval.Second, CDate(goTest.TimerStartTime), CDate(goTest.TestEndTime))
 		' Time beyond the timer length is capped at the full length, so a 60-minute timer shows
 		' "60:00" even after 3700 seconds. Otherwise 125 seconds gives "2:05", with seconds padded
 		' to two digits.
@@ -446,7 +446,7 @@ ErrorHandler:
 		End If
 		Exit Function
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "GetElapsedTime")
@@ -533,7 +533,7 @@ ErrorHandler:
 		
 		Exit Sub
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "LoadScores")
@@ -587,7 +587,7 @@ ErrorHandler:
 		
 		Exit Sub
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "LoadAdaptiveScores")
@@ -617,7 +617,7 @@ ErrorHandler:
 		End If
 		Exit Function
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "GetScoreValue")
@@ -680,7 +680,7 @@ ErrorHandler:
 		
 		Exit Sub
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "InitGrids")
@@ -731,7 +731,7 @@ ErrorHandler:
 		Exit Sub
 
 ErrorHandler:
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "AddToGrid")
@@ -1064,7 +1064,7 @@ ErrorHandler:
 		
 		Exit Sub
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "LoadScoresFromHistory")
@@ -1105,7 +1105,7 @@ ErrorHandler:
 		Exit Sub
 		
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "AddToGridFromHistory")
@@ -1299,7 +1299,7 @@ ErrorHandler:
 		Call PosAndResizeTheRequiredFrame()
 		Exit Sub
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "tabstripScoreReport_Click")
@@ -1402,7 +1402,7 @@ ErrorHandler:
 		Exit Sub
 		
 ErrorHandler: 
-		If moError.ErrorRaised(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "PosAndResizeTheRequiredFrame")

@@ -192,7 +192,7 @@ ExitHandler:
 ErrorHandler:
         'End the Wait Cursor
         frmBusy.UnDisplay()
-        If moError.IsError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "Display")
@@ -221,7 +221,7 @@ ErrorHandler:
 
         'Retrieve the Test Info
         oTest = New CTest
-        oTest.Initialize(psName, "", Cenumerators.DSNTypeEnum.enuDSNTypeLocal, "VB")
+        oTest.Initialize(psName, "", Cenumerators.DSNTypeEnum.enuFile, "VB")
         oTest.RetrieveTestArr(1, False, saTestInfo, "VB")
 
         If pbLessonReviewRoot = True Then
@@ -266,7 +266,7 @@ ErrorHandler:
 
 
             With oTestRecord
-                If .TestMode = CInt(Cenumerators.TestModeEnum.enuModeAdaptive) Then
+                If .TestMode = CInt(Cenumerators.TestingModeEnum.tstAdaptive) Then
                     sDisplay.Append(.StartTime & "--" & .Score & "%--")
                 Else
                     ' Non-adaptive scores are stored ten times larger: 850 is shown as "85%".
@@ -281,16 +281,16 @@ ErrorHandler:
                 End If
 
                 Select Case .TestMode
-                    Case CShort(Cenumerators.TestModeEnum.enuModeStudy)
+                    Case CShort(Cenumerators.TestingModeEnum.tstStudy)
                         sDisplay.Append("Study")
 
-                    Case CShort(Cenumerators.TestModeEnum.enuModeCertification)
+                    Case CShort(Cenumerators.TestingModeEnum.tstCert)
                         sDisplay.Append("Certification")
 
-                    Case CShort(Cenumerators.TestModeEnum.enuModeCustom)
+                    Case CShort(Cenumerators.TestingModeEnum.tstCustom)
                         sDisplay.Append("Custom")
 
-                    Case CShort(Cenumerators.TestModeEnum.enuModeAdaptive)
+                    Case CShort(Cenumerators.TestingModeEnum.tstAdaptive)
                         sDisplay.Append("Adaptive")
                     ' An unknown mode appends nothing, leaving the text ending in "PASS--" or
                     ' "FAIL--".
@@ -313,7 +313,7 @@ ExitHandler:
 
 ErrorHandler:
 
-        If moError.IsError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "AddRecordsToTree")
@@ -344,7 +344,7 @@ ExitHandler:
 
 ErrorHandler:
 
-        If moError.IsError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "InitTree")
@@ -386,7 +386,7 @@ ExitHandler:
 
 ErrorHandler:
 
-        If moError.IsError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.ReRaiseErr(Err)
         Else
             moError.RaiseError(Err, CLASS_NAME, "CleanUpTree")
@@ -404,7 +404,7 @@ ExitHandler:
 
 ErrorHandler:
 
-        If moError.IsError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "btnClose_Click", 64)
@@ -424,7 +424,7 @@ ExitHandler:
         Exit Sub
 ErrorHandler:
         Me.Cursor = Cursors.Default
-        If moError.IsError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "btnPrintHistory_Click", 64)
@@ -479,7 +479,7 @@ ExitHandler:
 
 ErrorHandler:
 
-        If moError.IsError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "treTestHistory_AfterSelect", 64)
@@ -555,7 +555,7 @@ ExitHandler:
         Exit Sub
 ErrorHandler:
 
-        If moError.IsError(Err) Then
+        If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
             moError.DisplayErrMessage(Err, CLASS_NAME, "ViewScoreDetail", 64)
@@ -610,7 +610,7 @@ ErrorHandler:
 
         oTest = New CTest
 
-        oTest.Initialize(psPathAndFileName, "", Cenumerators.DSNTypeEnum.enuDSNTypeLocal, "VB")
+        oTest.Initialize(psPathAndFileName, "", Cenumerators.DSNTypeEnum.enuFile, "VB")
         oTest.RetrieveTestArr(1, False, saTestInfo, "VB")
 
 

@@ -42,7 +42,7 @@ Partial Friend Class frmUserProfile
 		txtPassword.PasswordChar = "*"
 		txtVerifyPassword.PasswordChar = "*"
 		
-		If piMode = ciCREATE_PROFILE Then
+		If piMode = PROFILE_ADD Then
 			ClearFields()
 			lblInstructions.Text = "Please create a new user profile. A user profile contains your testing preferences and test history. You can assign an optional password to your user profile. After completing the form below, click the Create Profile button."
 			btnUpdateAccount.Text = CREATE_PROFILE_CAPTION
@@ -61,7 +61,7 @@ PROC_EXIT:
 		Exit Sub
 		
 PROC_ERR: 
-		If moError.ErrHandler(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "Display")
@@ -99,7 +99,7 @@ PROC_EXIT:
 		Exit Sub
 		
 PROC_ERR: 
-		If moError.ErrHandler(Err) Then
+		If moError.IsApplicationError(Err) Then
 			Call moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
 			Call moError.DisplayErrMessage(Err, CLASS_NAME, "btnUpdateAccount_Click", 64)
@@ -125,9 +125,9 @@ PROC_ERR:
 		On Error GoTo PROC_ERR
 		
 		'    Suggested by MS Support for 800 x 600 resolution
-		Me.Width = VB6.TwipsToPixelsX(gcFORM_WIDTH)
+		Me.Width = VB6.TwipsToPixelsX(UI_WIDTH)
 		' These sizes replace the designer's ClientSize and are converted from twips to pixels.
-		Me.Height = VB6.TwipsToPixelsY(gcFORM_HEIGHT)
+		Me.Height = VB6.TwipsToPixelsY(UI_HEIGHT)
 		
 PROC_EXIT: 
 		Exit Sub
@@ -147,7 +147,7 @@ PROC_ERR:
 		txtUserName.Text = oUserProfile.UserName
 		' The username is locked when updating because UpdateSettings takes no username. Only
 		' SaveSettings stores one.
-		If miMode = ciUPDATE_PROFILE Then
+		If miMode = PROFILE_EDIT Then
 			txtUserName.Enabled = False
 		Else
 			txtUserName.Enabled = True
@@ -168,7 +168,7 @@ PROC_ERR:
 PROC_EXIT: 
 		Exit Sub
 PROC_ERR: 
-		If moError.ErrHandler(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "FillProfileFields")
@@ -188,7 +188,7 @@ PROC_ERR:
 		
 		' This point is reached only if Verify_Field_Values raised nothing, so nothing is saved
 		' from invalid input.
-		If miMode = ciCREATE_PROFILE Then
+		If miMode = PROFILE_ADD Then
 			oUserProfile.SaveSettings(txtFirstName.Text, txtLastName.Text, txtCompany.Text, txtJobTitle.Text, txtEmail.Text, txtUserName.Text, txtPassword.Text)
 		Else
 			oUserProfile.UpdateSettings(txtFirstName.Text, txtLastName.Text, txtCompany.Text, txtJobTitle.Text, txtEmail.Text, txtPassword.Text)
@@ -200,7 +200,7 @@ PROC_EXIT:
 		Exit Sub
 		
 PROC_ERR: 
-		If moError.ErrHandler(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			moError.RaiseError(Err, CLASS_NAME, "UpdateAccount")
@@ -258,7 +258,7 @@ PROC_ERR:
 		
 		' The duplicate-username lookup runs only when creating, and only after every field check
 		' has passed.
-		If miMode = ciCREATE_PROFILE Then
+		If miMode = PROFILE_ADD Then
 			If goUserProfile.ProfileExists(txtUserName.Text) Then
 				On Error GoTo 0
 				Call moError.RaiseApplicationErr(CLASS_NAME, "Verify_Field_Values", CError.ErrorCodesEnum.errProfileExists, "User Profile for Username: " & txtUserName.Text & " already exists.")
@@ -269,7 +269,7 @@ PROC_EXIT:
 		Exit Sub
 		
 PROC_ERR: 
-		If moError.ErrHandler(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "Verify_Field_Values")
@@ -331,7 +331,7 @@ PROC_EXIT:
 		Exit Sub
 		
 PROC_ERR: 
-		If moError.ErrHandler(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			Call moError.RaiseError(Err, CLASS_NAME, "ClearFields")

@@ -4,7 +4,7 @@
 '  Description: Multi Purposes Module
 '
 '*****************************************************************
-Imports VeldaNix.PrivCenumerators
+Imports VeldaNix.Cenumerators
 Imports System.Runtime.InteropServices
 
 Module Module1
@@ -74,6 +74,9 @@ Module Module1
 
 	Public Const PROFILE_ADD As Short = 1
 	Public Const PROFILE_EDIT As Short = 2
+	' Mode codes of the test options screen's Study and Custom tabs.
+	Public Const STUDY_OPTIONS_MODE As Short = 1
+	Public Const CUSTOM_OPTIONS_MODE As Short = 3
 
 #If ASSESSTECH_BUILD = 0 Then
 	'Constants related to 24/Seven item
@@ -199,7 +202,7 @@ Module Module1
 ErrorHandler:
 		loRetImage = Nothing
 		With moError
-			If .ProcessError(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				.RaiseError(Err, CLASS_NAME, "GetApplicationImage")
@@ -415,7 +418,7 @@ ErrorHandler:
 		Exit Function
 ErrorHandler:
 		With moError
-			If .ProcessError(Err) Then
+			If .IsApplicationError(Err) Then
 				.ReRaiseErr(Err)
 			Else
 				.RaiseError(Err, CLASS_NAME, "IsFormLoaded")
