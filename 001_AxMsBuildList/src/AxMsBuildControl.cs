@@ -11,7 +11,7 @@ namespace AxMsBuildList
     /// </summary>
     [System.Windows.Forms.AxHost.Clsid("{7931c434-f4ba-4772-933c-995e4ea688cb}")]
     [DesignTimeVisible(true)]
-    public class AxMsBuildControl : System.Windows.Forms.AxHost
+    public class AxMsBuildControl : AxHostStandIn.ActiveXHost
     {
       private MsBuildList._MsBuildControl ocx = null;
 
