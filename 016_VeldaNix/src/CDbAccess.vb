@@ -57,7 +57,7 @@ ErrHandler:
 
 ErrHandler:
         With moError
-            If .ErrSource(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "Initialize")
@@ -280,7 +280,7 @@ ErrHandler:
 
 ErrHandler:
         With moError
-            If .ErrSource(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "RetrieveScoreHistory")
@@ -339,7 +339,7 @@ ErrHandler:
 
 ErrHandler:
         With moError
-            If .ErrSource(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "RetrieveScoreHistoryObjs")
@@ -402,7 +402,7 @@ ErrHandler:
 
 ErrHandler:
         With moError
-            If .ErrSource(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "RetrieveUser")
@@ -445,7 +445,7 @@ ErrHandler:
 
 ErrHandler:
         With moError
-            If .ErrSource(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "InsertUser")
@@ -477,7 +477,7 @@ ErrHandler:
 
 ErrHandler:
         With moError
-            If .ErrSource(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "UpdateUser")
@@ -502,7 +502,7 @@ ErrHandler:
 
 ErrHandler:
         With moError
-            If .ErrSource(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "DeleteUser")
@@ -531,7 +531,7 @@ ErrHandler:
 
 ErrHandler:
         With moError
-            If .ErrSource(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "UserExists")
@@ -664,7 +664,7 @@ ErrHandler:
 
 ErrHandler:
         With moError
-            If .ErrSource(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "RetrieveLearningPlan")
@@ -698,7 +698,7 @@ ErrHandler:
 
 ErrHandler:
         With moError
-            If .ErrSource(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "SQLPrepVal")
@@ -749,7 +749,7 @@ ErrHandler:
 
 ErrHandler:
         With moError
-            If .ErrSource(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "Enquote")

@@ -185,7 +185,7 @@ IsInit_Err:
 Insert_Error: 
 		' Application errors such as validation failures pass through as they are. Other errors
 		' are wrapped with the class and method name.
-		If moError.IsApplicationErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			moError.RaiseError(Err, CLASS_NAME, "Insert")
@@ -215,7 +215,7 @@ Insert_Error:
 		Exit Sub
 		
 Update_Error: 
-		If moError.IsApplicationErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			moError.RaiseError(Err, CLASS_NAME, "Update")
@@ -234,7 +234,7 @@ Update_Error:
 		Exit Sub
 		
 Delete_Error: 
-		If moError.IsApplicationErr(Err) Then
+		If moError.IsApplicationError(Err) Then
 			moError.ReRaiseErr(Err)
 		Else
 			moError.RaiseError(Err, CLASS_NAME, "Delete")

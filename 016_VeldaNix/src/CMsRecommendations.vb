@@ -222,7 +222,7 @@ ErrHandler:
             ' Errors flagged as passthrough are re-raised as they are, so the caller keeps the
             ' original number and message. All other errors are wrapped with this class and method
             ' name.
-            If .PassthroughError(Err) Then
+            If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)
             Else
                 .RaiseError(Err, CLASS_NAME, "Add")

@@ -1106,9 +1106,9 @@ ErrorHandler:
                     End If
                 Next viIndex
 
-                ' The count of chosen keys, UBound of the array, must also equal Answers(""). With
-                ' keys at indices 1 and 2, UBound is 2.
-                If UBound(pvAnswerArray) <> Answers("") Then
+                ' The count of chosen keys, UBound of the array, must also equal the number of
+                ' correct answers. With keys at indices 1 and 2, UBound is 2.
+                If UBound(pvAnswerArray) <> Answers.NumCorrect("") Then
                     mbIsCorrect = False
                 End If
         End Select

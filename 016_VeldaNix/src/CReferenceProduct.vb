@@ -409,7 +409,7 @@ ErrHandler:
 		With moError
 			' The error object's default member, given Err, chooses between re-raising Err
 			' unchanged and raising it tagged with this class and method.
-			If moError(Err) Then
+			If moError.IsApplicationError(Err) Then
 				Call .ReRaiseErr(Err)
 			Else
 				Call .RaiseError(Err, CLASS_NAME, "Insert")
@@ -465,7 +465,7 @@ ErrHandler:
 		
 ErrHandler: 
 		With moError
-			If moError(Err) Then
+			If moError.IsApplicationError(Err) Then
 				Call .ReRaiseErr(Err)
 			Else
 				Call .RaiseError(Err, CLASS_NAME, "Update")
@@ -496,7 +496,7 @@ ErrHandler:
 		
 ErrHandler: 
 		With moError
-			If moError(Err) Then
+			If moError.IsApplicationError(Err) Then
 				Call .ReRaiseErr(Err)
 			Else
 				Call .RaiseError(Err, CLASS_NAME, "Delete")

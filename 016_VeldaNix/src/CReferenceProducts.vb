@@ -558,7 +558,7 @@ ErrHandler:
 ErrHandler: 
 		oCReferenceProduct = Nothing
 		With moError
-			If moError(Err) Then
+			If moError.IsApplicationError(Err) Then
 				Call .ReRaiseErr(Err)
 			Else
 				Call .RaiseError(Err, CLASS_NAME, "Add")

@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports ADODB
-Imports MsTestDataLocalATNet
 ''' <summary>
 ''' One learner session's record. Initialize must succeed before Insert or Update. Update runs only
 ''' after Insert has been called on the same instance.

@@ -1,4 +1,3 @@
-Imports MsTestDataLocalATNet
 ''' <summary>
 ''' Collection of CTestRecord objects for one user, keyed by CStr(TestRecordID). Each public member
 ''' takes psParent. The value "VB" raises errors to the caller; any other value logs them under the
