@@ -23,6 +23,7 @@ namespace StandIn
         private readonly FlowLayoutPanel moveButtons = new FlowLayoutPanel { FlowDirection = FlowDirection.TopDown, AutoSize = true };
         private readonly FlowLayoutPanel orderButtons = new FlowLayoutPanel { FlowDirection = FlowDirection.TopDown, AutoSize = true };
         private bool enabledState = true;
+        private bool selection = true;
         private Point dragStart;
 
         public MsBuildControl() : this(false)
@@ -70,6 +71,7 @@ namespace StandIn
         /// </summary>
         protected void HideSelectionList()
         {
+            selection = false;
             lblList2.Visible = false;
             lstList2.Visible = false;
             moveButtons.Visible = false;
@@ -146,7 +148,7 @@ namespace StandIn
 
         private void MoveItem(ListBox from, ListBox to)
         {
-            if (!enabledState || from.SelectedIndex < 0)
+            if (!enabledState || !selection || from.SelectedIndex < 0)
                 return;
             object item = from.SelectedItem;
             from.Items.RemoveAt(from.SelectedIndex);
