@@ -10,7 +10,7 @@ namespace AxMsCreateATree {
     ///</summary>
     [System.Windows.Forms.AxHost.ClsidAttribute("{bfe5eb72-361c-49dd-851d-15a2b12c6759}")]
     [DesignTimeVisibleAttribute(true)]
-    public class AxMsCreateATreeControl : System.Windows.Forms.AxHost
+    public class AxMsCreateATreeControl : AxHostStandIn.ActiveXHost
     {
         /// <summary>
         /// Null until AttachInterfaces succeeds; every public member checks it first.
