@@ -25,6 +25,7 @@ namespace StandIn
         private bool enabledState = true;
         private bool selection = true;
         private Point dragStart;
+        private int dragIndex = -1;
 
         public MsBuildControl() : this(false)
         {
@@ -59,7 +60,7 @@ namespace StandIn
             foreach (ListBox list in new[] { lstList2, lstList1 })
             {
                 list.AllowDrop = true;
-                list.MouseDown += delegate(object sender, MouseEventArgs e) { dragStart = e.Location; };
+                list.MouseDown += delegate(object sender, MouseEventArgs e) { dragStart = e.Location; dragIndex = ((ListBox)sender).IndexFromPoint(e.Location); };
                 list.MouseMove += List_MouseMove;
                 list.DragEnter += delegate(object sender, DragEventArgs e) { e.Effect = e.Data.GetData(typeof(ListBox)) == sender ? DragDropEffects.None : DragDropEffects.Move; };
                 list.DragDrop += delegate(object sender, DragEventArgs e) { MoveItem((ListBox)e.Data.GetData(typeof(ListBox)), (ListBox)sender); };
@@ -169,9 +170,14 @@ namespace StandIn
         private void List_MouseMove(object sender, MouseEventArgs e)
         {
             ListBox list = (ListBox)sender;
-            if (enabledState && e.Button == MouseButtons.Left && list.SelectedIndex >= 0
+            if (enabledState && e.Button == MouseButtons.Left && dragIndex >= 0
                 && (Math.Abs(e.X - dragStart.X) > SystemInformation.DragSize.Width || Math.Abs(e.Y - dragStart.Y) > SystemInformation.DragSize.Height))
+            {
+                // The list moves its selection with the mouse; the drag takes the item pressed on.
+                list.SelectedIndex = dragIndex;
+                dragIndex = -1;
                 list.DoDragDrop(new DataObject(typeof(ListBox).FullName, list), DragDropEffects.Move);
+            }
         }
     }
 }

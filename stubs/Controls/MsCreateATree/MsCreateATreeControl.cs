@@ -28,6 +28,7 @@ namespace StandIn
         private readonly FlowLayoutPanel buttons = new FlowLayoutPanel { FlowDirection = FlowDirection.TopDown, AutoSize = true };
         private bool enabledState = true;
         private Point dragStart;
+        private int dragIndex = -1;
 
         public MsCreateATreeControl()
         {
@@ -49,7 +50,7 @@ namespace StandIn
             table.Controls.Add(buttons, 1, 1);
             table.Controls.Add(tvwTree, 2, 1);
             Controls.Add(table);
-            lstItems.MouseDown += delegate(object sender, MouseEventArgs e) { dragStart = e.Location; };
+            lstItems.MouseDown += delegate(object sender, MouseEventArgs e) { dragStart = e.Location; dragIndex = lstItems.IndexFromPoint(e.Location); };
             lstItems.MouseMove += Items_MouseMove;
             tvwTree.DragOver += Tree_DragOver;
             tvwTree.DragDrop += delegate(object sender, DragEventArgs e) { AddItem(NodeAt(e)); };
@@ -179,9 +180,14 @@ namespace StandIn
 
         private void Items_MouseMove(object sender, MouseEventArgs e)
         {
-            if (enabledState && e.Button == MouseButtons.Left && lstItems.SelectedItem != null
+            if (enabledState && e.Button == MouseButtons.Left && dragIndex >= 0
                 && (Math.Abs(e.X - dragStart.X) > SystemInformation.DragSize.Width || Math.Abs(e.Y - dragStart.Y) > SystemInformation.DragSize.Height))
+            {
+                // The list moves its selection with the mouse; the drag takes the item pressed on.
+                lstItems.SelectedIndex = dragIndex;
+                dragIndex = -1;
                 lstItems.DoDragDrop(lstItems.SelectedItem, DragDropEffects.Copy);
+            }
         }
 
         private void Tree_DragOver(object sender, DragEventArgs e)
