@@ -4,6 +4,10 @@ namespace AxMsSelectPlace {
     using System.Reflection;
     using System.Runtime.InteropServices;
     using System.Windows.Forms;
+    using ClsidAttribute = System.Windows.Forms.AxHost.ClsidAttribute;
+    using ConnectionPointCookie = System.Windows.Forms.AxHost.ConnectionPointCookie;
+    using InvalidActiveXStateException = System.Windows.Forms.AxHost.InvalidActiveXStateException;
+    using ActiveXInvokeKind = System.Windows.Forms.AxHost.ActiveXInvokeKind;
     
     
     /// <summary>
@@ -12,7 +16,7 @@ namespace AxMsSelectPlace {
     /// </summary>
     [ClsidAttribute("{44bb1b70-992e-4c23-b449-fa8e487242bb}")]
     [DesignTimeVisibleAttribute(true)]
-    public class AxMsSelectPlaceControl : AxHost {
+    public class AxMsSelectPlaceControl : AxHostStandIn.ActiveXHost {
         
         /// <summary>
         /// Stays null until AttachInterfaces succeeds, so every member checks it and throws
