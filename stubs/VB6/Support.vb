@@ -12,6 +12,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             If Src Is Nothing Then Return Nothing
             Return CType(Src.Clone(), Array)
         End Function
+
         Public Enum FormShowConstants
             Modeless = 0
             Modal = 1
