@@ -1440,6 +1440,31 @@ ERR_HANDLER:
             moError.RaiseError(Err, CLASS_NAME, "RemoveTabItem")
         End If
     End Sub
+    ''' <summary>
+    ''' Starts the test in the mode of the tab whose Start button was pressed (1 study, 2
+    ''' certification, 3 custom, 4 adaptive) with the options chosen on it. With
+    ''' pbMissedQuestionMode the test holds the questions missed in the last session. Returns 0
+    ''' when the test started.
+    ''' </summary>
+    Private Function StartTest(ByRef piMode As Short, ByRef pbMissedQuestionMode As Boolean) As Short
+        On Error GoTo ERR_HANDLER
+
+        Dim sMissedQuestionIDs As String = ""
+
+        If pbMissedQuestionMode Then
+            sMissedQuestionIDs = goLastSessionTestRecord.MissedQuestionIDList
+        End If
+        StartTest = goTest.StartTest(piMode, GetChangeAnswers(piMode), GetDisplayAnswerMode(piMode), GetGraphicsInline(piMode), goTest.ResellerID, GetObjectiveArray(piMode), GetDefaultQuestions(piMode), GetTimerLength(piMode), GetTimerMode(piMode), goTest.CustomerID, goTest.PurchasedTestID, GetRandomize(piMode), pbMissedQuestionMode, sMissedQuestionIDs, "VB")
+
+        Exit Function
+
+ERR_HANDLER:
+        If moError.IsApplicationError(Err) Then
+            moError.ReRaiseErr(Err)
+        Else
+            moError.RaiseError(Err, CLASS_NAME, "StartTest")
+        End If
+    End Function
     Private Function GetMissedQuestionMode(ByRef piMode As Short) As Boolean
         '*********************************************************************
         '     Description: This function is used to get whether or not the user

@@ -893,6 +893,28 @@ ErrorHandler:
         End With
     End Sub
 
+    Public Sub NavigateReviewMarked()
+        On Error GoTo ErrorHandler
+
+        ' The answer on screen is stored first, so a question marked just now is in the review.
+        If Not ActiveMdiChild Is Nothing AndAlso ActiveMdiChild.Name = "frmQuestionRevised" Then
+            Call frmQuestionRevised.ProcessQuestion()
+        End If
+        Call goTest.CustomNavigate(NavOrderTypeEnum.enuMarked, "")
+        frmQuestionListRevised.Close()
+        Call frmQuestionRevised.Display(goTest.TestOver, goTest.TestOver, "", False, False)
+
+        Exit Sub
+ErrorHandler:
+        With moError
+            If .IsApplicationError(Err) = True Then
+                Call .ReRaiseErr(Err)
+            Else
+                Call .RaiseError(Err, CLASS_NAME, "NavigateReviewMarked")
+            End If
+        End With
+    End Sub
+
     Public Sub OptionsTestOptions()
         On Error GoTo ErrorHandler
 

@@ -47,6 +47,102 @@ Friend Class frmMsOpenRevised
         Me.MdiParent = frmMain
         frmMain.Show()
     End Sub
+    ''' <summary>
+    ''' Lists every test under Tests beside the program in the tree: a file name starting "__" under
+    ''' Lesson Reviews, "_" under Demo Tests and any other under Practice Tests. gvarrTestTreeInfo
+    ''' gets one column per test: row 1 the file name, row 2 the vendor number, row 3 the test name.
+    ''' A paired exam is listed once, named vendor + SHOW_DECISION_SCREEN_TAG + file, so that
+    ''' BeginTheTestSelected opens the decision screen for it. The form is then shown maximized.
+    ''' </summary>
+    Public Sub Display()
+        On Error GoTo ErrorHandler
+
+        Dim sTestsPath As String
+        Dim sFileName As String
+        Dim asFileNames() As String = Nothing
+        Dim iCount As Short
+        Dim iTest As Short
+        Dim oTest As CTest
+        Dim sListing As String
+        Dim oParentNode As TreeNode
+        Dim oNode As TreeNode
+
+        sTestsPath = My.Application.Info.DirectoryPath & "\Tests\"
+        sFileName = Dir(sTestsPath & "*.fennovio")
+        iCount = 0
+        While sFileName <> vbNullString
+            ReDim Preserve asFileNames(iCount)
+            asFileNames(iCount) = sFileName
+            iCount = iCount + 1
+            sFileName = Dir()
+        End While
+
+        ReDim gvarrTestTreeInfo(TEST_TREE_INFO_1ST_DIMENSION, iCount)
+        mcolTempCollection = New Collection
+        treTestList.BeginUpdate()
+        Call InitTree()
+        If iCount > 0 Then
+            System.Array.Sort(asFileNames)
+            For iTest = 1 To iCount
+                sFileName = asFileNames(iTest - 1)
+                oTest = New CTest
+                Call oTest.Initialize(sTestsPath & sFileName, "LocalIface", Cenumerators.DSNTypeEnum.enuFile, "")
+                Call oTest.Retrieve(1, False, "VB")
+                gvarrTestTreeInfo(1, iTest) = sFileName
+                gvarrTestTreeInfo(2, iTest) = oTest.VendorTest
+                gvarrTestTreeInfo(3, iTest) = oTest.Name
+
+                ' The "__" check comes first, since such a name also starts with "_".
+                If VB.Left(sFileName, 2) = "__" Then
+                    oParentNode = mobjLessonReviewParentNode
+                ElseIf VB.Left(sFileName, 1) = "_" Then
+                    oParentNode = mobjDemoTestParentNode
+                Else
+                    oParentNode = mobjPracticeTestParentNode
+                End If
+                If oTest.VendorTest = "" Then
+                    sListing = oTest.Name
+                Else
+                    sListing = "(" & oTest.VendorTest & ") " & oTest.Name
+                End If
+                If oParentNode Is mobjPracticeTestParentNode And ShowAsModifiedListing(oTest.VendorTest, sListing) Then
+                    ' The second test of a pair comes back with an empty listing and is skipped.
+                    If sListing <> "" Then
+                        oNode = oParentNode.Nodes.Add(oTest.VendorTest & SHOW_DECISION_SCREEN_TAG & sFileName, sListing)
+                    End If
+                Else
+                    oNode = oParentNode.Nodes.Add(sFileName, sListing)
+                    ' The description is shown in the header when the test is selected.
+                    oNode.Tag = oTest.Description
+                End If
+                oTest.ReleaseResources()
+                oTest = Nothing
+            Next iTest
+        End If
+        Call CleanUpTree()
+        treTestList.EndUpdate()
+
+        frmMain.SetCaption("")
+        frmMain.MenuEnable("TESTLAUNCH")
+        Me.Text = goPrivateLabel.ApplicationName
+        With Me
+            .WindowState = Windows.Forms.FormWindowState.Maximized
+            .Show()
+            .BringToFront()
+        End With
+
+        Exit Sub
+ErrorHandler:
+        With moError
+            .CacheErr(Err.Number, Err.Source, Err.Description)
+            .RestoreError(Err)
+            If moError(Err) Then
+                .ReRaiseErr(Err)
+            Else
+                .RaiseError(Err, CLASS_NAME, "Display")
+            End If
+        End With
+    End Sub
     Private Sub btnOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnOK.Click
         BeginTheTestSelected()
     End Sub
@@ -64,7 +160,7 @@ Friend Class frmMsOpenRevised
             MsgBox("A Test must be selected.")
             Exit Sub
         End If
-        If treTestList.SelectedNode.Name = Nothing Or treTestList.SelectedNode.Name = "Registered" Or treTestList.SelectedNode.Name = "Demo" Or treTestList.SelectedNode.Name = "ObjectiveReview" And treTestList.SelectedNode.Name = "LessonReview" Then
+        If treTestList.SelectedNode.Name = Nothing Or treTestList.SelectedNode.Name = "Registered" Or treTestList.SelectedNode.Name = "Demo" Or treTestList.SelectedNode.Name = "ObjectiveReview" Or treTestList.SelectedNode.Name = "LessonReview" Then
             Exit Sub
         End If
         If treTestList.SelectedNode.Parent.Name = "Demo" Then 'Means user is selecting a demo test
@@ -397,6 +493,8 @@ ErrLabel:
             btnOK.Enabled = False
         Else
             btnOK.Enabled = True
+            ' The header shows the selected test with the description Display kept in its Tag.
+            rtxtHeader.Text = treTestList.SelectedNode.Text & vbCrLf & treTestList.SelectedNode.Tag
         End If
 
         Exit Sub

@@ -665,6 +665,76 @@ ErrHandlerIgnore:
 		mblnPrintingInProgress = True
 	End Sub
 
+	''' <summary>
+	''' Draws the collector's text from mobjStringReader, one line at a time down the page. The tags
+	''' of a line pick its font ([BigHeader], [MedBold], ...) and centring ([Ctr]) and are not
+	''' printed; [PageBreak] starts a new page. What does not fit on the page is kept in
+	''' mstrPartialLine and printed first on the next one.
+	''' </summary>
+	Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+		Dim lstrLine As String
+
+		msngYDrawPosition = e.MarginBounds.Top
+		mobjStringFormat.SetTabStops(0, mobjTabStopsArray)
+		Do
+			If mstrPartialLine Is Nothing Then
+				mstrCurrentLineRead = mobjStringReader.ReadLine()
+				If mstrCurrentLineRead Is Nothing Then
+					e.HasMorePages = False
+					Exit Sub
+				End If
+				If InStr(1, mstrCurrentLineRead, TAG_PAGE_BREAK) > 0 Then
+					e.HasMorePages = True
+					Exit Sub
+				End If
+				If InStr(1, mstrCurrentLineRead, TAG_BIG_HEADER) > 0 Or InStr(1, mstrCurrentLineRead, TAG_BIG_BOLD_FONT) > 0 Then
+					mobjPrintFontToUse = mobjBigBoldFont
+				ElseIf InStr(1, mstrCurrentLineRead, TAG_MEDIUM_HEADER) > 0 Or InStr(1, mstrCurrentLineRead, TAG_MEDIUM_BOLD_FONT) > 0 Then
+					mobjPrintFontToUse = mobjMedBoldFont
+				ElseIf InStr(1, mstrCurrentLineRead, TAG_REGULAR_HEADER) > 0 Or InStr(1, mstrCurrentLineRead, TAG_REGULAR_BOLD_FONT) > 0 Then
+					mobjPrintFontToUse = mobjRegBoldFont
+				ElseIf InStr(1, mstrCurrentLineRead, TAG_BIG_FONT) > 0 Then
+					mobjPrintFontToUse = mobjBigFont
+				ElseIf InStr(1, mstrCurrentLineRead, TAG_MEDIUM_FONT) > 0 Then
+					mobjPrintFontToUse = mobjMedFont
+				Else
+					mobjPrintFontToUse = mobjRegFont
+				End If
+				mblnCenterLine = InStr(1, mstrCurrentLineRead, TAG_CENTER_LINE) > 0
+				lstrLine = mstrCurrentLineRead
+				For Each lstrTag As String In New String() {TAG_CENTER_LINE, TAG_REGULAR_HEADER, TAG_MEDIUM_HEADER, TAG_BIG_HEADER, TAG_REGULAR_FONT, TAG_MEDIUM_FONT, TAG_BIG_FONT, TAG_REGULAR_BOLD_FONT, TAG_MEDIUM_BOLD_FONT, TAG_BIG_BOLD_FONT}
+					lstrLine = Replace(lstrLine, lstrTag, "")
+				Next
+			Else
+				lstrLine = mstrPartialLine
+				mstrPartialLine = Nothing
+			End If
+			If lstrLine = "" Then lstrLine = " "
+
+			If mblnCenterLine Then
+				mobjStringFormat.Alignment = StringAlignment.Center
+			Else
+				mobjStringFormat.Alignment = StringAlignment.Near
+			End If
+			mobjLayoutRect = New RectangleF(e.MarginBounds.Left, msngYDrawPosition, e.MarginBounds.Width, e.MarginBounds.Bottom - msngYDrawPosition)
+			mobjSizeF = e.Graphics.MeasureString(lstrLine, mobjPrintFontToUse, mobjLayoutRect.Size, mobjStringFormat, mintCharsFitted, mintLinesFilled)
+			If mintCharsFitted = 0 Then
+				' The page is full: the line goes to the next one.
+				mstrPartialLine = lstrLine
+				e.HasMorePages = True
+				Exit Sub
+			End If
+			e.Graphics.DrawString(Strings.Left(lstrLine, mintCharsFitted), mobjPrintFontToUse, mobjBrush, mobjLayoutRect, mobjStringFormat)
+			msngYDrawPosition = msngYDrawPosition + mobjSizeF.Height
+			mintCountLinesDrawn = mintCountLinesDrawn + 1
+			If mintCharsFitted < Len(lstrLine) Then
+				mstrPartialLine = Mid(lstrLine, mintCharsFitted + 1)
+				e.HasMorePages = True
+				Exit Sub
+			End If
+		Loop
+	End Sub
+
 	Private Sub PrintDocument1_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.EndPrint
 		mblnPrintingInProgress = False
 	End Sub

@@ -12,14 +12,14 @@ Partial Friend Class frmQuestionRevised
     ''' Runs only after a close that FormClosing allowed, so the form is disposed right away.
     ''' Clearing the code flag means a later user close is blocked again.
     ''' </summary>
-    Private Sub frmQuestionRevised_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmQuestionRevised_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         mblnIsClosingForm = True
         mblnCloseInvokedFromCode = False
 
         Dispose()
     End Sub
 
-    Private Sub frmQuestionRevised_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmQuestionRevised_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
@@ -49,7 +49,7 @@ Partial Friend Class frmQuestionRevised
         eventArgs.Cancel = Cancel
     End Sub
 
-    Private Sub frmQuestionRevised_Layout(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LayoutEventArgs)
+    Private Sub frmQuestionRevised_Layout(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles MyBase.Layout
         Dim iOffset As Integer
         On Error GoTo frmQuestionRevised_LayoutErr
         ' Layout events raised during load, hide or close are ignored, because controls may not be

@@ -3,6 +3,7 @@ Option Explicit On
 
 Imports LMNet_Engine
 Imports LMNet_DataAccess
+Imports Microsoft.VisualBasic.Compatibility
 
 <Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Friend Class frmQuestionRevised
@@ -112,5 +113,314 @@ Partial Friend Class frmQuestionRevised
     ''' Point is a structure, so this holds (0, 0) until assigned and is never Nothing.
     ''' </summary>
     Private mobjPanelResetPoint As Point
+
+    <System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
+        MyBase.New()
+        moError = New CError
+        mblnIsInitializingForm = True
+        'This call is required by the Windows Form Designer
+        InitializeComponent()
+        mblnIsInitializingForm = False
+        mblnIsNewlyCreatedForm = True
+        ' As the other test forms, the question form is an MDI child of frmMain.
+        Me.MdiParent = frmMain
+    End Sub
+
+    ''' <summary>
+    ''' Shows the test's current question: its number, ID, case study, text, graphic and the answer
+    ''' controls of its type, with the answers given so far. pbGraphicsMode shows the correct
+    ''' answer beside the user's, pbShowExplanation the explanation and references. psCaseStudyID
+    ''' names the case study when the question's own is not to be used. pbNewTest is True for the
+    ''' first question of a test, pbFromList when the question list chose the question.
+    ''' </summary>
+    Public Sub Display(ByVal pbGraphicsMode As Boolean, ByVal pbShowExplanation As Boolean, ByVal psCaseStudyID As String, ByVal pbNewTest As Boolean, ByVal pbFromList As Boolean)
+        On Error GoTo ErrorHandler
+
+        Dim lobjQuestion As VeldaNix.CQuestion
+        Dim liQuestionNumber As Short
+        Dim liWidth As Integer
+        Dim liHeight As Integer
+        Dim liTop As Integer
+        Dim liIndex As Short
+        Dim llblReference As System.Windows.Forms.Label
+        Dim lobjControl As System.Windows.Forms.Control
+
+        ' Check boxes and option buttons set here must not record answers.
+        mblnIsInitializingForm = True
+        Me.SuspendLayout()
+        mbGraphicsMode = pbGraphicsMode
+        If pbNewTest Then
+            miGenAdaptiveQuestionNumOrder = 0
+        End If
+
+        msQuestionID = goTest.Questions.GetCurrentQuestionID("")
+        lobjQuestion = goTest.Questions.Item(msQuestionID, "")
+        miQuestionType = lobjQuestion.QuestionType
+        If psCaseStudyID = "" Then
+            msCaseStudyID = lobjQuestion.CaseStudyID
+        Else
+            msCaseStudyID = psCaseStudyID
+        End If
+
+        ' In adaptive mode the questions are numbered in the order they are shown.
+        If goTest.TestingMode = Cenumerators.TestingModeEnum.tstAdaptive And Not goTest.TestOver Then
+            If Not pbGraphicsMode Then miGenAdaptiveQuestionNumOrder = miGenAdaptiveQuestionNumOrder + 1
+            liQuestionNumber = miGenAdaptiveQuestionNumOrder
+        ElseIf goTest.Questions.UseOriginalNavOrder Then
+            liQuestionNumber = lobjQuestion.OriginalNavPosition
+        Else
+            liQuestionNumber = lobjQuestion.CustomNavPosition
+        End If
+        lblQuestionHeader.Text = "Question " & CStr(liQuestionNumber) & " of " & CStr(goTest.Questions.Count)
+        lblQuestionID.Text = "Question ID: " & msQuestionID
+        lblQuestionID.Visible = goPrivateLabel.InFennovioDebugMode()
+        If msCaseStudyID = "" Then
+            lblCaseStudyID.Visible = False
+        Else
+            lblCaseStudyID.Text = CASESTUDY_BEGIN_FORM_CAPTION & msCaseStudyID
+            lblCaseStudyID.Visible = True
+        End If
+        DisplayMarked(lobjQuestion.IsMarked)
+        DisplayModeLabel()
+        DisplaySortLabel()
+
+        ' The question text sits right of the question icon; the divider goes below the lower of
+        ' the two.
+        With lblEnhancedQuestion
+            .Left = lblQuestion.Left
+            .Top = imgQuestion.Top
+            liWidth = VB6.PixelsToTwipsX(panelTop.ClientSize.Width - .Left) - 300
+            If liWidth > MAX_LABEL_WIDTH_TO_USE Then liWidth = MAX_LABEL_WIDTH_TO_USE
+            liHeight = QUESTION_ICON_HEIGHT
+            .Fill(lobjQuestion.Question, liWidth, liHeight)
+            .Visible = True
+        End With
+        If lblEnhancedQuestion.Top + lblEnhancedQuestion.Height > imgQuestion.Top + imgQuestion.Height Then
+            lblLabelUsedAsTopDividerLine.Top = lblEnhancedQuestion.Top + lblEnhancedQuestion.Height + VB6.TwipsToPixelsY(100)
+        Else
+            lblLabelUsedAsTopDividerLine.Top = imgQuestion.Top + imgQuestion.Height + VB6.TwipsToPixelsY(100)
+        End If
+
+        lblCorrectAnswerHeader.Visible = False
+        lblFIB.Visible = False
+        DisplayQuestionGraphic()
+        DisplayAnswers()
+
+        ' The explanation and references go below the lowest control the answers left showing.
+        If pbShowExplanation Or goTest.TestOver Then
+            liTop = 0
+            For Each lobjControl In panelTop.Controls
+                If lobjControl.Visible And lobjControl.Top + lobjControl.Height > liTop Then liTop = lobjControl.Top + lobjControl.Height
+            Next
+            ClearReferences()
+            lblExplanationHeader.Top = liTop + VB6.TwipsToPixelsY(200)
+            lblExplanationHeader.Left = imgQuestion.Left
+            lblExplanationHeader.Visible = True
+            With lblEnhancedExplanation
+                .Left = imgQuestion.Left
+                .Top = lblExplanationHeader.Top + lblExplanationHeader.Height + VB6.TwipsToPixelsY(50)
+                liWidth = VB6.PixelsToTwipsX(panelTop.ClientSize.Width - .Left) - 300
+                If liWidth > MAX_LABEL_WIDTH_TO_USE Then liWidth = MAX_LABEL_WIDTH_TO_USE
+                liHeight = ANSWER_ENHANCED_LABEL_INITIAL_HEIGHT
+                .Fill(lobjQuestion.Explanation, liWidth, liHeight)
+                .Visible = True
+                liTop = .Top + .Height
+            End With
+            ' Row 3 of the reference array is the text, row 4 the link, row 2 the reference product.
+            mvReferenceArray = lobjQuestion.References.ReturnFullReferencesArray("VB")
+            If Not mvReferenceArray Is Nothing Then
+                lblReferenceHeader.Top = liTop + VB6.TwipsToPixelsY(200)
+                lblReferenceHeader.Left = imgQuestion.Left
+                lblReferenceHeader.Visible = True
+                liTop = lblReferenceHeader.Top + lblReferenceHeader.Height
+                For liIndex = 1 To UBound(mvReferenceArray, 2)
+                    If liIndex > MAX_REFERENCE_LBL_NDX Then Exit For
+                    llblReference = GetReferenceLabelReference(liIndex)
+                    With llblReference
+                        .Text = mvReferenceArray(3, liIndex)
+                        If GetReferenceLinkFile(mvReferenceArray, liIndex) <> "" Then
+                            .Tag = GetReferenceLinkFile(mvReferenceArray, liIndex)
+                        ElseIf Val(mvReferenceArray(2, liIndex)) > 0 Then
+                            .Tag = "RP:" & mvReferenceArray(2, liIndex)
+                        End If
+                        .Left = imgQuestion.Left
+                        .Top = liTop + VB6.TwipsToPixelsY(50)
+                        .Visible = True
+                        liTop = .Top + .Height
+                    End With
+                Next liIndex
+            End If
+        Else
+            HideExplanation()
+        End If
+
+        ' The timer shows only in a timed test that is still running.
+        If goTest.TimerMode <> Cenumerators.TimerModeEnum.timrOff And Not goTest.TestOver Then
+            prbTimer.Min = 0
+            prbTimer.Max = goTest.TimerLength * 60
+            framTimer.Visible = True
+        Else
+            framTimer.Visible = False
+        End If
+        EnableButtons()
+
+        Me.ResumeLayout()
+        mblnIsInitializingForm = False
+        With Me
+            .WindowState = System.Windows.Forms.FormWindowState.Maximized
+            .Show()
+            .BringToFront()
+        End With
+        If mblnIsNewlyCreatedForm Then
+            mblnIsNewlyCreatedForm = False
+            frmQuestionRevised_Layout(Me, Nothing)
+        End If
+        panelTop.AutoScrollPosition = New System.Drawing.Point(0, 0)
+        lobjQuestion = Nothing
+
+        Exit Sub
+ErrorHandler:
+        mblnIsInitializingForm = False
+        With moError
+            .CacheErr(Err.Number, Err.Source, Err.Description)
+            .RestoreError(Err)
+            If .IsApplicationError(Err) Then
+                .ReRaiseErr(Err)
+            Else
+                .RaiseError(Err, CLASS_NAME, "Display")
+            End If
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Forgets the answer recorded for the question on screen and hides the choice answers (option
+    ''' buttons, check boxes and their labels). The fill-in box is left as it is, since its own
+    ''' changes call this.
+    ''' </summary>
+    Private Sub ClearAnswers()
+        On Error GoTo ErrHnd
+
+        Dim liIndex As Short
+        Dim lblnWasInitializing As Boolean
+
+        Erase mvAnswerArray
+        lblnWasInitializing = mblnIsInitializingForm
+        mblnIsInitializingForm = True
+        For liIndex = 1 To MAX_ANSWER_OPT_BUTTON_NDX
+            With GetAnswerOptionButtonReference(liIndex)
+                .Checked = False
+                .Image = Nothing
+                .Visible = False
+            End With
+            With GetAnswerChkboxReference(liIndex)
+                .CheckState = System.Windows.Forms.CheckState.Unchecked
+                .Image = Nothing
+                .Visible = False
+            End With
+            With GetAnswerEnhancedLabelReference(liIndex)
+                .Tag = LABEL_IS_NOT_VISIBLE_TAG_VALUE
+                .Visible = False
+            End With
+        Next liIndex
+        mblnIsInitializingForm = lblnWasInitializing
+
+        Exit Sub
+ErrHnd:
+        mblnIsInitializingForm = lblnWasInitializing
+        With moError
+            If .IsApplicationError(Err) Then
+                .ReRaiseErr(Err)
+            Else
+                .RaiseError(Err, CLASS_NAME, "ClearAnswers")
+            End If
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Shows a single (option buttons) or multiple (check boxes) choice question's answers from
+    ''' GetAnswerText: row 1 the text, row 2 the HTML input whose value is the answer key and which
+    ''' says "checked" when chosen, row 3 "True" for a correct answer. The answers chosen are
+    ''' recorded again. When the correct answer shows, each button also carries the picture of the
+    ''' correct choice.
+    ''' </summary>
+    Private Sub DisplayAnswerQuesChoice(ByRef pvAnswerArray(,) As String)
+        On Error GoTo ErrHnd
+
+        Dim liIndex As Short
+        Dim liTop As Integer
+        Dim liWidth As Integer
+        Dim liHeight As Integer
+        Dim lblnLocked As Boolean
+        Dim lblnCorrect As Boolean
+        Dim lblnChosen As Boolean
+        Dim lobjButton As System.Windows.Forms.ButtonBase
+        Dim lobjLabel As AxGarteZa.AxGarteZaControl
+
+        txtAnswer.Visible = False
+        HideAllNewQuestControls()
+        lblnLocked = goTest.TestOver Or (goTest.Questions(msQuestionID).IsAnswered And Not goTest.AllowAnswerChanges)
+        If imgQuestionGraphic.Visible Then
+            liTop = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(imgQuestionGraphic.Top) + VB6.PixelsToTwipsY(imgQuestionGraphic.Height) + 100)
+        Else
+            liTop = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(lblLabelUsedAsTopDividerLine.Top) + 200)
+        End If
+
+        For liIndex = 1 To UBound(pvAnswerArray, 2)
+            If liIndex > MAX_ANSWER_OPT_BUTTON_NDX Then Exit For
+            lobjLabel = GetAnswerEnhancedLabelReference(liIndex)
+            With lobjLabel
+                .Left = lblAnswerForPositioningPurposeOnly.Left
+                .Top = liTop
+                liWidth = VB6.PixelsToTwipsX(panelTop.ClientSize.Width - .Left) - 300
+                If liWidth > MAX_LABEL_WIDTH_TO_USE Then liWidth = MAX_LABEL_WIDTH_TO_USE
+                liHeight = ANSWER_ENHANCED_LABEL_INITIAL_HEIGHT
+                .Fill(pvAnswerArray(1, liIndex), liWidth, liHeight)
+                .Tag = LABEL_IS_VISIBLE_TAG_VALUE
+                .Visible = True
+            End With
+
+            lblnCorrect = (pvAnswerArray(3, liIndex) = CStr(True))
+            lblnChosen = InStr(1, pvAnswerArray(2, liIndex), " checked ") > 0
+            If miQuestionType = Cenumerators.QuestionTypeEnum.enuQuesSingle Then
+                lobjButton = GetAnswerOptionButtonReference(liIndex)
+                CType(lobjButton, System.Windows.Forms.RadioButton).Checked = lblnChosen
+                If mbGraphicsMode Or goTest.TestOver Then
+                    If lblnCorrect Then lobjButton.Image = GetApplicationImage(AppImagesEnum.enuSelectedGrey) Else lobjButton.Image = GetApplicationImage(AppImagesEnum.enuUnSelectedGrey)
+                End If
+            Else
+                lobjButton = GetAnswerChkboxReference(liIndex)
+                CType(lobjButton, System.Windows.Forms.CheckBox).Checked = lblnChosen
+                If mbGraphicsMode Or goTest.TestOver Then
+                    If lblnCorrect Then lobjButton.Image = GetApplicationImage(AppImagesEnum.enuCheckedGrey) Else lobjButton.Image = GetApplicationImage(AppImagesEnum.enuUnCheckedGrey)
+                End If
+            End If
+            With lobjButton
+                .Tag = GetIDFromHtml(pvAnswerArray(2, liIndex))
+                .Left = imgQuestion.Left
+                .Top = liTop
+                ' The button is widened to its label when it carries the correct-answer picture.
+                If .Image Is Nothing Then
+                    .Width = VB6.TwipsToPixelsX(210)
+                Else
+                    .ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+                    .Width = lblAnswerForPositioningPurposeOnly.Left - .Left
+                End If
+                .Enabled = Not lblnLocked
+                .Visible = True
+                If lblnChosen Then RecordAnswer("ADD", CStr(.Tag))
+            End With
+            liTop = lobjLabel.Top + lobjLabel.Height + VB6.TwipsToPixelsY(100)
+        Next liIndex
+
+        Exit Sub
+ErrHnd:
+        With moError
+            If .IsApplicationError(Err) Then
+                .ReRaiseErr(Err)
+            Else
+                .RaiseError(Err, CLASS_NAME, "DisplayAnswerQuesChoice")
+            End If
+        End With
+    End Sub
 
 End Class
