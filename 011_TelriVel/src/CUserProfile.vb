@@ -301,7 +301,7 @@ ErrorHandler:
 		On Error GoTo ErrorHandler
 		
 		Dim vData As Object
-		vData = New Object(8) {}
+		vData = New String(8) {}
 		vData(1) = 0
 		vData(2) = psUserName
 		vData(3) = psFirstName
@@ -346,7 +346,7 @@ ErrorHandler:
 		On Error GoTo ErrorHandler
 		
 		Dim vData As Object
-		vData = New Object(8) {}
+		vData = New String(8) {}
 		vData(1) = mlUniqueID
 		vData(2) = msUserName
 		vData(3) = psFirstName
