@@ -7,7 +7,7 @@ using System.Drawing.Design;
 namespace AxMsConsole {
     [AxHost.Clsid("{f1a551e5-f75f-4510-92f5-ee17af86537f}")]
     [DesignTimeVisible(true)]
-    public class AxMsConsoleControl : AxHost {
+    public class AxMsConsoleControl : AxHostStandIn.ActiveXHost {
 
         /// <summary>
         /// Set only by AttachInterfaces. It stays null until the underlying control has been

@@ -4,6 +4,7 @@ using System.ComponentModel;
 using System.Windows.Forms;
 using System.Drawing;
 using System.Reflection;
+using ConnectionPointCookie = System.Windows.Forms.AxHost.ConnectionPointCookie;
 
 namespace AxGarteZa
 {
@@ -13,10 +14,10 @@ namespace AxGarteZa
     /// </summary>
     [AxHost.ClsidAttribute("{C91CDE6D-3DFB-4CA2-B570-5AC5C49D05C4}")]
     [DesignTimeVisible(true)]
-    public class AxGarteZaControl : AxHost
+    public class AxGarteZaControl : AxHostStandIn.ActiveXHost
     {
         // Fields
-        private GarteZa._GarteZaControl ocx;
+        private GarteZa.GarteZaControl___v0 ocx;
         /// <summary>
         /// Kept alive so the connection point keeps a reference to the object that receives events.
         /// </summary>
@@ -128,7 +129,7 @@ namespace AxGarteZa
                 }
                 // The control stores an OLE colour as an unsigned integer, so it is converted to a
                 // Color here and converted back in the setter.
-                return AxHost.GetColorFromOleColor(this.ocx.ActualBackcolor);
+                return GetColorFromOleColor(this.ocx.ActualBackcolor);
             }
             set
             {
@@ -138,7 +139,7 @@ namespace AxGarteZa
                 }
                 // The cast to uint matches the interface's System.UInt32 alias for this colour
                 // value.
-                this.ocx.ActualBackcolor = (uint)AxHost.GetOleColorFromColor(value);
+                this.ocx.ActualBackcolor = (uint)GetOleColorFromColor(value);
             }
         }
         public virtual void Fill(string pstrText)
@@ -152,7 +153,7 @@ namespace AxGarteZa
             var parameters = new object[] { pstrText, 0, 0 };
 
             // Invoca o método Fill() com os parâmetros
-            Type type = typeof(GarteZa._GarteZaControl);
+            Type type = typeof(GarteZa.GarteZaControl___v0);
 
             // Reflection resolves the COM interface's Fill by name, so the call breaks at run time
             // if the interface ever gains a second Fill overload, which makes GetMethod ambiguous.
@@ -198,7 +199,7 @@ namespace AxGarteZa
             {
                 throw new AxHost.InvalidActiveXStateException("get_AccessKey", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string accessKey = this.ocx.AccessKey;
+            string accessKey = this.ocx.get_AccessKey();
             return accessKey;
         }
 
@@ -246,7 +247,7 @@ namespace AxGarteZa
             try
             {
                 // Cast the ocx (Com object) with the control's interface type information
-                this.ocx = (GarteZa._GarteZaControl)this.GetOcx();
+                this.ocx = (GarteZa.GarteZaControl___v0)this.GetOcx();
             }
             catch (Exception) { }
         }

@@ -39,4 +39,10 @@ namespace GarteZa {
         [DispId(1745027072)]
         public virtual extern void set_AttributeValue([In()] [Out()] [MarshalAs(UnmanagedType.BStr)] ref string p0);
     }
+    
+    [Guid("89ED49AB-54C2-41D2-863C-553E3C8D5192")]
+    [CoClass(typeof(FennovioTagAttributeClass))]
+    [ComImport()]
+    public interface FennovioTagAttribute : _FennovioTagAttribute {
+    }
 }

@@ -3,7 +3,7 @@ namespace GarteZa {
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
     using stdole;
-    using VBA;
+    using Collection = Microsoft.VisualBasic.Collection;
     
     
     /// <summary>
@@ -101,5 +101,11 @@ namespace GarteZa {
         [DispId(1610809352)]
         [return: MarshalAs(UnmanagedType.Interface)]
         public virtual extern Collection GetAttributes();
+    }
+    
+    [Guid("B23357A3-D2C4-4E77-BA4E-6868D6297772")]
+    [CoClass(typeof(FennovioTagLocationClass))]
+    [ComImport()]
+    public interface FennovioTagLocation : _FennovioTagLocation {
     }
 }

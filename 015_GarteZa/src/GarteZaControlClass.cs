@@ -49,4 +49,13 @@ namespace GarteZa {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void SetInterfaceSafetyOptions([In()] int riid, [In()] int dwOptionsSetMask, [In()] int dwEnabledOptions);
     }
+    
+    /// <summary>
+    /// Coclass interface: the default interface joined with the event interface.
+    /// </summary>
+    [Guid("A45EAF76-9300-4276-83CA-E31F58DE54C0")]
+    [CoClass(typeof(GarteZaControlClass))]
+    [ComImport()]
+    public interface GarteZaControl : _GarteZaControl, __GarteZaControl_Event {
+    }
 }

@@ -3,7 +3,7 @@ namespace GarteZa {
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
     using stdole;
-    using VBA;
+    using Collection = Microsoft.VisualBasic.Collection;
     
     
     /// <summary>

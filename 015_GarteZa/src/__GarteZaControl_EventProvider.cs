@@ -43,5 +43,16 @@ namespace GarteZa
             // This keeps the collector from running the release a second time.
             global::System.GC.SuppressFinalize(this);
         }
+
+        /// <summary>
+        /// Unadvises every sink still connected; Dispose calls it.
+        /// </summary>
+        public void Finalize()
+        {
+            if (m_ConnectionPoint == null)
+                return;
+            foreach (__GarteZaControl_SinkHelper sink in m_aEventSinkHelpers)
+                m_ConnectionPoint.Unadvise(sink.m_dwCookie);
+        }
     }
 }

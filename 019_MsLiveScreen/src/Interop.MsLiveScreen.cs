@@ -1,5 +1,26 @@
 namespace MsLiveScreen {
     /// <summary>
+    /// Source (event) interface of the control. It declares no events.
+    /// </summary>
+    [System.Runtime.InteropServices.ComImport]
+    [System.Runtime.InteropServices.Guid("D590AAE1-C4AC-4307-92D0-3C58750F8580")]
+    [System.Runtime.InteropServices.InterfaceType(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)]
+    public interface __MsLiveScreenControl {
+    }
+    [System.Runtime.InteropServices.ComVisible(false)]
+    [System.Runtime.InteropServices.ComEventInterface(typeof(__MsLiveScreenControl), typeof(__MsLiveScreenControl_EventProvider))]
+    public interface __MsLiveScreenControl_Event {
+    }
+    /// <summary>
+    /// Coclass interface: the default interface joined with the event interface.
+    /// </summary>
+    [System.Runtime.InteropServices.ComImport]
+    [System.Runtime.InteropServices.Guid("13606D66-2F2E-450F-BA89-20B6F0B71393")]
+    [System.Runtime.InteropServices.CoClass(typeof(MsLiveScreenControlClass))]
+    public interface MsLiveScreenControl : _MsLiveScreenControl, __MsLiveScreenControl_Event {
+    }
+    /// <summary>
     /// Sink object that receives the component's outgoing events; it is hidden from the type
     /// library and can only be created inside this assembly.
     /// </summary>
@@ -21,6 +42,8 @@ namespace MsLiveScreen {
     [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.Guid("A179DBEE-2DD5-430E-A8D0-E42E04263C08")]
     public class MsLiveScreenControlClass : _MsLiveScreenControl, MsLiveScreenControl, __MsLiveScreenControl_Event, IObjectSafetyTLB.IObjectSafety {
+        [System.Runtime.InteropServices.DispId(1745027072)]
+        public virtual extern bool EnabledState { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] set; }
         /// <summary>
         /// Every member is an InternalCall extern, so the runtime forwards each call to the
         /// underlying COM object and no managed body runs. The DispId on each member must match the
@@ -82,6 +105,8 @@ namespace MsLiveScreen {
     [System.Runtime.InteropServices.Guid("13606D66-2F2E-450F-BA89-20B6F0B71393")]
     [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden | System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FNonExtensible | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     public interface _MsLiveScreenControl {
+        [System.Runtime.InteropServices.DispId(1745027072)]
+        bool EnabledState { [System.Runtime.InteropServices.DispId(1745027072)] get; [System.Runtime.InteropServices.DispId(1745027072)] set; }
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(1610809355)]
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]

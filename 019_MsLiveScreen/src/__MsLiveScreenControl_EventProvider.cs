@@ -48,5 +48,15 @@ namespace MsLiveScreen
             // Finalize was just called explicitly, so the GC must not call it again.
             GC.SuppressFinalize(this);
         } /* Dispose */
+        /// <summary>
+        /// Unadvises every sink still connected; Dispose calls it.
+        /// </summary>
+        public void Finalize()
+        {
+            if (this.m_ConnectionPoint == null)
+                return;
+            foreach (__MsLiveScreenControl_SinkHelper sink in this.m_aEventSinkHelpers)
+                this.m_ConnectionPoint.Unadvise(sink.m_dwCookie);
+        }
     } /* class __MsLiveScreenControl_EventProvider */
 } /* MsLiveScreen */

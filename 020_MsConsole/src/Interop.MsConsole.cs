@@ -16,6 +16,15 @@ namespace MsConsole
     public interface _MsConsoleControl
     {
         
+        [System.Runtime.InteropServices.DispIdAttribute(1745027072)]
+        bool EnabledState
+        {
+            [System.Runtime.InteropServices.DispIdAttribute(1745027072)]
+            get;
+            [System.Runtime.InteropServices.DispIdAttribute(1745027072)]
+            set;
+        }
+
         /// <summary>
         /// Returns a BSTR reporting whether the user changed the answer.
         /// </summary>
@@ -81,6 +90,33 @@ namespace MsConsole
     }
     
     /// <summary>
+    /// Source (event) interface of the control. It declares no events.
+    /// </summary>
+    [System.Runtime.InteropServices.ComImport]
+    [System.Runtime.InteropServices.GuidAttribute("2561DBC6-4F16-4F1F-8F58-99F42033296F")]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)]
+    public interface __MsConsoleControl
+    {
+    }
+
+    [System.Runtime.InteropServices.ComVisible(false)]
+    [System.Runtime.InteropServices.ComEventInterface(typeof(__MsConsoleControl), typeof(__MsConsoleControl_EventProvider))]
+    public interface __MsConsoleControl_Event
+    {
+    }
+
+    /// <summary>
+    /// Coclass interface: the default interface joined with the event interface.
+    /// </summary>
+    [System.Runtime.InteropServices.ComImport]
+    [System.Runtime.InteropServices.GuidAttribute("5673C97B-FD62-4F09-B07D-A2C322FE0D52")]
+    [System.Runtime.InteropServices.CoClass(typeof(MsConsoleControlClass))]
+    public interface MsConsoleControl : _MsConsoleControl, __MsConsoleControl_Event
+    {
+    }
+
+    /// <summary>
     /// Event sink for __MsConsoleControl. It is hidden from type library browsers and exposes no
     /// class interface of its own.
     /// </summary>
@@ -115,6 +151,15 @@ namespace MsConsole
     public class MsConsoleControlClass : _MsConsoleControl, MsConsoleControl, __MsConsoleControl_Event, IObjectSafetyTLB.IObjectSafety
     {
         
+        [System.Runtime.InteropServices.DispIdAttribute(1745027072)]
+        public virtual extern bool EnabledState
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            set;
+        }
+
         /// <summary>
         /// Each DispId here must match the one on _MsConsoleControl exactly. Script hosts call
         /// through IDispatch by these numbers, not by name.
