@@ -9,17 +9,17 @@
 //     <control><type>label</type><name>lblName</name><text>Computer name:</text><selected>0</selected>
 //       <items/><left>8</left><top>12</top><width>110</width><height>20</height></control>
 //     <control><type>combobox</type><name>cboRole</name><text></text><selected>0</selected>
-//       <items><value>Client</value><isselected>0</isselected></items>
-//       <items><value>Server</value><isselected>0</isselected></items> ...</control>
+//       <items><item>Client</item><isselected>0</isselected></items>
+//       <items><item>Server</item><isselected>0</isselected></items> ...</control>
 //   </screen>
 // type: label, textbox, checkbox, optionbutton, combobox, listbox, frame, imagebox or tabstrip (any other shows
-//   as a label). text: the caption (label, checkbox, optionbutton, frame), the typed text (textbox), the chosen
-//   entry (combobox, listbox), the picture's file name in the graphics folder (imagebox). selected: 1 when a
-//   check box or option button is on, else 0. items: one per entry of a list or tab of a tab strip, the value
-//   first and isselected 1 on the chosen one; a control without entries has one empty <items/>.
+//   as a label). text: the typed text of a text box, the picture's file name in the graphics folder for an
+//   imagebox, else the caption (empty for a list). selected: 1 when a check box or option button is on, else 0.
+//   items: one per entry of a list or tab of a tab strip, the value first (in any element) and isselected 1 on
+//   the chosen one; a control without entries has one empty <items/>.
 // left, top, width, height: pixels on the screen; without them a control goes below the one before.
-// Option buttons inside a frame are one group. The answer is the whole screen in the same format, so the
-// correct answer of a test is the question's screen with the right values set.
+// Option buttons inside a frame are one group. The answer is the whole screen in the same format. The correct
+// answer of a test holds the controls to compare, with the right values; the program also shows it as a screen.
 using System.Collections.Generic;
 using System.Drawing;
 using System.IO;
@@ -118,7 +118,7 @@ namespace MsConsoleStandIn
             foreach (Control control in controls)
             {
                 XmlElement node = (XmlElement)root.AppendChild(answer.ImportNode((XmlElement)control.Tag, true));
-                if (!(control is PictureBox || control is TabControl))
+                if (control is TextBox)
                     Child(node, "text").InnerText = control.Text;
                 if (control is CheckBox || control is RadioButton)
                     Child(node, "selected").InnerText = (control is CheckBox ? ((CheckBox)control).Checked : ((RadioButton)control).Checked) ? "1" : "0";
