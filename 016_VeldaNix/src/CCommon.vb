@@ -673,13 +673,13 @@ L0:
         FindStringIDFromListIndex = Nothing
         Dim liValueStart As Short
         Dim lsString As String
-        ' poControl is late-bound and must expose ListIndex and List(index); the searches below
-        ' also need ListCount.
+        ' poControl is late-bound and must expose SelectedIndex and Items(index), as a ListBox,
+        ' CheckedListBox or ComboBox does; the searches below also need Items.Count.
         With poControl
             ' Returns Nothing when nothing is selected or the item has no delimiter. The ID is
             ' everything after the delimiter, untrimmed.
-            If poControl.ListIndex <> -1 Then
-                lsString = poControl.List(poControl.ListIndex)
+            If poControl.SelectedIndex <> -1 Then
+                lsString = poControl.Items(poControl.SelectedIndex)
                 liValueStart = InStr(1, lsString, ListBoxDelimeter)
                 If liValueStart > 0 Then
                     FindStringIDFromListIndex = Mid(lsString, liValueStart + Len(ListBoxDelimeter))
@@ -706,8 +706,8 @@ L0:
         Dim liValueStart As Short
         Dim lsString As String
         With poControl
-            If poControl.ListIndex <> -1 Then
-                lsString = poControl.List(poControl.ListIndex)
+            If poControl.SelectedIndex <> -1 Then
+                lsString = poControl.Items(poControl.SelectedIndex)
                 liValueStart = InStr(1, lsString, ListBoxDelimeter)
                 If liValueStart > 0 Then
                     ' Left takes liValueStart characters, one more than the visible text. That
@@ -740,8 +740,8 @@ L0:
         Dim liCounter As Integer
         Dim lsString As String
         With poControl
-            For liCounter = 0 To poControl.ListCount - 1
-                lsString = poControl.List(liCounter)
+            For liCounter = 0 To poControl.Items.Count - 1
+                lsString = poControl.Items(liCounter)
                 liValueStart = InStr(1, lsString, ListBoxDelimeter)
                 ' An item without a delimiter gives liValueStart 0 and compares as empty text, so
                 ' an empty psListText matches it. Both sides are trimmed, and the first match
@@ -775,8 +775,8 @@ L0:
         Dim liCounter As Integer
         Dim lsString As String
         With poControl
-            For liCounter = 0 To poControl.ListCount - 1
-                lsString = poControl.List(liCounter)
+            For liCounter = 0 To poControl.Items.Count - 1
+                lsString = poControl.Items(liCounter)
                 liValueStart = InStr(1, lsString, ListBoxDelimeter)
                 ' For an item without a delimiter, liValueStart is 0, so the ID is read from
                 ' character 501 on. That is empty unless the item is longer.
@@ -790,6 +790,32 @@ L0:
         Exit Function
 L0:
         moError.RaiseError(Err, CLASS_NAME, "FindListIndexFromStringID")
+    End Function
+
+    Public Function CalcListboxHorizontalExtent(ByRef poListBox As ListBox, ByRef pbTextBeforeDelimiter As Boolean, ByRef psDelimiter As String, ByRef pbAddCheckBox As Boolean) As Integer
+        'Description: Returns the width in pixels of the widest item of a listbox, for its
+        '             HorizontalExtent, so the scrollbar reaches the end of every item.
+        'Parameters: poListBox - listbox to measure
+        '            pbTextBeforeDelimiter - measure only the text before psDelimiter
+        '            psDelimiter - delimiter between the visible text and the hidden id
+        '            pbAddCheckBox - add the width of the check box of a CheckedListBox
+        '-------------------------------------------------------------------------------
+
+        On Error GoTo L0
+        Dim lsString As String
+        Dim liValueStart As Integer
+        CalcListboxHorizontalExtent = 0
+        For Each lsString In poListBox.Items
+            liValueStart = InStr(1, lsString, psDelimiter)
+            If pbTextBeforeDelimiter And liValueStart > 0 Then lsString = Left(lsString, liValueStart - 1)
+            If TextRenderer.MeasureText(lsString, poListBox.Font).Width > CalcListboxHorizontalExtent Then
+                CalcListboxHorizontalExtent = TextRenderer.MeasureText(lsString, poListBox.Font).Width
+            End If
+        Next
+        If pbAddCheckBox Then CalcListboxHorizontalExtent = CalcListboxHorizontalExtent + SystemInformation.MenuCheckSize.Width
+        Exit Function
+L0:
+        moError.RaiseError(Err, CLASS_NAME, "CalcListboxHorizontalExtent")
     End Function
 
     Public Sub HighLightSubText(ByRef poTextBox As TextBox, ByRef psSubText As String, Optional ByRef piPos As Short = 0)

@@ -77,7 +77,7 @@ Imports Microsoft.VisualBasic.Compatibility
     ''' <summary>
     ''' pvntIndexKey may be a 1-based position or a record Key.
     ''' </summary>
-    Default Public ReadOnly Property Item(ByVal pvntIndexKey As Object, Optional ByVal psParent As String = "") As CAnswer
+    Default Public ReadOnly Property Item(ByVal pvntIndexKey As Object, Optional ByVal psParent As String = "") As CObjectiveRecord
         '*******************************************************************************
         '*   Public Property Item
         '*

@@ -1016,7 +1016,7 @@ Public Function ProcessLocalEngineQuestion(ByRef pbDoNavigate As Boolean, _
     
     On Error GoTo RaiseError
  
-    If (UpgradeSupport.CTest_definst.TestingMode = 4) Then
+    If (Me.TestingMode = 4) Then
         'Certification route
         Call ProcessAdaptiveQuestion(pbDoNavigate, psQuestionID, pbMarked, pvAnswerArray, True)
         Exit Function
@@ -1132,7 +1132,7 @@ Public Sub WriteTestRecord()
             .TestID = Me.ID
             .CustomerID = Me.CustomerID
             .StartTime = Me.TestStartTime
-            If (UpgradeSupport.CTest_definst.TimerMode = 1) Then
+            If (Me.TimerMode = 1) Then
                 .Timer_Renamed = False
             Else
                 .Timer_Renamed = True

@@ -307,6 +307,7 @@ Imports ADODB
 		Else
 			moFileAccess.Initialize((psConnectString & ".tst"), Cenumerators.ModesEnum.enuNew)
 			moFileAccess.WriteSection("TestRecords")
+			moFileAccess.CloseDBConnection()
 		End If
 		miDSNType = piDSNType
 		miTestHistoryLevel = piTestHistoryLevel
@@ -357,6 +358,7 @@ LocalError:
         ' Fields are positional and slot 0 is left empty. TestRecordID is not sent. End time,
         ' score, pass flag and feedback fields are not written at insert time.
         moFileAccess.InsertTestRecord(New String() {Nothing, CStr(TestID), CStr(CustomerID), StartTime, CStr(Timer_Renamed), CStr(AllowChanges), CStr(Questions), CStr(StudyMode), CStr(PurchasedTestID), CStr(TestMode), MissedQuestionIDList})
+        moFileAccess.CloseDBConnection()
 		' Set only after the insert call returns without error. Update checks it.
 		mbWasInserted = True
 
@@ -393,6 +395,7 @@ LocalError:
         ' sent, together with TestID, CustomerID and StartTime as they stand on this object.
         ' EndTime, comments and rating are not updated.
         moFileAccess.UpdateTestRecord(New String() {Nothing, CStr(Me.Score), CStr(Me.Passed), CStr(Me.Unanswered), CStr(Me.TestID), CStr(Me.CustomerID), Me.StartTime, Me.MissedQuestionIDList})
+        moFileAccess.CloseDBConnection()
 
 		Exit Sub
 LocalError:

@@ -212,9 +212,11 @@ LocalError:
 
         loTestRecord = Nothing
         mbRetrieved = True
+        Retrieve = Cenumerators.ReturnTypeEnum.enuSUCCESS
         Exit Function
 LocalError:
         loTestRecord = Nothing
+        Retrieve = Cenumerators.ReturnTypeEnum.enuFAILURE
         If psParent = "VB" Then
             moError.RaiseError(Err, CLASS_NAME, "Retrieve")
         Else
