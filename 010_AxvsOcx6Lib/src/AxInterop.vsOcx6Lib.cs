@@ -8,7 +8,7 @@ namespace AxvsOcx6Lib {
     [System.ComponentModel.DesignTimeVisible(true)]
     [System.ComponentModel.DefaultProperty("CurrTab")]
     [System.Windows.Forms.AxHost.ClsidAttribute("{3b008051-905a-11d1-b4ae-444553540000}")]
-    public class AxvsIndexTab : System.Windows.Forms.AxHost {
+    public class AxvsIndexTab : AxHostStandIn.ActiveXHost {
         
         /// <summary>
         /// The field is null until AttachInterfaces runs, and it stays null if that fails. Every
@@ -35,7 +35,7 @@ namespace AxvsOcx6Lib {
                 base("3b008051-905a-11d1-b4ae-444553540000") {
             // The about-box delegate lets AxHost show the control's own about dialog. AboutBox
             // throws if the control has not been created yet.
-            SetAboutBoxDelegate(new System.Windows.Forms.AxHost.AboutBoxDelegate(AboutBox));
+            SetAboutBoxDelegate(new AboutBoxDelegate(AboutBox));
         }
         
         [System.Runtime.InteropServices.DispIdAttribute(1)]
@@ -172,7 +172,7 @@ namespace AxvsOcx6Lib {
                 // valid. Otherwise the cached base value is returned.
                 if (((ocx != null) 
                             && PropsValid())) {
-                    return System.Windows.Forms.AxHost.GetColorFromOleColor(ocx.BackColor);
+                    return GetColorFromOleColor(ocx.BackColor);
                 }
                 return base.BackColor;
             }
@@ -184,7 +184,7 @@ namespace AxvsOcx6Lib {
                 if ((ocx != null)) {
                     // The OLE colour is a uint, as ComAliasName System.UInt32 shows.
                     // GetOleColorFromColor converts the .NET Color to that form.
-                    ocx.BackColor = System.Windows.Forms.AxHost.GetOleColorFromColor(value);
+                    ocx.BackColor = GetOleColorFromColor(value);
                 }
             }
         }
@@ -197,7 +197,7 @@ namespace AxvsOcx6Lib {
             get {
                 if (((ocx != null) 
                             && PropsValid())) {
-                    return System.Windows.Forms.AxHost.GetColorFromOleColor(ocx.ForeColor);
+                    return GetColorFromOleColor(ocx.ForeColor);
                 }
                 return base.ForeColor;
             }
@@ -206,7 +206,7 @@ namespace AxvsOcx6Lib {
                 // control only when it exists.
                 base.ForeColor = value;
                 if ((ocx != null)) {
-                    ocx.ForeColor = System.Windows.Forms.AxHost.GetOleColorFromColor(value);
+                    ocx.ForeColor = GetOleColorFromColor(value);
                 }
             }
         }
@@ -223,13 +223,13 @@ namespace AxvsOcx6Lib {
                 if ((ocx == null)) {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("FrontTabColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
-                return System.Windows.Forms.AxHost.GetColorFromOleColor(ocx.FrontTabColor);
+                return GetColorFromOleColor(ocx.FrontTabColor);
             }
             set {
                 if ((ocx == null)) {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("FrontTabColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
-                ocx.FrontTabColor = System.Windows.Forms.AxHost.GetOleColorFromColor(value);
+                ocx.FrontTabColor = GetOleColorFromColor(value);
             }
         }
         
@@ -241,13 +241,13 @@ namespace AxvsOcx6Lib {
                 if ((ocx == null)) {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("BackTabColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
-                return System.Windows.Forms.AxHost.GetColorFromOleColor(ocx.BackTabColor);
+                return GetColorFromOleColor(ocx.BackTabColor);
             }
             set {
                 if ((ocx == null)) {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("BackTabColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
-                ocx.BackTabColor = System.Windows.Forms.AxHost.GetOleColorFromColor(value);
+                ocx.BackTabColor = GetOleColorFromColor(value);
             }
         }
         
@@ -461,13 +461,13 @@ namespace AxvsOcx6Lib {
                 if ((ocx == null)) {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("TabOutlineColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
-                return System.Windows.Forms.AxHost.GetColorFromOleColor(ocx.TabOutlineColor);
+                return GetColorFromOleColor(ocx.TabOutlineColor);
             }
             set {
                 if ((ocx == null)) {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("TabOutlineColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
-                ocx.TabOutlineColor = System.Windows.Forms.AxHost.GetOleColorFromColor(value);
+                ocx.TabOutlineColor = GetOleColorFromColor(value);
             }
         }
         
@@ -544,13 +544,13 @@ namespace AxvsOcx6Lib {
                 if ((ocx == null)) {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("FrontTabForeColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
-                return System.Windows.Forms.AxHost.GetColorFromOleColor(ocx.FrontTabForeColor);
+                return GetColorFromOleColor(ocx.FrontTabForeColor);
             }
             set {
                 if ((ocx == null)) {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("FrontTabForeColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
-                ocx.FrontTabForeColor = System.Windows.Forms.AxHost.GetOleColorFromColor(value);
+                ocx.FrontTabForeColor = GetOleColorFromColor(value);
             }
         }
         
@@ -664,7 +664,7 @@ namespace AxvsOcx6Lib {
             get {
                 if (((ocx != null) 
                             && PropsValid())) {
-                    return System.Windows.Forms.AxHost.GetFontFromIFont(ocx.Font);
+                    return GetFontFromIFont(ocx.Font);
                 }
                 return base.Font;
             }
@@ -675,7 +675,7 @@ namespace AxvsOcx6Lib {
                 if ((ocx != null)) {
                     // The control expects a stdole.IFontDisp, so the IFont returned by AxHost is
                     // cast to that interface.
-                    ocx.Font = ((stdole.IFontDisp)(System.Windows.Forms.AxHost.GetIFontFromFont(value)));
+                    ocx.Font = ((stdole.IFontDisp)(GetIFontFromFont(value)));
                 }
             }
         }
@@ -746,13 +746,13 @@ namespace AxvsOcx6Lib {
                 if ((ocx == null)) {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("MouseIcon", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
-                return System.Windows.Forms.AxHost.GetPictureFromIPicture(ocx.MouseIcon);
+                return GetPictureFromIPicture(ocx.MouseIcon);
             }
             set {
                 if ((ocx == null)) {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("MouseIcon", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
-                ocx.MouseIcon = ((stdole.IPictureDisp)(System.Windows.Forms.AxHost.GetIPictureFromPicture(value)));
+                ocx.MouseIcon = ((stdole.IPictureDisp)(GetIPictureFromPicture(value)));
             }
         }
         
@@ -836,13 +836,13 @@ namespace AxvsOcx6Lib {
                 if ((ocx == null)) {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("Picture", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertyGet);
                 }
-                return System.Windows.Forms.AxHost.GetPictureFromIPicture(ocx.Picture);
+                return GetPictureFromIPicture(ocx.Picture);
             }
             set {
                 if ((ocx == null)) {
                     throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("Picture", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
                 }
-                ocx.Picture = ((stdole.IPictureDisp)(System.Windows.Forms.AxHost.GetIPictureFromPicture(value)));
+                ocx.Picture = ((stdole.IPictureDisp)(GetIPictureFromPicture(value)));
             }
         }
         
@@ -1017,7 +1017,7 @@ namespace AxvsOcx6Lib {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("get_TabColor", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
             uint ret = this.ocx.get_TabColor(index);
-            System.Drawing.Color ret2 = System.Windows.Forms.AxHost.GetColorFromOleColor(ret);
+            System.Drawing.Color ret2 = GetColorFromOleColor(ret);
             return ret2;
         }
         
@@ -1036,7 +1036,7 @@ namespace AxvsOcx6Lib {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("get_TabPicture", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
             stdole.IPictureDisp ret = this.ocx.get_TabPicture(index);
-            System.Drawing.Image ret2 = System.Windows.Forms.AxHost.GetPictureFromIPicture(ret);
+            System.Drawing.Image ret2 = GetPictureFromIPicture(ret);
             return ret2;
         }
         
@@ -1048,7 +1048,7 @@ namespace AxvsOcx6Lib {
             if ((ocx == null)) {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("let_TabPicture", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            stdole.IPictureDisp pVal_cast = ((stdole.IPictureDisp)(System.Windows.Forms.AxHost.GetIPictureFromPicture(pVal)));
+            stdole.IPictureDisp pVal_cast = ((stdole.IPictureDisp)(GetIPictureFromPicture(pVal)));
             this.ocx.let_TabPicture(index, pVal_cast);
         }
         
@@ -1056,7 +1056,7 @@ namespace AxvsOcx6Lib {
             if ((ocx == null)) {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("set_TabPicture", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            stdole.IPictureDisp pVal_cast = ((stdole.IPictureDisp)(System.Windows.Forms.AxHost.GetIPictureFromPicture(pVal)));
+            stdole.IPictureDisp pVal_cast = ((stdole.IPictureDisp)(GetIPictureFromPicture(pVal)));
             this.ocx.set_TabPicture(index, pVal_cast);
         }
         

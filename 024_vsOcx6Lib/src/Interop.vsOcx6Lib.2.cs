@@ -270,6 +270,114 @@ namespace vsOcx6Lib
     TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("3B008051-905A-11D1-B4AE-444553540000")]
     public class vsIndexTabClass : IvsIndexTab, vsIndexTab, _vsIndexTabEvents_Event
     {
+        [DispId(1)]
+        public virtual extern TabTemplateSettings Template { get; set; }
+        [DispId(2)]
+        public virtual extern string FontName { get; set; }
+        [DispId(3)]
+        public virtual extern bool FontBold { get; set; }
+        [DispId(4)]
+        public virtual extern bool FontItalic { get; set; }
+        [DispId(5)]
+        public virtual extern bool FontStrikethru { get; set; }
+        [DispId(6)]
+        public virtual extern bool FontUnderline { get; set; }
+        [DispId(7)]
+        public virtual extern float FontSize { get; set; }
+        [DispId(-501)]
+        [ComAliasName("stdole.OLE_COLOR")]
+        public virtual extern uint BackColor { get; set; }
+        [DispId(-513)]
+        [ComAliasName("stdole.OLE_COLOR")]
+        public virtual extern uint ForeColor { get; set; }
+        [DispId(10)]
+        [ComAliasName("stdole.OLE_COLOR")]
+        public virtual extern uint FrontTabColor { get; set; }
+        [DispId(11)]
+        [ComAliasName("stdole.OLE_COLOR")]
+        public virtual extern uint BackTabColor { get; set; }
+        [DispId(12)]
+        public virtual extern short NumTabs { get; }
+        [DispId(0)]
+        public virtual extern short CurrTab { get; set; }
+        [DispId(14)]
+        public virtual extern short FirstTab { get; set; }
+        [DispId(15)]
+        public virtual extern TabStyleSettings Style { get; set; }
+        [DispId(16)]
+        public virtual extern TabPositionSettings Position { get; set; }
+        [DispId(17)]
+        public virtual extern bool AutoSwitch { get; set; }
+        [DispId(18)]
+        public virtual extern bool AutoScroll { get; set; }
+        [DispId(19)]
+        public virtual extern int ClientTop { get; }
+        [DispId(20)]
+        public virtual extern int ClientHeight { get; }
+        [DispId(21)]
+        public virtual extern int ClientLeft { get; }
+        [DispId(22)]
+        public virtual extern int ClientWidth { get; }
+        [DispId(23)]
+        public virtual extern bool ShowFocusRect { get; set; }
+        [DispId(24)]
+        public virtual extern short TabsPerPage { get; set; }
+        [DispId(25)]
+        [ComAliasName("stdole.OLE_COLOR")]
+        public virtual extern uint TabOutlineColor { get; set; }
+        [DispId(26)]
+        public virtual extern short BorderWidth { get; set; }
+        [DispId(27)]
+        public virtual extern bool BoldCurrent { get; set; }
+        [DispId(28)]
+        public virtual extern bool DogEars { get; set; }
+        [DispId(29)]
+        public virtual extern short MouseOver { get; }
+        [DispId(30)]
+        [ComAliasName("stdole.OLE_COLOR")]
+        public virtual extern uint FrontTabForeColor { get; set; }
+        [DispId(31)]
+        public virtual extern bool MultiRow { get; set; }
+        [DispId(32)]
+        public virtual extern short Version { get; set; }
+        [DispId(33)]
+        public virtual extern int MultiRowOffset { get; set; }
+        [DispId(34)]
+        public virtual extern CapStyleSettings CaptionStyle { get; set; }
+        [DispId(35)]
+        public virtual extern int TabHeight { get; set; }
+        [DispId(-518)]
+        public virtual extern string Caption { get; set; }
+        [DispId(-512)]
+        [ComAliasName("stdole.IFontDisp")]
+        public virtual extern stdole.IFontDisp Font { get; set; }
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; set; }
+        [DispId(39)]
+        public virtual extern bool TabPreview { get; set; }
+        [DispId(-521)]
+        public virtual extern MousePointerSettings MousePointer { get; set; }
+        [DispId(-522)]
+        [ComAliasName("stdole.IPictureDisp")]
+        public virtual extern stdole.IPictureDisp MouseIcon { get; set; }
+        [DispId(-515)]
+        public virtual extern int hWnd { get; }
+        [DispId(44)]
+        public virtual extern AlignSettings Align { get; set; }
+        [DispId(-520)]
+        public virtual extern AppearanceSettings Appearance { get; set; }
+        [DispId(52)]
+        public virtual extern int _ConvInfo { get; set; }
+        [DispId(-523)]
+        [ComAliasName("stdole.IPictureDisp")]
+        public virtual extern stdole.IPictureDisp Picture { get; set; }
+
+        [DispId(46)]
+        public virtual extern string get_TabCaption(short index);
+
+        [DispId(46)]
+        public virtual extern void set_TabCaption(short index, [In] string pVal);
+
         [DispId(-512)]
         public virtual extern void let_Font([In, MarshalAs(UnmanagedType.Interface), ComAliasName("stdole.IFontDisp")] stdole.IFontDisp pVal);
 
