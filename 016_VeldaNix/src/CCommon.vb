@@ -673,13 +673,13 @@ L0:
         FindStringIDFromListIndex = Nothing
         Dim liValueStart As Short
         Dim lsString As String
-        ' poControl is late-bound and must expose SelectedIndex and Items(index), as a ListBox,
+        ' poControl is late-bound and must expose SelectedIndex and Items.Item(index), as a ListBox,
         ' CheckedListBox or ComboBox does; the searches below also need Items.Count.
         With poControl
             ' Returns Nothing when nothing is selected or the item has no delimiter. The ID is
             ' everything after the delimiter, untrimmed.
             If poControl.SelectedIndex <> -1 Then
-                lsString = poControl.Items(poControl.SelectedIndex)
+                lsString = poControl.Items.Item(poControl.SelectedIndex)
                 liValueStart = InStr(1, lsString, ListBoxDelimeter)
                 If liValueStart > 0 Then
                     FindStringIDFromListIndex = Mid(lsString, liValueStart + Len(ListBoxDelimeter))
@@ -707,7 +707,7 @@ L0:
         Dim lsString As String
         With poControl
             If poControl.SelectedIndex <> -1 Then
-                lsString = poControl.Items(poControl.SelectedIndex)
+                lsString = poControl.Items.Item(poControl.SelectedIndex)
                 liValueStart = InStr(1, lsString, ListBoxDelimeter)
                 If liValueStart > 0 Then
                     ' Left takes liValueStart characters, one more than the visible text. That
@@ -741,7 +741,7 @@ L0:
         Dim lsString As String
         With poControl
             For liCounter = 0 To poControl.Items.Count - 1
-                lsString = poControl.Items(liCounter)
+                lsString = poControl.Items.Item(liCounter)
                 liValueStart = InStr(1, lsString, ListBoxDelimeter)
                 ' An item without a delimiter gives liValueStart 0 and compares as empty text, so
                 ' an empty psListText matches it. Both sides are trimmed, and the first match
@@ -776,7 +776,7 @@ L0:
         Dim lsString As String
         With poControl
             For liCounter = 0 To poControl.Items.Count - 1
-                lsString = poControl.Items(liCounter)
+                lsString = poControl.Items.Item(liCounter)
                 liValueStart = InStr(1, lsString, ListBoxDelimeter)
                 ' For an item without a delimiter, liValueStart is 0, so the ID is read from
                 ' character 501 on. That is empty unless the item is longer.
