@@ -52,6 +52,7 @@ namespace StandIn
             Controls.Add(table);
             lstItems.MouseDown += delegate(object sender, MouseEventArgs e) { dragStart = e.Location; dragIndex = lstItems.IndexFromPoint(e.Location); };
             lstItems.MouseMove += Items_MouseMove;
+            tvwTree.DragEnter += Tree_DragOver;
             tvwTree.DragOver += Tree_DragOver;
             tvwTree.DragDrop += delegate(object sender, DragEventArgs e) { AddItem(NodeAt(e)); };
         }
