@@ -62,7 +62,7 @@ namespace StandIn
                 list.AllowDrop = true;
                 list.MouseDown += delegate(object sender, MouseEventArgs e) { dragStart = e.Location; dragIndex = ((ListBox)sender).IndexFromPoint(e.Location); };
                 list.MouseMove += List_MouseMove;
-                list.DragEnter += delegate(object sender, DragEventArgs e) { e.Effect = e.Data.GetData(typeof(ListBox)) == sender ? DragDropEffects.None : DragDropEffects.Move; };
+                list.DragEnter += delegate(object sender, DragEventArgs e) { e.Effect = e.Data.GetData(typeof(ListBox)) == (sender == lstList1 ? lstList2 : lstList1) ? DragDropEffects.Move : DragDropEffects.None; };
                 list.DragDrop += delegate(object sender, DragEventArgs e) { MoveItem((ListBox)e.Data.GetData(typeof(ListBox)), (ListBox)sender); };
             }
         }
