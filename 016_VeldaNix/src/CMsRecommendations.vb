@@ -520,7 +520,7 @@ ErrHandler:
         Dim lnObjectiveKey As String
         ' The array starts with one empty slot. The first distinct value goes into index 0, and
         ' ReDim Preserve grows the array by one for each later value.
-        Dim lvaFoundKeys(0) As Object
+        Dim lvaFoundKeys(0) As String
         Dim lnFoundItemsArrayPos As Short
         Dim loMsAnswer As CMsRecommendation
 

@@ -37,7 +37,7 @@ Friend Module Samples
     Friend Function Answer(ByVal poTest As CTest, ByVal psQuestionID As String, ByVal ParamArray pvAnswer() As String) As CQuestion
         Dim oQuestion As CQuestion = poTest.Questions.Item(psQuestionID, "VB")
         Dim vText(,) As String = Nothing
-        If oQuestion.QuestionType <= 4 Then oQuestion.GetAnswerText(vText, False, "VB") Else oQuestion.GetXMLAnswerText(False, "VB")
+        If oQuestion.QuestionType <= 4 Then oQuestion.GetAnswerText(vText, False, "VB") Else oQuestion.GetXMLAnswerText(True, "VB")
         Dim vAnswer(pvAnswer.Length) As String
         pvAnswer.CopyTo(vAnswer, 1)
         poTest.ProcessLocalEngineQuestion(False, psQuestionID, False, vAnswer, "")

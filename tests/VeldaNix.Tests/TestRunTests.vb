@@ -83,6 +83,14 @@ Public Class TestRunTests
     End Sub
 
     <Fact>
+    Public Sub RecommendsByOverallAndObjectiveScore()
+        Dim oTest As CTest = StartPractice(1)
+        oTest.RetrieveRecomendations()
+        Assert.Equal("You are ready to book the exam.", oTest.Recommendations.GetSpecificRecommendation(1, "None", 0, 85).Recommendation)
+        Assert.Equal("Study firewalls and encryption again.", oTest.Recommendations.GetSpecificRecommendation(1, "2", 0, 10).Recommendation)
+    End Sub
+
+    <Fact>
     Public Sub WritesAndReadsTheTestRecords()
         Dim sPath As String = Nothing
         Dim oTest As CTest = StartPractice(1, sPath)
