@@ -6,8 +6,8 @@ namespace LormeBex
 
     /// <summary>
     /// Dual dispatch interface of the hot spot control, with the members the wrapper forwards to.
-    /// Points and areas are in pixels from the control's corner, where the picture sits at the
-    /// authoring offsets passed to Init and the ShowAnswer methods.
+    /// Points and areas are in pixels of the picture, which sits at the authoring offsets passed to
+    /// Init and the ShowAnswer methods.
     /// </summary>
     [ComImport]
     [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]

@@ -1,9 +1,9 @@
 // Stand-in for the LormeBex ActiveX control (the hot spot and multiple hot spot questions; created by
 // AxLormeBex.AxLormeBexControl through the ActiveX host stand-in). It draws the question's picture at the
-// authoring offsets the form passes and measures every point and area from the control's corner, as the
-// authoring tool did. The user clicks one point (hot spot: a new click moves it) or several (multiple hot
-// spot: a click on a point takes it away again); CompileAnswer returns "XxY", or "XxY|^XxY..." for several,
-// as VeldaNix scores them. ShowUserAnswer* show given points, ShowAnswer* the correct areas.
+// authoring offsets the form passes; points and areas are in pixels of the picture. The user clicks one
+// point (hot spot: a new click moves it) or several (multiple hot spot: a click on a point takes it away
+// again); CompileAnswer returns "XxY", or "XxY|^XxY..." for several, as VeldaNix scores them.
+// ShowUserAnswer* show given points, ShowAnswer* the correct areas.
 using System;
 using System.Collections.Generic;
 using System.Drawing;
@@ -105,13 +105,14 @@ namespace StandIn
             if (!EnabledState)
                 return;
             Select();
-            int near = points.FindIndex(p => Math.Abs(p.X - e.X) <= 5 && Math.Abs(p.Y - e.Y) <= 5);
+            Point click = new Point(e.X - offset.X, e.Y - offset.Y);
+            int near = points.FindIndex(p => Math.Abs(p.X - click.X) <= 5 && Math.Abs(p.Y - click.Y) <= 5);
             if (!multiple)
                 points.Clear();
             else if (near >= 0)
                 points.RemoveAt(near);
             if (!multiple || near < 0)
-                points.Add(e.Location);
+                points.Add(click);
             changed = true;
             Invalidate();
         }
@@ -119,8 +120,9 @@ namespace StandIn
         protected override void OnPaint(PaintEventArgs e)
         {
             base.OnPaint(e);
+            e.Graphics.TranslateTransform(offset.X, offset.Y);
             if (picture != null)
-                e.Graphics.DrawImage(picture, new Rectangle(offset, picture.Size));
+                e.Graphics.DrawImage(picture, new Rectangle(Point.Empty, picture.Size));
             using (Brush brush = new SolidBrush(Color.FromArgb(96, Color.LimeGreen)))
                 foreach (Rectangle area in areas)
                 {

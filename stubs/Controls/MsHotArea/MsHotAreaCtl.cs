@@ -3,7 +3,8 @@
 // "X,Y,X,Y,...|X,Y,..." in pixels of the picture; clicking a target selects it, clicking it again clears
 // it. Init gives no target names, so each target is named by its position (1, 2, ...) until ShowAnswer
 // gives the names with the answer ("Name,Selected;..." in target order). CompileAnswer returns every
-// target as <Target Name Selected/> (Selected "True" or "False"), as VeldaNix scores it.
+// target as <Target Name Selected/> (Selected "1" or "0", as the question marks them), as VeldaNix
+// scores it.
 using System;
 using System.Collections.Generic;
 using System.Drawing;
@@ -76,7 +77,7 @@ namespace StandIn
                 if (fields.Length < 2)
                     continue;
                 targets[i].Name = fields[0];
-                targets[i].Selected = string.Equals(fields[1], "True", StringComparison.OrdinalIgnoreCase) || fields[1] == "1" || fields[1] == "-1";
+                targets[i].Selected = fields[1] == "1" || string.Equals(fields[1], "True", StringComparison.OrdinalIgnoreCase);
             }
         }
 
@@ -84,7 +85,7 @@ namespace StandIn
         {
             XElement answer = new XElement("answer");
             foreach (Target target in targets)
-                answer.Add(new XElement("Target", new XAttribute("Name", target.Name), new XAttribute("Selected", target.Selected ? "True" : "False")));
+                answer.Add(new XElement("Target", new XAttribute("Name", target.Name), new XAttribute("Selected", target.Selected ? "1" : "0")));
             return answer.ToString(SaveOptions.DisableFormatting);
         }
 
