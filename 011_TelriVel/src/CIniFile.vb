@@ -16,7 +16,6 @@ Friend Class CIniFile
 	'  Declarations for Win32 Ini functions
 	'------------------------------------------------------------------
 	
-	Private Declare Function GetPrivateProfileString Lib "kernel32"   Alias "GetPrivateProfileStringA"(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
 	Private Declare Function WritePrivateProfileSection Lib "kernel32"   Alias "WritePrivateProfileSectionA"(ByVal lpAppName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
 	Private Declare Function WritePrivateProfileString Lib "kernel32"   Alias "WritePrivateProfileStringA"(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
 	Private Declare Function GetPrivateProfileSection Lib "kernel32"   Alias "GetPrivateProfileSectionA"(ByVal lpAppName As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer

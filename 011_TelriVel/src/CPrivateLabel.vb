@@ -332,7 +332,7 @@ ErrorHandler:
 		On Error GoTo ErrorHandler
 		
 		GetPicture = Nothing
-		GetPicture = System.Drawing.Image.FromFile(psFilePath)
+		GetPicture = System.Drawing.Image.FromFile(Replace(psFilePath, "\", "/"))
 		
 		Exit Function
 		

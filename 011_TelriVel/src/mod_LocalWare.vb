@@ -97,14 +97,7 @@ Module Module1
     ''' The "A" aliases call the ANSI entry points, so strings are marshalled in the system code
     ''' page.
     ''' </summary>
-    Public Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
-
-	Public Declare Function ShowWindow Lib "user32" (ByVal hwnd As Integer, ByVal nCmdShow As Integer) As Integer
-
-	Public Declare Function SetForegroundWindow Lib "user32" (ByVal hwnd As Integer) As Integer
-
 	Public Declare Function SendMessageByNum Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
 	Public Declare Function GetDeviceCaps Lib "gdi32" (ByVal hDC As Integer, ByVal nIndex As Integer) As Integer
 	Public Const CHARS_PER_ROW As Short = 120
 	Public Const TEST_TREE_INFO_1ST_DIMENSION As Short = 3
@@ -159,39 +152,39 @@ Module Module1
 
 		Select Case pvImageType
 			Case AppImagesEnum.enuCheckedWhite
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\checked-white.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/checked-white.bmp")
 			Case AppImagesEnum.enuUnCheckedWhite
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\unchecked-white.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/unchecked-white.bmp")
 			Case AppImagesEnum.enuCheckedGrey
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\checked-grey.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/checked-grey.bmp")
 			Case AppImagesEnum.enuUnCheckedGrey
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\unchecked-grey.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/unchecked-grey.bmp")
 			Case AppImagesEnum.enuSelectedWhite
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\selected-white.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/selected-white.bmp")
 			Case AppImagesEnum.enuUnSelectedWhite
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\unselected-white.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/unselected-white.bmp")
 			Case AppImagesEnum.enuSelectedGrey
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\selected-grey.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/selected-grey.bmp")
 			Case AppImagesEnum.enuUnSelectedGrey
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\unselected-grey.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/unselected-grey.bmp")
 			Case AppImagesEnum.enuBoxChecked
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\box_checked.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/box_checked.bmp")
 			Case AppImagesEnum.enuUnAnswered
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\unanswered.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/unanswered.bmp")
 			Case AppImagesEnum.enuUnAnsweredBig
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\unansweredbig.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/unansweredbig.bmp")
 			Case AppImagesEnum.enuInCorrectUnAns
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\IncorrectUnans.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/IncorrectUnans.bmp")
 			Case AppImagesEnum.enuInCorrectUnAnsBig
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\IncorrectUnansbig.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/IncorrectUnansbig.bmp")
 			Case AppImagesEnum.enuInCorrect
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\incorrect.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/incorrect.bmp")
 			Case AppImagesEnum.enuInCorrectBig
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\incorrectbig.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/incorrectbig.bmp")
 			Case AppImagesEnum.enuCorrect
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\correct.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/correct.bmp")
 			Case AppImagesEnum.enuCorrectBig
-				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Images\correctbig.bmp")
+				loRetImage = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/Images/correctbig.bmp")
 		End Select
 
 		GetApplicationImage = loRetImage
@@ -234,9 +227,9 @@ ErrorHandler:
 		On Error GoTo ErrorHandler
 
 		If FileExists(psPictureName) Then
-			GetPicture = System.Drawing.Image.FromFile(psPictureName)
+			GetPicture = System.Drawing.Image.FromFile(Replace(psPictureName, "\", "/"))
 		Else
-			GetPicture = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\images\missing.gif")
+			GetPicture = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/images/missing.gif")
 		End If
 
 		Exit Function

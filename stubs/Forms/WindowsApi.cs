@@ -62,6 +62,8 @@ namespace WindowsApi
         {
             bool url = lpFile.Contains("://");
             string target = url ? lpFile : Files.Native(lpFile);
+            if (!url && !Path.IsPathRooted(target) && !string.IsNullOrEmpty(lpDirectory))
+                target = Path.Combine(Files.Native(lpDirectory), target);
             if (!url && !File.Exists(target))
                 return 2;
             ProcessStartInfo info = new ProcessStartInfo("xdg-open") { UseShellExecute = false };
