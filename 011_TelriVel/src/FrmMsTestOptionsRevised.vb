@@ -133,6 +133,14 @@ Partial Friend Class frmMsTestOptionsRevised
         optStudyMissedQuestsNo.Checked = True
         optCustomMissedQuestsNo.Checked = True
 
+        ' The tab strip's four mode tabs; ProcessPermittedModes keeps those the test permits.
+        With TabStrip1.Tabs
+            .Clear()
+            .Add(, , STUDY_CAPTION)
+            .Add(, , CERT_CAPTION)
+            .Add(, , CUSTOM_CAPTION)
+            .Add(, , ADAPTIVE_CAPTION)
+        End With
         ' This runs after all tab texts are filled. It also removes tabs and selects the first
         ' remaining one.
         ProcessPermittedModes(psPermittedModes)

@@ -42,6 +42,12 @@ Friend Class frmScoreReportRevised
 		On Error GoTo ErrorHandler
 		
 		mbTestHistoryRequest = pblnTestHistoryRequest
+		' The tab strip's two tabs, at the indexes of ScoreRepTabIndexEnum.
+		With tabstripScoreReport.Tabs
+			.Clear()
+			.Add(, , "Score Report")
+			.Add(, , "Learning Plan")
+		End With
 		If pblnTestHistoryRequest Then
 			mvarrScoreHistoryInfo = pvScoreHistory
 			mvarrScoreHistoryObjInfo = pvScoreHistoryObjs
