@@ -668,14 +668,21 @@ ErrHandlerIgnore:
 	''' <summary>
 	''' Draws the collector's text from mobjStringReader, one line at a time down the page. The tags
 	''' of a line pick its font ([BigHeader], [MedBold], ...) and centring ([Ctr]) and are not
-	''' printed; [PageBreak] starts a new page. What does not fit on the page is kept in
-	''' mstrPartialLine and printed first on the next one.
+	''' printed; [PageBreak] starts a new page, unless the page is still empty or no text follows. A
+	''' long line wraps at the margin, a rule line is cut there. The rest of a line that is wrapped,
+	''' or that does not fit on the page, is kept in mstrPartialLine and printed next.
 	''' </summary>
 	Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
 		Dim lstrLine As String
+		Dim lintSpace As Integer
 
 		msngYDrawPosition = e.MarginBounds.Top
+		mintCountLinesDrawn = 0
 		mobjStringFormat.SetTabStops(0, mobjTabStopsArray)
+		' Mono's printer draws text in points where the page is laid out in hundredths of an inch,
+		' so text came out 100/72 too large and too far from the corner; this scale (set anew on
+		' each page, as the pages share one Graphics) puts it right.
+		If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.Transform = New Drawing2D.Matrix(0.72, 0, 0, 0.72, 0, 0)
 		Do
 			If mstrPartialLine Is Nothing Then
 				mstrCurrentLineRead = mobjStringReader.ReadLine()
@@ -684,8 +691,11 @@ ErrHandlerIgnore:
 					Exit Sub
 				End If
 				If InStr(1, mstrCurrentLineRead, TAG_PAGE_BREAK) > 0 Then
-					e.HasMorePages = True
-					Exit Sub
+					If mintCountLinesDrawn > 0 And mobjStringReader.Peek() <> -1 Then
+						e.HasMorePages = True
+						Exit Sub
+					End If
+					Continue Do
 				End If
 				If InStr(1, mstrCurrentLineRead, TAG_BIG_HEADER) > 0 Or InStr(1, mstrCurrentLineRead, TAG_BIG_BOLD_FONT) > 0 Then
 					mobjPrintFontToUse = mobjBigBoldFont
@@ -711,26 +721,30 @@ ErrHandlerIgnore:
 			End If
 			If lstrLine = "" Then lstrLine = " "
 
-			If mblnCenterLine Then
-				mobjStringFormat.Alignment = StringAlignment.Center
-			Else
-				mobjStringFormat.Alignment = StringAlignment.Near
-			End If
-			mobjLayoutRect = New RectangleF(e.MarginBounds.Left, msngYDrawPosition, e.MarginBounds.Width, e.MarginBounds.Bottom - msngYDrawPosition)
-			mobjSizeF = e.Graphics.MeasureString(lstrLine, mobjPrintFontToUse, mobjLayoutRect.Size, mobjStringFormat, mintCharsFitted, mintLinesFilled)
-			If mintCharsFitted = 0 Then
+			' The words that fit the width of the page are found by measuring, cutting a word at a time
+			' (a word wider than the page where it overflows); the rest is the next line. Each line is
+			' drawn at a point, as Mono's printer clips and wraps text in a layout box short of the box.
+			mintCharsFitted = Len(lstrLine)
+			Do
+				mobjSizeF = e.Graphics.MeasureString(Strings.Left(lstrLine, mintCharsFitted), mobjPrintFontToUse, New PointF(0, 0), mobjStringFormat)
+				If mobjSizeF.Width <= e.MarginBounds.Width Or mintCharsFitted = 1 Then Exit Do
+				lintSpace = InStrRev(Strings.Left(lstrLine, mintCharsFitted - 1), " ")
+				If lintSpace > 0 Then mintCharsFitted = lintSpace Else mintCharsFitted = mintCharsFitted - 1
+			Loop
+			If msngYDrawPosition + mobjSizeF.Height > e.MarginBounds.Bottom And mintCountLinesDrawn > 0 Then
 				' The page is full: the line goes to the next one.
 				mstrPartialLine = lstrLine
 				e.HasMorePages = True
 				Exit Sub
 			End If
-			e.Graphics.DrawString(Strings.Left(lstrLine, mintCharsFitted), mobjPrintFontToUse, mobjBrush, mobjLayoutRect, mobjStringFormat)
+			mobjLayoutRect = New RectangleF(e.MarginBounds.Left, msngYDrawPosition, mobjSizeF.Width, mobjSizeF.Height)
+			If mblnCenterLine Then mobjLayoutRect.X = mobjLayoutRect.X + (e.MarginBounds.Width - mobjSizeF.Width) / 2
+			e.Graphics.DrawString(Strings.Left(lstrLine, mintCharsFitted), mobjPrintFontToUse, mobjBrush, mobjLayoutRect.Location, mobjStringFormat)
 			msngYDrawPosition = msngYDrawPosition + mobjSizeF.Height
 			mintCountLinesDrawn = mintCountLinesDrawn + 1
-			If mintCharsFitted < Len(lstrLine) Then
+			' A rule line (underscores only) ends at the margin.
+			If mintCharsFitted < Len(lstrLine) And Replace(lstrLine, "_", "") <> "" Then
 				mstrPartialLine = Mid(lstrLine, mintCharsFitted + 1)
-				e.HasMorePages = True
-				Exit Sub
 			End If
 		Loop
 	End Sub
