@@ -248,6 +248,8 @@ ERROR_HANDLER:
 		
 		With lblCorrectAnswerHeader
 			.BackColor = System.Drawing.Color.Yellow
+			' Sized to its text: the designer's height, scaled to this system's font, can be too small to show it.
+			.AutoSize = True
 			
 			.Top = VB6.TwipsToPixelsY(pintTopPos)
 			.Left = VB6.TwipsToPixelsX(pintLeftPos)

@@ -211,10 +211,12 @@ RecordAnswerErr:
         On Error GoTo GetIDFromHtmlErr
         ' The search ignores case and takes the first "value" in the string. Because the positions
         ' are Short, a string longer than 32767 characters overflows and goes to the handler.
-        liStart = InStr(1, psHtmlString, "value", CompareMethod.Text)
+        ' VeldaNix writes the attribute as "value ='a1'"; the space is dropped so the prefix below fits.
+        Dim lsHtml As String = Replace(psHtmlString, "value =", "value=")
+        liStart = InStr(1, lsHtml, "value", CompareMethod.Text)
         liLenPrefix = Len("value='")
         ' This looks for the closing quote after value='.
-        liEnd = InStr(liStart + liLenPrefix, psHtmlString, "'")
+        liEnd = InStr(liStart + liLenPrefix, lsHtml, "'")
         If liStart = 0 Or liEnd = 0 Then
             ' Error handling is switched off so the "not found" error reaches the caller as
             ' raised, not through the handler.
@@ -223,7 +225,7 @@ RecordAnswerErr:
         End If
         ' For the input value='a1'…, liStart is 1, the prefix is 7 and liEnd is 10, so Mid(s, 8,
         ' 2) returns "a1".
-        GetIDFromHtml = Mid(psHtmlString, liStart + liLenPrefix, liEnd - (liStart + liLenPrefix))
+        GetIDFromHtml = Mid(lsHtml, liStart + liLenPrefix, liEnd - (liStart + liLenPrefix))
         Exit Function
 
 GetIDFromHtmlErr:

@@ -215,6 +215,7 @@ Partial Friend Class frmQuestionRevised
             ClearReferences()
             lblExplanationHeader.Top = liTop + VB6.TwipsToPixelsY(200)
             lblExplanationHeader.Left = imgQuestion.Left
+            lblExplanationHeader.AutoSize = True
             lblExplanationHeader.Visible = True
             With lblEnhancedExplanation
                 .Left = imgQuestion.Left
@@ -231,6 +232,7 @@ Partial Friend Class frmQuestionRevised
             If Not mvReferenceArray Is Nothing Then
                 lblReferenceHeader.Top = liTop + VB6.TwipsToPixelsY(200)
                 lblReferenceHeader.Left = imgQuestion.Left
+                lblReferenceHeader.AutoSize = True
                 lblReferenceHeader.Visible = True
                 liTop = lblReferenceHeader.Top + lblReferenceHeader.Height
                 For liIndex = 1 To UBound(mvReferenceArray, 2)

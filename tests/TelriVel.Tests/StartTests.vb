@@ -19,49 +19,50 @@ Public Class StartTests
 
     <Fact>
     Public Sub StartCreatesTheProfileAndListsTheTests()
-        IO.File.Delete(IO.Path.Combine(AppDir, "MsLocal.mdb"))
+        Ui.Run(Sub()
+            StartProgram()
 
-        TelriVel.My.MyProject.Forms.frmMain.Show()
-        Application.DoEvents()
+            Assert.Equal(1, CountUsers())
+            Assert.StartsWith("Training Kit Exam Prep", TelriVel.My.MyProject.Forms.frmMain.Text)
+            Dim oTree As TreeView = TelriVel.My.MyProject.Forms.frmMsOpenRevised.treTestList
+            Assert.Equal(New String() {"Lesson Reviews", "Practice Tests", "Demo Tests"}, oTree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+            Assert.Equal("__NetLessonReview.fennovio", oTree.Nodes("LessonReview").Nodes(0).Name)
+            Assert.Equal("NetPractice.fennovio", oTree.Nodes("Registered").Nodes(0).Name)
+            Assert.Equal("(NE-101) Networking Essentials Practice", oTree.Nodes("Registered").Nodes(0).Text)
+            Assert.Equal("_NetDemo.fennovio", oTree.Nodes("Demo").Nodes(0).Name)
 
-        Assert.Equal(1, CountUsers())
-        Assert.StartsWith("Training Kit Exam Prep", TelriVel.My.MyProject.Forms.frmMain.Text)
-        Dim oTree As TreeView = TelriVel.My.MyProject.Forms.frmMsOpenRevised.treTestList
-        Assert.Equal(New String() {"Lesson Reviews", "Practice Tests", "Demo Tests"}, oTree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
-        Assert.Equal("__NetLessonReview.fennovio", oTree.Nodes("LessonReview").Nodes(0).Name)
-        Assert.Equal("NetPractice.fennovio", oTree.Nodes("Registered").Nodes(0).Name)
-        Assert.Equal("(NE-101) Networking Essentials Practice", oTree.Nodes("Registered").Nodes(0).Text)
-        Assert.Equal("_NetDemo.fennovio", oTree.Nodes("Demo").Nodes(0).Name)
-
-        ' A second start finds the profile and adds none.
-        Dim oSecondStart As New frmMain
-        oSecondStart.Show()
-        Application.DoEvents()
-        Assert.Equal(1, CountUsers())
-        Assert.Equal("BrataRex", goUserProfile.Password)
-        oSecondStart.Dispose()
+            ' A second start finds the profile and adds none.
+            Dim oSecondStart As New frmMain
+            oSecondStart.Show()
+            Application.DoEvents()
+            Assert.Equal(1, CountUsers())
+            Assert.Equal("BrataRex", goUserProfile.Password)
+            oSecondStart.Dispose()
+           End Sub)
     End Sub
 
     <Fact>
     Public Sub PrivateLabelReadsItsKeys()
-        Dim oLabel As New CPrivateLabel
-        oLabel.Retrieve(AppDir & "\muplw.plf", False)
-        Assert.Equal("Contoso Books", oLabel.CompanyName)
-        Assert.NotNull(oLabel.LargeLogo)
-        Assert.False(oLabel.InFennovioDebugMode)
-        Assert.Equal("Contoso Books on the &Web", oLabel.CustomizedMenuItems(1).CustomMenuCaption)
-        Assert.Equal("https://www.example.com/", oLabel.CustomizedMenuItems(1).CustomMenuAction)
+        Ui.Run(Sub()
+            Dim oLabel As New CPrivateLabel
+            oLabel.Retrieve(AppDir & "\muplw.plf", False)
+            Assert.Equal("Contoso Books", oLabel.CompanyName)
+            Assert.NotNull(oLabel.LargeLogo)
+            Assert.False(oLabel.InFennovioDebugMode)
+            Assert.Equal("Contoso Books on the &Web", oLabel.CustomizedMenuItems(1).CustomMenuCaption)
+            Assert.Equal("https://www.example.com/", oLabel.CustomizedMenuItems(1).CustomMenuAction)
 
-        ' Debug on, [break] as a line break, an entry without "|" skipped, the list ending at the
-        ' first missing number.
-        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".plf")
-        IO.File.WriteAllText(sFile, "[General]" & vbLf & "Debug=1" & vbLf & "AppAbout=One[break]Two" & vbLf & "[Menus]" & vbLf & "1=No action" & vbLf & "2=Help|help.htm|x" & vbLf & "4=Late|late.htm" & vbLf)
-        oLabel = New CPrivateLabel
-        oLabel.Retrieve(sFile, True)
-        Assert.True(oLabel.InFennovioDebugMode)
-        Assert.Equal("One" & vbCrLf & "Two", oLabel.ApplicationAbout)
-        Assert.Equal(1, oLabel.CustomizedMenuItems.Count)
-        Assert.Equal("x", oLabel.CustomizedMenuItems(1).CustomMenuFlag)
-        Assert.Null(oLabel.LargeLogo)
+            ' Debug on, [break] as a line break, an entry without "|" skipped, the list ending at the
+            ' first missing number.
+            Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".plf")
+            IO.File.WriteAllText(sFile, "[General]" & vbLf & "Debug=1" & vbLf & "AppAbout=One[break]Two" & vbLf & "[Menus]" & vbLf & "1=No action" & vbLf & "2=Help|help.htm|x" & vbLf & "4=Late|late.htm" & vbLf)
+            oLabel = New CPrivateLabel
+            oLabel.Retrieve(sFile, True)
+            Assert.True(oLabel.InFennovioDebugMode)
+            Assert.Equal("One" & vbCrLf & "Two", oLabel.ApplicationAbout)
+            Assert.Equal(1, oLabel.CustomizedMenuItems.Count)
+            Assert.Equal("x", oLabel.CustomizedMenuItems(1).CustomMenuFlag)
+            Assert.Null(oLabel.LargeLogo)
+           End Sub)
     End Sub
 End Class
