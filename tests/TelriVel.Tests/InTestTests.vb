@@ -281,7 +281,7 @@ Public Class InTestTests
             goTest.Questions.JumpToQuestionID("9", "")
             Forms.frmQuestionRevised.Display(False, False, "", False, False)
             Forms.frmQuestionRevised.chkMark.Checked = True
-            Forms.frmQuestionRevised.btnNext.PerformClick()
+            Forms.frmQuestionRevised.ProcessQuestion()
 
             Forms.frmMain.mnuReviewMarked.PerformClick()
             Dim oSeen As New Collections.Generic.List(Of String) From {goTest.Questions.GetCurrentQuestionID("")}
