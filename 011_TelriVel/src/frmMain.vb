@@ -844,7 +844,7 @@ ErrorHandler:
         Me.mnuSortQuestions.Checked = True
 
         Dim sMsg As String
-        If ActiveMdiChild.Name = "frmQuestion" Then
+        If ActiveMdiChild.Name = "frmQuestionRevised" Then
             Call frmQuestionRevised.Display(goTest.TestOver, goTest.TestOver, "", False, False)
             sMsg = "Navigation order has been changed to "
             ' The message appears only when default order is in use, which the lines above have
@@ -876,7 +876,7 @@ ErrorHandler:
         Me.mnuSortObjectives.Checked = True
         Me.mnuSortQuestions.Checked = False
 
-        If ActiveMdiChild.Name = "frmQuestion" Then
+        If ActiveMdiChild.Name = "frmQuestionRevised" Then
             Call frmQuestionRevised.Display(goTest.TestOver, goTest.TestOver, "", False, False)
         ElseIf ActiveMdiChild.Name = "frmQuestionListRevised" Then
             Call frmQuestionListRevised.ReDisplayAfterSort()

@@ -133,4 +133,55 @@ Public Class TakeTestTests
             Assert.Equal("&Test Results", Forms.frmMain.mnuScore.Text)
            End Sub)
     End Sub
+
+    <Fact>
+    Public Sub NavigatesMarksShowsTheAnswerAndExits()
+        Ui.Run(Sub()
+            OpenPractice()
+            Forms.frmMsTestOptionsRevised.btnStudyStartTest.PerformClick()
+            Application.DoEvents()
+            Dim sTotal As String = " of " & goTest.Questions.Count
+
+            With Forms.frmQuestionRevised
+                .chkMark.CheckState = CheckState.Checked
+                .btnNext.PerformClick()
+                Assert.Equal("Question 2" & sTotal, .lblQuestionHeader.Text)
+                Assert.Equal(1, goTest.Questions.MarkedQuestions(""))
+                Assert.True(Forms.frmMain.mnuReviewMarked.Enabled)
+                Assert.Equal(CheckState.Unchecked, .chkMark.CheckState)
+
+                .btnPrevious.PerformClick()
+                Assert.Equal("Question 1" & sTotal, .lblQuestionHeader.Text)
+                Assert.Equal(CheckState.Checked, .chkMark.CheckState)
+
+                .btnExplanation.PerformClick()
+                Assert.True(.lblExplanationHeader.Visible)
+                Assert.True(.lblEnhancedExplanation.Visible)
+
+                AnswerNextMessageBox("Yes")
+                .btnEnd.PerformClick()
+            End With
+            Assert.False(Forms.frmMain.TestInProgress)
+            Assert.Null(goTest)
+            Assert.True(Forms.frmMsOpenRevised.Visible)
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheTimersEndScoresTheTest()
+        Ui.Run(Sub()
+            OpenPractice()
+            Forms.frmMsTestOptionsRevised.TabStrip1.Tabs(2).Selected = True
+            Forms.frmMsTestOptionsRevised.btnCertStartTest.PerformClick()
+            Application.DoEvents()
+
+            goTest.TimerStartTime = CStr(DateAdd(DateInterval.Minute, -goTest.TimerLength - 1, Now))
+            AnswerNextMessageBox("OK")
+            Forms.frmQuestionRevised.UpdateTimer()
+
+            Assert.True(goTest.TestOver)
+            Assert.False(Forms.frmMain.TestInProgress)
+            Assert.True(Forms.frmScoreReportRevised.Visible)
+           End Sub)
+    End Sub
 End Class
