@@ -1454,7 +1454,7 @@ ERR_HANDLER:
         If pbMissedQuestionMode Then
             sMissedQuestionIDs = goLastSessionTestRecord.MissedQuestionIDList
         End If
-        StartTest = goTest.StartTest(piMode, GetChangeAnswers(piMode), GetDisplayAnswerMode(piMode), GetGraphicsInline(piMode), goTest.ResellerID, GetObjectiveArray(piMode), GetDefaultQuestions(piMode), GetTimerLength(piMode), GetTimerMode(piMode), goTest.CustomerID, goTest.PurchasedTestID, GetRandomize(piMode), pbMissedQuestionMode, sMissedQuestionIDs, "VB")
+        StartTest = goTest.StartTest(piMode, GetChangeAnswers(piMode), GetDisplayAnswerMode(piMode), GetGraphicsInline(piMode), goTest.ResellerID, GetObjectiveArray(piMode), GetDefaultQuestions(piMode), GetTimerLength(piMode), GetTimerMode(piMode), goUserProfile.UniqueID, goTest.PurchasedTestID, GetRandomize(piMode), pbMissedQuestionMode, sMissedQuestionIDs, "VB")
 
         Exit Function
 

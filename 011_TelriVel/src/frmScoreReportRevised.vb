@@ -1134,6 +1134,7 @@ ErrorHandler:
 		Dim strOneCharacter As String
 		Dim strAppendix As String
 		Dim strChapter As String
+		Dim strItem As String
 		Dim varArray() As Object
 		Dim lItem As Integer
 		Dim lColon As Short
@@ -1212,15 +1213,15 @@ ErrorHandler:
 						' CShort drops the padding zeros again, so "00010:Install," comes back as
 						' the prefix word plus "10:Install,".
 						iChNo = CShort(Mid(GetItemString(lstboxLearningPlanSort, lItem), 1, lComma - 1))
-						strAppendix = pstrPrefixChapterOrModuleWord & CStr(iChNo) & Mid(GetItemString(lstboxLearningPlanSort, lItem), lComma)
+						strItem = pstrPrefixChapterOrModuleWord & CStr(iChNo) & Mid(GetItemString(lstboxLearningPlanSort, lItem), lComma)
 					Else
 						iChNo = CShort(Mid(GetItemString(lstboxLearningPlanSort, lItem), 1, lColon - 1))
-						strAppendix = pstrPrefixChapterOrModuleWord & CStr(iChNo) & Mid(GetItemString(lstboxLearningPlanSort, lItem), lColon)
+						strItem = pstrPrefixChapterOrModuleWord & CStr(iChNo) & Mid(GetItemString(lstboxLearningPlanSort, lItem), lColon)
 					End If
-					If Mid(strAppendix, Len(strAppendix), 1) = "," Then
-						strChapter = strChapter & strAppendix
+					If Mid(strItem, Len(strItem), 1) = "," Then
+						strChapter = strChapter & strItem
 					Else
-						strChapter = strChapter & "," & strAppendix
+						strChapter = strChapter & "," & strItem
 					End If
 				Next lItem
 				' Drops the final comma so the caller gets, for example, "Module 2:Security,Module

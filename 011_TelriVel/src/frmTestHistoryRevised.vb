@@ -251,6 +251,10 @@ ErrorHandler:
 
             End If
 
+        Else
+            ' A demo test's attempts go under Demo Tests, as the launcher lists it.
+            mobjDemoTestParentNode.Nodes().Add(psName, saTestInfo(3))
+            oParentNode = mobjDemoTestParentNode.LastNode
         End If
 
         oTest.ReleaseResources()
