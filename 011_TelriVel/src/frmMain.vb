@@ -1596,7 +1596,7 @@ ErrorHandler:
         Dim abPostData() As Byte
         Dim iIndex As Short
         Dim iCnt As Short
-        Dim oBrowser As New System.Windows.Forms.WebBrowser
+        Dim oBrowser As New WindowsApi.WebBrowser
         Dim objData As Object
         ReDim abPostData(0)
 

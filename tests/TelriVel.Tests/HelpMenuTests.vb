@@ -1,0 +1,178 @@
+Imports TelriVel
+
+''' <summary>
+''' The Help menu (help files, About, the private label's items), the user profile form and Exit, as
+''' frmMain joins them. What the program hands to the shell is caught by an xdg-open on PATH that
+''' writes its argument to a file.
+''' </summary>
+Public Class HelpMenuTests
+
+    Private Shared ReadOnly AppDir As String = AppDomain.CurrentDomain.BaseDirectory
+    Private Shared ReadOnly OpenedLog As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"), "opened")
+
+    Private Shared ReadOnly Property Forms As TelriVel.My.MyProject.MyForms
+        Get
+            Return TelriVel.My.MyProject.Forms
+        End Get
+    End Property
+
+    Shared Sub New()
+        Dim sBin As String = IO.Path.GetDirectoryName(OpenedLog)
+        IO.Directory.CreateDirectory(sBin)
+        IO.File.WriteAllText(sBin & "/xdg-open", "#!/bin/sh" & vbLf & "echo ""$1"" > '" & OpenedLog & ".part' && mv '" & OpenedLog & ".part' '" & OpenedLog & "'" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & sBin & "/xdg-open").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", sBin & ":" & Environment.GetEnvironmentVariable("PATH"))
+    End Sub
+
+    ' What pAction handed to xdg-open (it runs apart, so this waits for it a while).
+    Private Shared Function Opened(ByVal pAction As Action) As String
+        IO.File.Delete(OpenedLog)
+        pAction()
+        Dim dEnd As Date = Now.AddSeconds(10)
+        Do Until IO.File.Exists(OpenedLog) OrElse Now > dEnd
+            Threading.Thread.Sleep(50)
+        Loop
+        Return If(IO.File.Exists(OpenedLog), IO.File.ReadAllText(OpenedLog).TrimEnd(), Nothing)
+    End Function
+
+    ' Runs pAction on the next form that pIs picks once the program shows it (its dialogs are modal).
+    Private Shared Sub WhenShown(ByVal pIs As Func(Of Form, Boolean), ByVal pAction As Action(Of Form))
+        Dim oTimer As New Timer With {.Interval = 100}
+        AddHandler oTimer.Tick, Sub()
+                                    Dim oForm As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso pIs(f))
+                                    If oForm Is Nothing Then Return
+                                    oTimer.Stop()
+                                    pAction(oForm)
+                                End Sub
+        oTimer.Start()
+    End Sub
+
+    ' Presses a button of the next message box.
+    Private Shared Sub AnswerNextMessageBox(ByVal psButton As String)
+        WhenShown(Function(f) f.GetType().Name.Contains("MessageBox"),
+                  Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = psButton).PerformClick())
+    End Sub
+
+    ' Shows the profile form in piMode, lets pFill fill it and press its buttons.
+    Private Shared Sub ShowProfile(ByVal pShow As Action, ByVal pFill As Action(Of frmUserProfile))
+        WhenShown(Function(f) TypeOf f Is frmUserProfile, Sub(f) pFill(DirectCast(f, frmUserProfile)))
+        pShow()
+    End Sub
+
+    Private Shared Function StoredProfile(ByVal psUserName As String) As CUserProfile
+        Dim oProfile As New CUserProfile
+        oProfile.Initialize(goUserProfile.ConnectStr, goUserProfile.AltConnectStr)
+        oProfile.RetrieveSettings(psUserName)
+        Return oProfile
+    End Function
+
+    <Fact>
+    Public Sub HelpItemsHandTheirHelpFilesToTheShell()
+        Ui.Run(Sub()
+                   Forms.frmMain.Show()
+                   Assert.Equal(IO.Path.Combine(AppDir, "HowTo.hlp"), Opened(Sub() Forms.frmMain.mnuContents.PerformClick()))
+                   ' The launcher's Help button, the case-study help and the message board policy.
+                   Assert.Equal(IO.Path.Combine(AppDir, "TestHelp.hlp"), Opened(Sub() Forms.frmMain.DoMenuShowHelpAction(1)))
+                   Assert.Equal(IO.Path.Combine(AppDir, "CaseStudyHelp.hlp"), Opened(Sub() Forms.frmMain.DoMenuShowHelpAction(3)))
+                   Assert.Equal(IO.Path.Combine(AppDir, "PolicyBBS.hlp"), Opened(Sub() Forms.frmMain.mnuMsgBoardPolicy.PerformClick()))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PrivateLabelItemsRunTheirActions()
+        Ui.Run(Sub()
+                   Forms.frmMain.Show()
+                   With Forms.frmMain
+                       Assert.Equal("&About Contoso Books Training Kit Exam Prep...", .mnuAbout.Text)
+                       Assert.Equal("Technical &Support", .mnuPrivateLabel2.Text)
+                       Assert.False(.mnuPrivateLabel4.Available)
+                       ' No flag: the address goes to the shell; a flag: PostDataProcess opens it.
+                       Assert.Equal("https://www.example.com/support", Opened(Sub() .mnuPrivateLabel2.PerformClick()))
+                       Assert.Equal("https://www.example.com/update", Opened(Sub() .mnuPrivateLabel3.PerformClick()))
+                   End With
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ProfileIsSavedAndReadBack()
+        Dim sUserName As String = "U" & Guid.NewGuid().ToString("N").Substring(0, 10)
+        Ui.Run(Sub()
+                   Forms.frmMain.Show()
+                   ShowProfile(Sub() Forms.frmUserProfile.Display(PROFILE_ADD),
+                               Sub(f)
+                                   f.txtUserName.Text = sUserName
+                                   f.txtFirstName.Text = "Ann"
+                                   f.txtLastName.Text = "Lee"
+                                   f.txtCompany.Text = "Fabrikam"
+                                   f.txtJobTitle.Text = "Tester"
+                                   f.txtEmail.Text = "ann@example.com"
+                                   f.txtPassword.Text = "pw"
+                                   f.txtVerifyPassword.Text = "pw"
+                                   f.btnUpdateAccount.PerformClick()
+                               End Sub)
+                   Dim oStored As CUserProfile = StoredProfile(sUserName)
+                   Assert.Equal({"Ann", "Lee", "Fabrikam", "Tester", "ann@example.com", "pw"}, {oStored.FirstName, oStored.LastName, oStored.Company, oStored.JobTitle, oStored.Email, oStored.Password})
+                   Assert.Equal(oStored.UniqueID, goUserProfile.UniqueID)
+
+                   ' Options > User Profile edits the logged-in profile; its user name is locked.
+                   ShowProfile(Sub() Forms.frmMain.mnuUserProfile.PerformClick(),
+                               Sub(f)
+                                   Assert.False(f.txtUserName.Enabled)
+                                   Assert.Equal("Ann", f.txtFirstName.Text)
+                                   f.txtCompany.Text = "Contoso"
+                                   f.btnUpdateAccount.PerformClick()
+                               End Sub)
+                   Assert.Equal("Contoso", StoredProfile(sUserName).Company)
+                   Assert.Equal("Ann", StoredProfile(sUserName).FirstName)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ProfileFormRefusesMissingNamesAndUnmatchedPasswords()
+        Dim sUserName As String = "U" & Guid.NewGuid().ToString("N").Substring(0, 10)
+        Dim iRefused As Integer = 0
+        Ui.Run(Sub()
+                   Forms.frmMain.Show()
+                   ShowProfile(Sub() Forms.frmUserProfile.Display(PROFILE_ADD),
+                               Sub(f)
+                                   For Each oCase As Action In New Action() {
+                                       Sub() f.txtUserName.Text = "",
+                                       Sub() f.txtFirstName.Text = "",
+                                       Sub() f.txtVerifyPassword.Text = "other"}
+                                       f.txtUserName.Text = sUserName
+                                       f.txtFirstName.Text = "Ann"
+                                       f.txtLastName.Text = "Lee"
+                                       f.txtCompany.Text = "Fabrikam"
+                                       f.txtJobTitle.Text = "Tester"
+                                       f.txtEmail.Text = "ann@example.com"
+                                       f.txtPassword.Text = "pw"
+                                       f.txtVerifyPassword.Text = "pw"
+                                       oCase()
+                                       AnswerNextMessageBox("OK")
+                                       f.btnUpdateAccount.PerformClick()
+                                       If Not f.IsDisposed AndAlso f.Visible Then iRefused += 1
+                                   Next
+                                   f.btnCancel.PerformClick()
+                               End Sub)
+                   Assert.Equal(3, iRefused)
+                   Assert.False(goUserProfile.ProfileExists(sUserName))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExitAsksAndClosesTheChildForms()
+        Ui.Run(Sub()
+                   Dim oMain As frmMain = Forms.frmMain
+                   oMain.Show()
+                   Dim oLauncher As frmMsOpenRevised = Forms.frmMsOpenRevised
+                   AnswerNextMessageBox("No")
+                   oMain.mnuExit.PerformClick()
+                   Assert.False(oMain.IsDisposed)
+                   ' The launcher's Exit logs off, which asks the same.
+                   AnswerNextMessageBox("Yes")
+                   oLauncher.btnLogoff.PerformClick()
+                   Assert.True(oMain.IsDisposed)
+                   Assert.True(oLauncher.IsDisposed)
+               End Sub)
+    End Sub
+End Class

@@ -1,0 +1,37 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program's forms live on one thread, as in the program (My.Forms keeps its default instances
+''' per thread): each test runs its steps there through Ui.Run.
+''' </summary>
+Friend Module Ui
+    Private ReadOnly moReady As New ManualResetEvent(False)
+    Private moInvoker As Control
+
+    Private Sub MessageLoop()
+        moInvoker = New Control()
+        moInvoker.CreateControl()
+        moReady.Set()
+        Application.Run()
+    End Sub
+
+    Friend Sub Run(ByVal poSteps As Action)
+        If moInvoker Is Nothing Then
+            Dim oThread As New Thread(AddressOf MessageLoop) With {.IsBackground = True}
+            oThread.SetApartmentState(ApartmentState.STA)
+            oThread.Start()
+            moReady.WaitOne()
+        End If
+        Dim oError As Exception = Nothing
+        moInvoker.Invoke(Sub()
+                             Try
+                                 poSteps()
+                             Catch ex As Exception
+                                 oError = ex
+                             End Try
+                         End Sub)
+        If oError IsNot Nothing Then Throw New Exception(oError.Message, oError)
+    End Sub
+End Module
