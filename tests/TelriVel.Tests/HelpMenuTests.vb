@@ -24,6 +24,12 @@ Public Class HelpMenuTests
         Environment.SetEnvironmentVariable("PATH", sBin & ":" & Environment.GetEnvironmentVariable("PATH"))
     End Sub
 
+    ' A new main window with the launcher, in place of any that an earlier test left.
+    Private Shared Sub StartProgram()
+        Forms.frmMain = Nothing
+        Forms.frmMain.Show()
+    End Sub
+
     ' What pAction handed to xdg-open (it runs apart, so this waits for it a while).
     Private Shared Function Opened(ByVal pAction As Action) As String
         IO.File.Delete(OpenedLog)
@@ -53,10 +59,22 @@ Public Class HelpMenuTests
                   Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = psButton).PerformClick())
     End Sub
 
-    ' Shows the profile form in piMode, lets pFill fill it and press its buttons.
+    ' Shows the profile form through pShow and lets pFill fill it and press its buttons.
     Private Shared Sub ShowProfile(ByVal pShow As Action, ByVal pFill As Action(Of frmUserProfile))
         WhenShown(Function(f) TypeOf f Is frmUserProfile, Sub(f) pFill(DirectCast(f, frmUserProfile)))
         pShow()
+    End Sub
+
+    ' A valid new profile.
+    Private Shared Sub FillProfile(ByVal f As frmUserProfile, ByVal psUserName As String)
+        f.txtUserName.Text = psUserName
+        f.txtFirstName.Text = "Ann"
+        f.txtLastName.Text = "Lee"
+        f.txtCompany.Text = "Fabrikam"
+        f.txtJobTitle.Text = "Tester"
+        f.txtEmail.Text = "ann@example.com"
+        f.txtPassword.Text = "pw"
+        f.txtVerifyPassword.Text = "pw"
     End Sub
 
     Private Shared Function StoredProfile(ByVal psUserName As String) As CUserProfile
@@ -68,111 +86,87 @@ Public Class HelpMenuTests
 
     <Fact>
     Public Sub HelpItemsHandTheirHelpFilesToTheShell()
-        Ui.Run(Sub()
-                   Forms.frmMain.Show()
-                   Assert.Equal(IO.Path.Combine(AppDir, "HowTo.hlp"), Opened(Sub() Forms.frmMain.mnuContents.PerformClick()))
-                   ' The launcher's Help button, the case-study help and the message board policy.
-                   Assert.Equal(IO.Path.Combine(AppDir, "TestHelp.hlp"), Opened(Sub() Forms.frmMain.DoMenuShowHelpAction(1)))
-                   Assert.Equal(IO.Path.Combine(AppDir, "CaseStudyHelp.hlp"), Opened(Sub() Forms.frmMain.DoMenuShowHelpAction(3)))
-                   Assert.Equal(IO.Path.Combine(AppDir, "PolicyBBS.hlp"), Opened(Sub() Forms.frmMain.mnuMsgBoardPolicy.PerformClick()))
-               End Sub)
+        StartProgram()
+        Assert.Equal(IO.Path.Combine(AppDir, "HowTo.hlp"), Opened(Sub() Forms.frmMain.mnuContents.PerformClick()))
+        ' The launcher's Help button, the case-study help and the message board policy.
+        Assert.Equal(IO.Path.Combine(AppDir, "TestHelp.hlp"), Opened(Sub() Forms.frmMain.DoMenuShowHelpAction(1)))
+        Assert.Equal(IO.Path.Combine(AppDir, "CaseStudyHelp.hlp"), Opened(Sub() Forms.frmMain.DoMenuShowHelpAction(3)))
+        Assert.Equal(IO.Path.Combine(AppDir, "PolicyBBS.hlp"), Opened(Sub() Forms.frmMain.mnuMsgBoardPolicy.PerformClick()))
     End Sub
 
     <Fact>
     Public Sub PrivateLabelItemsRunTheirActions()
-        Ui.Run(Sub()
-                   Forms.frmMain.Show()
-                   With Forms.frmMain
-                       Assert.Equal("&About Contoso Books Training Kit Exam Prep...", .mnuAbout.Text)
-                       Assert.Equal("Technical &Support", .mnuPrivateLabel2.Text)
-                       Assert.False(.mnuPrivateLabel4.Available)
-                       ' No flag: the address goes to the shell; a flag: PostDataProcess opens it.
-                       Assert.Equal("https://www.example.com/support", Opened(Sub() .mnuPrivateLabel2.PerformClick()))
-                       Assert.Equal("https://www.example.com/update", Opened(Sub() .mnuPrivateLabel3.PerformClick()))
-                   End With
-               End Sub)
+        StartProgram()
+        With Forms.frmMain
+            Assert.Equal("&About Contoso Books Training Kit Exam Prep...", .mnuAbout.Text)
+            Assert.Equal("Technical &Support", .mnuPrivateLabel2.Text)
+            Assert.False(.mnuPrivateLabel4.Available)
+            ' No flag: the address goes to the shell; a flag: PostDataProcess opens it.
+            Assert.Equal("https://www.example.com/support", Opened(Sub() .mnuPrivateLabel2.PerformClick()))
+            Assert.Equal("https://www.example.com/update", Opened(Sub() .mnuPrivateLabel3.PerformClick()))
+        End With
     End Sub
 
     <Fact>
     Public Sub ProfileIsSavedAndReadBack()
         Dim sUserName As String = "U" & Guid.NewGuid().ToString("N").Substring(0, 10)
-        Ui.Run(Sub()
-                   Forms.frmMain.Show()
-                   ShowProfile(Sub() Forms.frmUserProfile.Display(PROFILE_ADD),
-                               Sub(f)
-                                   f.txtUserName.Text = sUserName
-                                   f.txtFirstName.Text = "Ann"
-                                   f.txtLastName.Text = "Lee"
-                                   f.txtCompany.Text = "Fabrikam"
-                                   f.txtJobTitle.Text = "Tester"
-                                   f.txtEmail.Text = "ann@example.com"
-                                   f.txtPassword.Text = "pw"
-                                   f.txtVerifyPassword.Text = "pw"
-                                   f.btnUpdateAccount.PerformClick()
-                               End Sub)
-                   Dim oStored As CUserProfile = StoredProfile(sUserName)
-                   Assert.Equal({"Ann", "Lee", "Fabrikam", "Tester", "ann@example.com", "pw"}, {oStored.FirstName, oStored.LastName, oStored.Company, oStored.JobTitle, oStored.Email, oStored.Password})
-                   Assert.Equal(oStored.UniqueID, goUserProfile.UniqueID)
+        StartProgram()
+        ShowProfile(Sub() Forms.frmUserProfile.Display(PROFILE_ADD),
+                    Sub(f)
+                        FillProfile(f, sUserName)
+                        f.btnUpdateAccount.PerformClick()
+                    End Sub)
+        Dim oStored As CUserProfile = StoredProfile(sUserName)
+        Assert.Equal({"Ann", "Lee", "Fabrikam", "Tester", "ann@example.com", "pw"}, {oStored.FirstName, oStored.LastName, oStored.Company, oStored.JobTitle, oStored.Email, oStored.Password})
+        Assert.Equal(oStored.UniqueID, goUserProfile.UniqueID)
 
-                   ' Options > User Profile edits the logged-in profile; its user name is locked.
-                   ShowProfile(Sub() Forms.frmMain.mnuUserProfile.PerformClick(),
-                               Sub(f)
-                                   Assert.False(f.txtUserName.Enabled)
-                                   Assert.Equal("Ann", f.txtFirstName.Text)
-                                   f.txtCompany.Text = "Contoso"
-                                   f.btnUpdateAccount.PerformClick()
-                               End Sub)
-                   Assert.Equal("Contoso", StoredProfile(sUserName).Company)
-                   Assert.Equal("Ann", StoredProfile(sUserName).FirstName)
-               End Sub)
+        ' Options > User Profile edits the logged-in profile; its user name is locked.
+        ShowProfile(Sub() Forms.frmMain.mnuUserProfile.PerformClick(),
+                    Sub(f)
+                        Assert.False(f.txtUserName.Enabled)
+                        Assert.Equal("Ann", f.txtFirstName.Text)
+                        f.txtCompany.Text = "Contoso"
+                        f.btnUpdateAccount.PerformClick()
+                    End Sub)
+        Assert.Equal("Contoso", StoredProfile(sUserName).Company)
+        Assert.Equal("Ann", StoredProfile(sUserName).FirstName)
     End Sub
 
     <Fact>
     Public Sub ProfileFormRefusesMissingNamesAndUnmatchedPasswords()
         Dim sUserName As String = "U" & Guid.NewGuid().ToString("N").Substring(0, 10)
         Dim iRefused As Integer = 0
-        Ui.Run(Sub()
-                   Forms.frmMain.Show()
-                   ShowProfile(Sub() Forms.frmUserProfile.Display(PROFILE_ADD),
-                               Sub(f)
-                                   For Each oCase As Action In New Action() {
-                                       Sub() f.txtUserName.Text = "",
-                                       Sub() f.txtFirstName.Text = "",
-                                       Sub() f.txtVerifyPassword.Text = "other"}
-                                       f.txtUserName.Text = sUserName
-                                       f.txtFirstName.Text = "Ann"
-                                       f.txtLastName.Text = "Lee"
-                                       f.txtCompany.Text = "Fabrikam"
-                                       f.txtJobTitle.Text = "Tester"
-                                       f.txtEmail.Text = "ann@example.com"
-                                       f.txtPassword.Text = "pw"
-                                       f.txtVerifyPassword.Text = "pw"
-                                       oCase()
-                                       AnswerNextMessageBox("OK")
-                                       f.btnUpdateAccount.PerformClick()
-                                       If Not f.IsDisposed AndAlso f.Visible Then iRefused += 1
-                                   Next
-                                   f.btnCancel.PerformClick()
-                               End Sub)
-                   Assert.Equal(3, iRefused)
-                   Assert.False(goUserProfile.ProfileExists(sUserName))
-               End Sub)
+        StartProgram()
+        ShowProfile(Sub() Forms.frmUserProfile.Display(PROFILE_ADD),
+                    Sub(f)
+                        For Each oCase As Action In New Action() {
+                            Sub() f.txtUserName.Text = "",
+                            Sub() f.txtFirstName.Text = "",
+                            Sub() f.txtVerifyPassword.Text = "other"}
+                            FillProfile(f, sUserName)
+                            oCase()
+                            AnswerNextMessageBox("OK")
+                            f.btnUpdateAccount.PerformClick()
+                            If Not f.IsDisposed AndAlso f.Visible Then iRefused += 1
+                        Next
+                        f.btnCancel.PerformClick()
+                    End Sub)
+        Assert.Equal(3, iRefused)
+        Assert.False(goUserProfile.ProfileExists(sUserName))
     End Sub
 
     <Fact>
     Public Sub ExitAsksAndClosesTheChildForms()
-        Ui.Run(Sub()
-                   Dim oMain As frmMain = Forms.frmMain
-                   oMain.Show()
-                   Dim oLauncher As frmMsOpenRevised = Forms.frmMsOpenRevised
-                   AnswerNextMessageBox("No")
-                   oMain.mnuExit.PerformClick()
-                   Assert.False(oMain.IsDisposed)
-                   ' The launcher's Exit logs off, which asks the same.
-                   AnswerNextMessageBox("Yes")
-                   oLauncher.btnLogoff.PerformClick()
-                   Assert.True(oMain.IsDisposed)
-                   Assert.True(oLauncher.IsDisposed)
-               End Sub)
+        StartProgram()
+        Dim oMain As frmMain = Forms.frmMain
+        Dim oLauncher As frmMsOpenRevised = Forms.frmMsOpenRevised
+        AnswerNextMessageBox("No")
+        oMain.mnuExit.PerformClick()
+        Assert.False(oMain.IsDisposed)
+        ' The launcher's Exit logs off, which asks the same.
+        AnswerNextMessageBox("Yes")
+        oLauncher.btnLogoff.PerformClick()
+        Assert.True(oMain.IsDisposed)
+        Assert.True(oLauncher.IsDisposed)
     End Sub
 End Class

@@ -20,6 +20,7 @@ Public Class StartTests
     <Fact>
     Public Sub StartCreatesTheProfileAndListsTheTests()
         IO.File.Delete(IO.Path.Combine(AppDir, "MsLocal.mdb"))
+        TelriVel.My.MyProject.Forms.frmMain = Nothing
 
         TelriVel.My.MyProject.Forms.frmMain.Show()
         Application.DoEvents()
