@@ -36,9 +36,7 @@ Public Class PrintTests
     ' Returns the text of each page that the PDF printer wrote.
     Private Shared Function PrintPages(ByVal pPrint As Action, Optional ByVal pSetup As Action(Of frmPrintTestOptions) = Nothing) As String()
         IO.Directory.CreateDirectory(PdfDir)
-        For Each sFile As String In IO.Directory.GetFiles(PdfDir, "*.pdf")
-            IO.File.Delete(sFile)
-        Next
+        Dim sBefore() As String = IO.Directory.GetFiles(PdfDir, "*.pdf")
         Using oTimer As New Timer With {.Interval = 100}
             AddHandler oTimer.Tick, Sub()
                                         Dim oDialog As frmPrintTestOptions = Application.OpenForms.OfType(Of frmPrintTestOptions)().FirstOrDefault()
@@ -50,17 +48,19 @@ Public Class PrintTests
             oTimer.Enabled = pSetup IsNot Nothing
             pPrint()
         End Using
-        ' cups-pdf writes the file a moment after the job is queued.
+        ' cups-pdf writes the new file a moment after the job is queued.
         Dim sPdf As String = Nothing
         For i As Integer = 1 To 150
             Threading.Thread.Sleep(200)
-            sPdf = IO.Directory.GetFiles(PdfDir, "*.pdf").FirstOrDefault()
+            sPdf = IO.Directory.GetFiles(PdfDir, "*.pdf").Except(sBefore).OrderBy(Function(f) New IO.FileInfo(f).CreationTime).FirstOrDefault()
             If sPdf IsNot Nothing AndAlso New IO.FileInfo(sPdf).Length > 0 Then Exit For
         Next
         Assert.NotNull(sPdf)
         Threading.Thread.Sleep(500)
         Dim oInfo As New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & sPdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Return Diagnostics.Process.Start(oInfo).StandardOutput.ReadToEnd().TrimEnd(ChrW(12)).Split(ChrW(12))
+        Dim sText As String = Diagnostics.Process.Start(oInfo).StandardOutput.ReadToEnd()
+        IO.File.Delete(sPdf)
+        Return sText.TrimEnd(ChrW(12)).Split(ChrW(12))
     End Function
 
     <Fact>
