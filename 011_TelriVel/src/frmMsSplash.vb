@@ -205,6 +205,9 @@ Friend Class frmMsSplash
         Chr(169) & "2007")
 
 
+        ' Mono drops the formatting of a RichTextBox whose window is made after it (About makes this
+        ' box before ShowDialog), so the window is made first.
+        Dim hWindow As IntPtr = RichTextBox1.Handle
         RichTextBox1.Text = strText.ToString
         ' The control keeps the leading vbCrLf as a single character, so position 1 is the first
         ' title character and the selection covers the title only, not the tabs or version.
