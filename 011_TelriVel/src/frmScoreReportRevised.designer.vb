@@ -361,7 +361,7 @@
         Me.lblScore.Location = New System.Drawing.Point(110, 108)
         Me.lblScore.Name = "lblScore"
         Me.lblScore.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblScore.Size = New System.Drawing.Size(141, 15)
+        Me.lblScore.Size = New System.Drawing.Size(141, 18)
         Me.lblScore.TabIndex = 16
         Me.lblScore.Text = "lblScore"
         '
@@ -374,7 +374,7 @@
         Me.lblElapsed.Location = New System.Drawing.Point(110, 88)
         Me.lblElapsed.Name = "lblElapsed"
         Me.lblElapsed.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblElapsed.Size = New System.Drawing.Size(135, 15)
+        Me.lblElapsed.Size = New System.Drawing.Size(135, 18)
         Me.lblElapsed.TabIndex = 15
         Me.lblElapsed.Text = "lblElapsed"
         '
