@@ -20,7 +20,10 @@ Public Class StartTests
     <Fact>
     Public Sub StartCreatesTheProfileAndListsTheTests()
         Ui.Run(Sub()
-            StartProgram()
+            IO.File.Delete(IO.Path.Combine(AppDir, "MsLocal.mdb"))
+            TelriVel.My.MyProject.Forms.frmMain = Nothing
+            TelriVel.My.MyProject.Forms.frmMain.Show()
+            Application.DoEvents()
 
             Assert.Equal(1, CountUsers())
             Assert.StartsWith("Training Kit Exam Prep", TelriVel.My.MyProject.Forms.frmMain.Text)
