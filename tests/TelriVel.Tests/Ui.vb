@@ -37,16 +37,18 @@ Friend Module Ui
 
     Private mbStarted As Boolean
 
-    ' The program's start on a new database the first time; later, back to a fresh test launcher
-    ' as the program goes back to it.
+    ' The program's start, on a new database the first time; with the main window up, back to a
+    ' fresh test launcher as the program goes back to it.
     Friend Sub StartProgram()
-        If mbStarted Then
+        If Not mbStarted Then
+            IO.File.Delete(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MsLocal.mdb"))
+            mbStarted = True
+        End If
+        If TelriVel.My.MyProject.Forms.frmMain.Visible Then
             TelriVel.My.MyProject.Forms.frmMain.RemoveExistingTest("frmMain")
             TelriVel.My.MyProject.Forms.frmMsOpenRevised.Display()
         Else
-            IO.File.Delete(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MsLocal.mdb"))
             TelriVel.My.MyProject.Forms.frmMain.Show()
-            mbStarted = True
         End If
         Application.DoEvents()
     End Sub
