@@ -253,7 +253,8 @@ ErrorHandler:
 
         Else
             ' A demo test's attempts go under Demo Tests, as the launcher lists it.
-            mobjDemoTestParentNode.Nodes().Add(psName, saTestInfo(3))
+            If Len(saTestInfo(9)) > 0 Then sVersion = "(" & saTestInfo(9) & ") " Else sVersion = ""
+            mobjDemoTestParentNode.Nodes().Add(psName, sVersion & saTestInfo(3))
             oParentNode = mobjDemoTestParentNode.LastNode
         End If
 
