@@ -283,6 +283,9 @@ Public Class InTestTests
             Forms.frmQuestionRevised.chkMark.Checked = True
             Forms.frmQuestionRevised.ProcessQuestion()
 
+            ' From a question not marked, the review starts at the first marked one.
+            goTest.Questions.JumpToQuestionID("1", "")
+            Forms.frmQuestionRevised.Display(False, False, "", False, False)
             Forms.frmMain.mnuReviewMarked.PerformClick()
             Dim oSeen As New Collections.Generic.List(Of String) From {goTest.Questions.GetCurrentQuestionID("")}
             Assert.Equal(" Review Marked - Use Default Order ", Forms.frmQuestionRevised.lblSort.Text)

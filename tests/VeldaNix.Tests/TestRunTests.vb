@@ -14,7 +14,7 @@ Public Class TestRunTests
         Assert.Equal(2, oTest.Objectives.Count)
         Assert.Equal(1, oTest.CaseStudys.Count)
         Assert.Equal(2, oTest.CaseStudys.Item(1).Scenarios.Count)
-        Assert.Equal(1, oTest.CaseStudys.Item(1).Exhibits.Count)
+        Assert.Equal(2, oTest.CaseStudys.Item(1).Exhibits.Count)
         Assert.Equal("Networking Fundamentals Guide", oTest.ReferenceProducts.Item("1").ReferenceProduct)
     End Sub
 
