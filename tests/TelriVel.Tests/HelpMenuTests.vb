@@ -24,12 +24,6 @@ Public Class HelpMenuTests
         Environment.SetEnvironmentVariable("PATH", sBin & ":" & Environment.GetEnvironmentVariable("PATH"))
     End Sub
 
-    ' A new main window with the launcher, in place of any that an earlier test left.
-    Private Shared Sub StartProgram()
-        Forms.frmMain = Nothing
-        Forms.frmMain.Show()
-    End Sub
-
     ' What pAction handed to xdg-open (it runs apart, so this waits for it a while).
     Private Shared Function Opened(ByVal pAction As Action) As String
         IO.File.Delete(OpenedLog)
@@ -51,12 +45,6 @@ Public Class HelpMenuTests
                                     pAction(oForm)
                                 End Sub
         oTimer.Start()
-    End Sub
-
-    ' Presses a button of the next message box.
-    Private Shared Sub AnswerNextMessageBox(ByVal psButton As String)
-        WhenShown(Function(f) f.GetType().Name.Contains("MessageBox"),
-                  Sub(f) f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = psButton).PerformClick())
     End Sub
 
     ' Shows the profile form through pShow and lets pFill fill it and press its buttons.
@@ -87,96 +75,125 @@ Public Class HelpMenuTests
     <Fact>
     Public Sub HelpItemsHandTheirHelpFilesToTheShell()
         Ui.Run(Sub()
-            StartProgram()
-            Assert.Equal(IO.Path.Combine(AppDir, "HowTo.hlp"), Opened(Sub() Forms.frmMain.mnuContents.PerformClick()))
-            ' The launcher's Help button, the case-study help and the message board policy.
-            Assert.Equal(IO.Path.Combine(AppDir, "TestHelp.hlp"), Opened(Sub() Forms.frmMain.DoMenuShowHelpAction(1)))
-            Assert.Equal(IO.Path.Combine(AppDir, "CaseStudyHelp.hlp"), Opened(Sub() Forms.frmMain.DoMenuShowHelpAction(3)))
-            Assert.Equal(IO.Path.Combine(AppDir, "PolicyBBS.hlp"), Opened(Sub() Forms.frmMain.mnuMsgBoardPolicy.PerformClick()))
-           End Sub)
+                   StartProgram()
+                   Assert.Equal(IO.Path.Combine(AppDir, "HowTo.hlp"), Opened(Sub() Forms.frmMain.mnuContents.PerformClick()))
+                   ' The launcher's Help button, the case-study help and the message board policy.
+                   Assert.Equal(IO.Path.Combine(AppDir, "TestHelp.hlp"), Opened(Sub() Forms.frmMain.DoMenuShowHelpAction(1)))
+                   Assert.Equal(IO.Path.Combine(AppDir, "CaseStudyHelp.hlp"), Opened(Sub() Forms.frmMain.DoMenuShowHelpAction(3)))
+                   Assert.Equal(IO.Path.Combine(AppDir, "PolicyBBS.hlp"), Opened(Sub() Forms.frmMain.mnuMsgBoardPolicy.PerformClick()))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheProgramAndTheChosenTest()
+        Ui.Run(Sub()
+                   StartProgram()
+                   Dim sSplash As String = Nothing
+                   WhenShown(Function(f) TypeOf f Is frmMsSplash,
+                             Sub(f)
+                                 sSplash = DirectCast(f, frmMsSplash).RichTextBox1.Text
+                                 f.Close()
+                             End Sub)
+                   Forms.frmMain.mnuAbout.PerformClick()
+                   Assert.Contains("Contoso Books Training Kit Exam Prep", sSplash)
+
+                   TakeTestTests.OpenPractice()
+                   Dim sCaption As String = Nothing
+                   Dim sInfo As String = Nothing
+                   WhenShown(Function(f) TypeOf f Is frmAbout,
+                             Sub(f)
+                                 sCaption = f.Text
+                                 sInfo = DirectCast(f, frmAbout).lblInfo1.Text
+                                 DirectCast(f, frmAbout).btnClose.PerformClick()
+                             End Sub)
+                   Assert.True(Forms.frmMain.mnuAboutTest.Available)
+                   Forms.frmMain.mnuAboutTest.PerformClick()
+                   Assert.Equal("Contoso Books Training Kit Exam Prep", sCaption)
+                   Assert.Equal(vbCrLf & "Networking Essentials Practice  " & vbCrLf & "Version: " & goTest.Version & vbCrLf & "Last Updated: " & goTest.VersionUpdate, sInfo)
+               End Sub)
     End Sub
 
     <Fact>
     Public Sub PrivateLabelItemsRunTheirActions()
         Ui.Run(Sub()
-            StartProgram()
-            With Forms.frmMain
-                Assert.Equal("&About Contoso Books Training Kit Exam Prep...", .mnuAbout.Text)
-                Assert.Equal("Technical &Support", .mnuPrivateLabel2.Text)
-                Assert.False(.mnuPrivateLabel4.Available)
-                ' No flag: the address goes to the shell; a flag: PostDataProcess opens it.
-                Assert.Equal("https://www.example.com/support", Opened(Sub() .mnuPrivateLabel2.PerformClick()))
-                Assert.Equal("https://www.example.com/update", Opened(Sub() .mnuPrivateLabel3.PerformClick()))
-            End With
-           End Sub)
+                   StartProgram()
+                   With Forms.frmMain
+                       Assert.Equal("&About Contoso Books Training Kit Exam Prep...", .mnuAbout.Text)
+                       Assert.Equal("Technical &Support", .mnuPrivateLabel2.Text)
+                       Assert.False(.mnuPrivateLabel4.Available)
+                       ' No flag: the address goes to the shell; a flag: PostDataProcess opens it.
+                       Assert.Equal("https://www.example.com/support", Opened(Sub() .mnuPrivateLabel2.PerformClick()))
+                       Assert.Equal("https://www.example.com/update", Opened(Sub() .mnuPrivateLabel3.PerformClick()))
+                   End With
+               End Sub)
     End Sub
 
     <Fact>
     Public Sub ProfileIsSavedAndReadBack()
         Ui.Run(Sub()
-            Dim sUserName As String = "U" & Guid.NewGuid().ToString("N").Substring(0, 10)
-            StartProgram()
-            ShowProfile(Sub() Forms.frmUserProfile.Display(PROFILE_ADD),
-                        Sub(f)
-                            FillProfile(f, sUserName)
-                            f.btnUpdateAccount.PerformClick()
-                        End Sub)
-            Dim oStored As CUserProfile = StoredProfile(sUserName)
-            Assert.Equal({"Ann", "Lee", "Fabrikam", "Tester", "ann@example.com", "pw"}, {oStored.FirstName, oStored.LastName, oStored.Company, oStored.JobTitle, oStored.Email, oStored.Password})
-            Assert.Equal(oStored.UniqueID, goUserProfile.UniqueID)
+                   Dim sUserName As String = "U" & Guid.NewGuid().ToString("N").Substring(0, 10)
+                   StartProgram()
+                   ShowProfile(Sub() Forms.frmUserProfile.Display(PROFILE_ADD),
+                               Sub(f)
+                                   FillProfile(f, sUserName)
+                                   f.btnUpdateAccount.PerformClick()
+                               End Sub)
+                   Dim oStored As CUserProfile = StoredProfile(sUserName)
+                   Assert.Equal({"Ann", "Lee", "Fabrikam", "Tester", "ann@example.com", "pw"}, {oStored.FirstName, oStored.LastName, oStored.Company, oStored.JobTitle, oStored.Email, oStored.Password})
+                   Assert.Equal(oStored.UniqueID, goUserProfile.UniqueID)
 
-            ' Options > User Profile edits the logged-in profile; its user name is locked.
-            ShowProfile(Sub() Forms.frmMain.mnuUserProfile.PerformClick(),
-                        Sub(f)
-                            Assert.False(f.txtUserName.Enabled)
-                            Assert.Equal("Ann", f.txtFirstName.Text)
-                            f.txtCompany.Text = "Contoso"
-                            f.btnUpdateAccount.PerformClick()
-                        End Sub)
-            Assert.Equal("Contoso", StoredProfile(sUserName).Company)
-            Assert.Equal("Ann", StoredProfile(sUserName).FirstName)
-           End Sub)
+                   ' Options > User Profile edits the logged-in profile; its user name is locked.
+                   ShowProfile(Sub() Forms.frmMain.mnuUserProfile.PerformClick(),
+                               Sub(f)
+                                   Assert.False(f.txtUserName.Enabled)
+                                   Assert.Equal("Ann", f.txtFirstName.Text)
+                                   f.txtCompany.Text = "Contoso"
+                                   f.btnUpdateAccount.PerformClick()
+                               End Sub)
+                   Assert.Equal("Contoso", StoredProfile(sUserName).Company)
+                   Assert.Equal("Ann", StoredProfile(sUserName).FirstName)
+               End Sub)
     End Sub
 
     <Fact>
     Public Sub ProfileFormRefusesMissingNamesAndUnmatchedPasswords()
         Ui.Run(Sub()
-            Dim sUserName As String = "U" & Guid.NewGuid().ToString("N").Substring(0, 10)
-            Dim iRefused As Integer = 0
-            StartProgram()
-            ShowProfile(Sub() Forms.frmUserProfile.Display(PROFILE_ADD),
-                        Sub(f)
-                            For Each oCase As Action In New Action() {
-                                Sub() f.txtUserName.Text = "",
-                                Sub() f.txtFirstName.Text = "",
-                                Sub() f.txtVerifyPassword.Text = "other"}
-                                FillProfile(f, sUserName)
-                                oCase()
-                                AnswerNextMessageBox("OK")
-                                f.btnUpdateAccount.PerformClick()
-                                If Not f.IsDisposed AndAlso f.Visible Then iRefused += 1
-                            Next
-                            f.btnCancel.PerformClick()
-                        End Sub)
-            Assert.Equal(3, iRefused)
-            Assert.False(goUserProfile.ProfileExists(sUserName))
-           End Sub)
+                   Dim sUserName As String = "U" & Guid.NewGuid().ToString("N").Substring(0, 10)
+                   Dim iRefused As Integer = 0
+                   StartProgram()
+                   ShowProfile(Sub() Forms.frmUserProfile.Display(PROFILE_ADD),
+                               Sub(f)
+                                   For Each oCase As Action In New Action() {
+                                       Sub() f.txtUserName.Text = "",
+                                       Sub() f.txtFirstName.Text = "",
+                                       Sub() f.txtVerifyPassword.Text = "other"}
+                                       FillProfile(f, sUserName)
+                                       oCase()
+                                       TakeTestTests.AnswerNextMessageBox("OK")
+                                       f.btnUpdateAccount.PerformClick()
+                                       If Not f.IsDisposed AndAlso f.Visible Then iRefused += 1
+                                   Next
+                                   f.btnCancel.PerformClick()
+                               End Sub)
+                   Assert.Equal(3, iRefused)
+                   Assert.False(goUserProfile.ProfileExists(sUserName))
+               End Sub)
     End Sub
 
     <Fact>
     Public Sub ExitAsksAndClosesTheChildForms()
         Ui.Run(Sub()
-            StartProgram()
-            Dim oMain As frmMain = Forms.frmMain
-            Dim oLauncher As frmMsOpenRevised = Forms.frmMsOpenRevised
-            AnswerNextMessageBox("No")
-            oMain.mnuExit.PerformClick()
-            Assert.False(oMain.IsDisposed)
-            ' The launcher's Exit logs off, which asks the same.
-            AnswerNextMessageBox("Yes")
-            oLauncher.btnLogoff.PerformClick()
-            Assert.True(oMain.IsDisposed)
-            Assert.True(oLauncher.IsDisposed)
-           End Sub)
+                   StartProgram()
+                   Dim oMain As frmMain = Forms.frmMain
+                   Dim oLauncher As frmMsOpenRevised = Forms.frmMsOpenRevised
+                   TakeTestTests.AnswerNextMessageBox("No")
+                   oMain.mnuExit.PerformClick()
+                   Assert.False(oMain.IsDisposed)
+                   ' The launcher's Exit logs off, which asks the same.
+                   TakeTestTests.AnswerNextMessageBox("Yes")
+                   oLauncher.btnLogoff.PerformClick()
+                   Assert.True(oMain.IsDisposed)
+                   Assert.True(oLauncher.IsDisposed)
+               End Sub)
     End Sub
 End Class

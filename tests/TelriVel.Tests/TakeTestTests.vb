@@ -14,7 +14,7 @@ Public Class TakeTestTests
     End Property
 
     ' Presses a button of the next message box the program shows (they are modal).
-    Private Shared Sub AnswerNextMessageBox(ByVal psButton As String)
+    Friend Shared Sub AnswerNextMessageBox(ByVal psButton As String)
         Dim oTimer As New Timer With {.Interval = 100}
         AddHandler oTimer.Tick, Sub()
                                     For Each oForm As Form In Application.OpenForms
@@ -33,7 +33,7 @@ Public Class TakeTestTests
     End Sub
 
     ' Starts the program (once) and opens the practice test from the launcher.
-    Private Shared Sub OpenPractice()
+    Friend Shared Sub OpenPractice()
         StartProgram()
         With Forms.frmMsOpenRevised
             .treTestList.SelectedNode = .treTestList.Nodes("Registered").Nodes("NetPractice.fennovio")
