@@ -26,6 +26,7 @@ Public Class HelpMenuTests
 
     ' A new main window with the launcher, in place of any that an earlier test left.
     Private Shared Sub StartProgram()
+        Forms.frmMain.RemoveExistingTest("frmMain")
         Forms.frmMain = Nothing
         Forms.frmMain.Show()
     End Sub

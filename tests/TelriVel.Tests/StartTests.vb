@@ -20,6 +20,8 @@ Public Class StartTests
     <Fact>
     Public Sub StartCreatesTheProfileAndListsTheTests()
         Ui.Run(Sub()
+            ' As at a new start: no test left from an earlier one, no main window.
+            TelriVel.My.MyProject.Forms.frmMain.RemoveExistingTest("frmMain")
             IO.File.Delete(IO.Path.Combine(AppDir, "MsLocal.mdb"))
             TelriVel.My.MyProject.Forms.frmMain = Nothing
             TelriVel.My.MyProject.Forms.frmMain.Show()
