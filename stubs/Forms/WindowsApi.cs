@@ -78,7 +78,8 @@ namespace WindowsApi
     [StandardModule]
     public static class User32
     {
-        // Returns the X window whose title is lpWindowName (the class name is not used), or 0.
+        // Returns the top-level X window whose title is lpWindowName (the class name is not used), or 0. A
+        // window manager puts a top-level window in a frame, so the root's grandchildren are searched too.
         public static int FindWindow(string lpClassName, string lpWindowName)
         {
             IntPtr display = XOpenDisplay(IntPtr.Zero);
@@ -86,7 +87,7 @@ namespace WindowsApi
                 return 0;
             try
             {
-                return (int)Find(display, XDefaultRootWindow(display), lpWindowName);
+                return (int)Find(display, XDefaultRootWindow(display), lpWindowName, 2);
             }
             finally
             {
@@ -110,7 +111,7 @@ namespace WindowsApi
 
         private const int RevertToParent = 2;
 
-        private static long Find(IntPtr display, IntPtr window, string title)
+        private static long Find(IntPtr display, IntPtr window, string title, int depth)
         {
             IntPtr name;
             if (XFetchName(display, window, out name) != 0 && name != IntPtr.Zero)
@@ -122,13 +123,13 @@ namespace WindowsApi
             }
             IntPtr root, parent, children;
             uint count;
-            if (XQueryTree(display, window, out root, out parent, out children, out count) == 0)
+            if (depth == 0 || XQueryTree(display, window, out root, out parent, out children, out count) == 0)
                 return 0;
             try
             {
                 for (int i = 0; i < count; i++)
                 {
-                    long found = Find(display, Marshal.ReadIntPtr(children, i * IntPtr.Size), title);
+                    long found = Find(display, Marshal.ReadIntPtr(children, i * IntPtr.Size), title, depth - 1);
                     if (found != 0)
                         return found;
                 }
