@@ -28,8 +28,10 @@ Friend Class frmMsGoTo
             optGoToQuestionID.Visible = True
             txtQuestionID.Visible = True
         End If
-        ' Modal. Control returns here only after the dialog closes.
+        ' Modal. Control returns here only after the dialog closes. After disposal this instance
+        ' cannot be shown again, so each use needs a new form.
         ShowDialog()
+        Dispose()
 
         Exit Sub
 ErrorHandler: 
@@ -195,8 +197,6 @@ ErrorHandler:
     Private Sub frmMsGoTo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         'Reset flags
         mblnIsClosingForm = False
-        ' After disposal this instance cannot be shown again, so each use needs a new form.
-        Me.Dispose()
     End Sub
 
     Private Sub frmMsGoTo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing

@@ -1,0 +1,44 @@
+Imports TelriVel
+Imports VeldaNix
+
+''' <summary>
+''' Go To, the Custom and Adaptive modes and the version picker, as the launcher and the question
+''' form join them.
+''' </summary>
+Public Class TakeTestModesTests
+
+    Private Shared ReadOnly Property Forms As TelriVel.My.MyProject.MyForms
+        Get
+            Return TelriVel.My.MyProject.Forms
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub GoToShowsTheChosenQuestionAndLeavesTheFormUsable()
+        Ui.Run(Sub()
+            TakeTestTests.OpenPractice()
+            Forms.frmMsTestOptionsRevised.btnStudyStartTest.PerformClick()
+            Application.DoEvents()
+            ' The last question of the first one's section, since Go To does not cross into or out of a case study.
+            Dim sSection As String = goTest.Questions.ReturnCurrentQuestion("").CaseStudyID
+            Dim iNumber As Integer = Enumerable.Range(1, goTest.Questions.Count).Last(Function(i) goTest.Questions.Item(goTest.Questions.GetIDForQuestionNumber(i, False, ""), "").CaseStudyID = sSection)
+
+            Dim oTimer As New Timer With {.Interval = 100}
+            AddHandler oTimer.Tick, Sub()
+                                        If Forms.frmMsGoTo.Visible Then
+                                            oTimer.Stop()
+                                            Forms.frmMsGoTo.txtQuestionNumber.Text = CStr(iNumber)
+                                            Forms.frmMsGoTo.optGoToNumberedQuestion.Checked = True
+                                            Forms.frmMsGoTo.btnGoTo.PerformClick()
+                                        End If
+                                    End Sub
+            oTimer.Start()
+            Forms.frmMain.NavigateGoTo()
+            Application.DoEvents()
+
+            Assert.Equal("Question " & iNumber & " of " & goTest.Questions.Count, Forms.frmQuestionRevised.lblQuestionHeader.Text)
+            Forms.frmQuestionRevised.btnPrevious.PerformClick()
+            Assert.Equal("Question " & iNumber - 1 & " of " & goTest.Questions.Count, Forms.frmQuestionRevised.lblQuestionHeader.Text)
+           End Sub)
+    End Sub
+End Class
