@@ -43,7 +43,7 @@ Public Class TakeTestTests
     End Sub
 
     ' Shows the question of the running test whose type is piType, as Go To would.
-    Private Shared Function ShowQuestionOfType(ByVal piType As Cenumerators.QuestionTypeEnum) As CQuestion
+    Friend Shared Function ShowQuestionOfType(ByVal piType As Cenumerators.QuestionTypeEnum) As CQuestion
         Dim oQuestion As CQuestion = goTest.Questions.Item(goTest.Questions.GetIDForQuestionNumber(1, False, ""), "")
         For i As Integer = 1 To goTest.Questions.Count
             oQuestion = goTest.Questions.Item(goTest.Questions.GetIDForQuestionNumber(i, False, ""), "")

@@ -80,7 +80,9 @@ namespace StandIn
 
         public void ResetThisCtrl()
         {
-            tray.Controls.Clear();
+            // The images' boxes go with them: a box only taken off the tray may still get a paint.
+            while (tray.Controls.Count > 0)
+                tray.Controls[0].Dispose();
             hotSpots.Clear();
             board.Image = null;
             foreach (Image image in images.Values)
