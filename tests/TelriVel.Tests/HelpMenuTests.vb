@@ -25,7 +25,7 @@ Public Class HelpMenuTests
     End Sub
 
     ' What pAction handed to xdg-open (it runs apart, so this waits for it a while).
-    Private Shared Function Opened(ByVal pAction As Action) As String
+    Friend Shared Function Opened(ByVal pAction As Action) As String
         IO.File.Delete(OpenedLog)
         pAction()
         Dim dEnd As Date = Now.AddSeconds(10)
@@ -36,7 +36,7 @@ Public Class HelpMenuTests
     End Function
 
     ' Runs pAction on the next form that pIs picks once the program shows it (its dialogs are modal).
-    Private Shared Sub WhenShown(ByVal pIs As Func(Of Form, Boolean), ByVal pAction As Action(Of Form))
+    Friend Shared Sub WhenShown(ByVal pIs As Func(Of Form, Boolean), ByVal pAction As Action(Of Form))
         Dim oTimer As New Timer With {.Interval = 100}
         AddHandler oTimer.Tick, Sub()
                                     Dim oForm As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso pIs(f))
