@@ -55,7 +55,7 @@ Public Class TakeTestTests
     End Function
 
     ' The answer keys of a choice question, correct ones first when pbCorrect.
-    Private Shared Function ChoiceIndexes(ByVal poQuestion As CQuestion, ByVal pbCorrect As Boolean) As Collections.Generic.List(Of Integer)
+    Friend Shared Function ChoiceIndexes(ByVal poQuestion As CQuestion, ByVal pbCorrect As Boolean) As Collections.Generic.List(Of Integer)
         Dim vText(,) As String = Nothing
         poQuestion.GetAnswerText(vText, False, "VB")
         Return Enumerable.Range(1, UBound(vText, 2)).Where(Function(i) (vText(3, i) = "True") = pbCorrect).ToList()
