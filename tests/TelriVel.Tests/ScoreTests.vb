@@ -103,7 +103,7 @@ Public Class ScoreTests
                 Assert.Equal("Network Infrastructure 18% (2/11)", ScoreRow(4))
                 Assert.Equal("Network Security 75% (3/4)", ScoreRow(5))
                 Assert.Equal("Networking Fundamentals Guide, with a focus on Chapter 3, Chapter 5", Cell(.grdLearningPlan, 2, 1))
-                Assert.Equal("http://example.com/guide", HelpMenuTests.Opened(Sub() ClickCell(.grdLearningPlan, 2, 1)))
+                Assert.Equal("https://example.com/guide", HelpMenuTests.Opened(Sub() ClickCell(.grdLearningPlan, 2, 1)))
             End With
             Assert.Equal("&Test Results", Forms.frmMain.mnuScore.Text)
 
