@@ -21,11 +21,12 @@ Public Class HelpMenuTests
         IO.Directory.CreateDirectory(sBin)
         IO.File.WriteAllText(sBin & "/xdg-open", "#!/bin/sh" & vbLf & "echo ""$1"" > '" & OpenedLog & ".part' && mv '" & OpenedLog & ".part' '" & OpenedLog & "'" & vbLf)
         Diagnostics.Process.Start("chmod", "+x " & sBin & "/xdg-open").WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", sBin & ":" & Environment.GetEnvironmentVariable("PATH"))
     End Sub
 
     ' What pAction handed to xdg-open (it runs apart, so this waits for it a while).
     Friend Shared Function Opened(ByVal pAction As Action) As String
+        ' First on the PATH at each use: other tests put their own xdg-open there.
+        Environment.SetEnvironmentVariable("PATH", IO.Path.GetDirectoryName(OpenedLog) & ":" & Environment.GetEnvironmentVariable("PATH"))
         IO.File.Delete(OpenedLog)
         pAction()
         Dim dEnd As Date = Now.AddSeconds(10)
