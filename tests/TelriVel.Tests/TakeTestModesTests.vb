@@ -41,4 +41,50 @@ Public Class TakeTestModesTests
             Assert.Equal("Question " & iNumber - 1 & " of " & goTest.Questions.Count, Forms.frmQuestionRevised.lblQuestionHeader.Text)
            End Sub)
     End Sub
+    <Fact>
+    Public Sub CustomModeStartsWithItsOptions()
+        Ui.Run(Sub()
+            TakeTestTests.OpenPractice()
+            With Forms.frmMsTestOptionsRevised
+                .TabStrip1.Tabs(3).Selected = True
+                .lstObjectives.SetItemChecked(0, True)
+                .txtCustomDefaultQuestions.Text = "5"
+                .optCustomRandomizeNo.Checked = True
+                .optCustomChangeAnswersNo.Checked = True
+                .cboAnswers.SelectedIndex = 1
+                .cboTimerSettings.SelectedIndex = 1
+                .btnCustomStartTest.PerformClick()
+            End With
+            Application.DoEvents()
+
+            Assert.Equal(Cenumerators.TestingModeEnum.tstCustom, CType(goTest.TestingMode, Cenumerators.TestingModeEnum))
+            Assert.Equal("Question 1 of 5", Forms.frmQuestionRevised.lblQuestionHeader.Text)
+            Assert.False(goTest.AllowAnswerChanges)
+            Assert.False(Forms.frmMain.mnuAnswer.Enabled)
+            Assert.False(Forms.frmMain.Timer1.Enabled)
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AdaptiveModeAsksForAnAnswerBeforeEachNextQuestion()
+        Ui.Run(Sub()
+            StartProgram()
+            With Forms.frmMsOpenRevised
+                .treTestList.SelectedNode = .treTestList.Nodes("LessonReview").Nodes("__NetLessonReview.fennovio")
+                .btnOK.PerformClick()
+            End With
+            Forms.frmMsTestOptionsRevised.TabStrip1.Tabs(4).Selected = True
+            Forms.frmMsTestOptionsRevised.btnAdaptiveStartTest.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("Question 1 of 9", Forms.frmQuestionRevised.lblQuestionHeader.Text)
+
+            TakeTestTests.AnswerNextMessageBox("OK")
+            Forms.frmQuestionRevised.btnNext.PerformClick()
+            Assert.Equal("Question 1 of 9", Forms.frmQuestionRevised.lblQuestionHeader.Text)
+            Forms.frmQuestionRevised.optAnswer1.PerformClick()
+            Forms.frmQuestionRevised.btnNext.PerformClick()
+            Assert.Equal("Question 2 of 9", Forms.frmQuestionRevised.lblQuestionHeader.Text)
+            Assert.False(Forms.frmQuestionRevised.btnPrevious.Visible)
+           End Sub)
+    End Sub
 End Class
