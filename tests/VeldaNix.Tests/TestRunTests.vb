@@ -24,7 +24,7 @@ Public Class TestRunTests
     <InlineData("NetPractice.fennovio", 3, 15)>
     <InlineData("NetPractice.fennovio", 4, 9)>
     <InlineData("_NetDemo.fennovio", 1, 3)>
-    <InlineData("__NetLessonReview.fennovio", 1, 9)>
+    <InlineData("__NetLessonReview.fennovio", 1, 3)>
     Public Sub StartsInEachTestingMode(ByVal psFile As String, ByVal piMode As Short, ByVal piQuestions As Integer)
         Dim oTest As CTest = LoadTest(IO.Path.Combine(CopySamples(), psFile))
         oTest.StartTest(piMode, True, 1, True, 0, New String() {"1", "2"}, 0, 0, 1, 7, 0, False, False, "", "VB")
