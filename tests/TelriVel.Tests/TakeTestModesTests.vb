@@ -87,4 +87,28 @@ Public Class TakeTestModesTests
             Assert.False(Forms.frmQuestionRevised.btnPrevious.Visible)
            End Sub)
     End Sub
+    <Fact>
+    Public Sub APairedTestOpensTheVersionChosenInThePicker()
+        Ui.Run(Sub()
+            StartProgram()
+            Dim oPair As TreeNode = Forms.frmMsOpenRevised.treTestList.Nodes("Registered").Nodes.Cast(Of TreeNode).Single(Function(n) n.Name.Contains("[showdecision]"))
+            Assert.Equal("(70-305) Developing Web Applications", oPair.Text)
+            Forms.frmMsOpenRevised.treTestList.SelectedNode = oPair
+            Forms.frmMsOpenRevised.btnOK.PerformClick()
+            Forms.frmMSOpenDecisionRevised.btnExit.PerformClick()
+            Assert.True(Forms.frmMsOpenRevised.Visible)
+
+            Forms.frmMsOpenRevised.treTestList.SelectedNode = Forms.frmMsOpenRevised.treTestList.Nodes("Registered").Nodes(oPair.Name)
+            Forms.frmMsOpenRevised.btnOK.PerformClick()
+            With Forms.frmMSOpenDecisionRevised
+                Assert.Equal("(70-315) Visual C# .NET", .optTestToStart1.Text)
+                Assert.Equal("(70-305) Visual Basic .NET", .optTestToStart2.Text)
+                .optTestToStart2.Checked = True
+                .btnOK.PerformClick()
+            End With
+            Application.DoEvents()
+            Assert.True(Forms.frmMsTestOptionsRevised.Visible)
+            Assert.Contains("(70-305) Web Applications with Visual Basic .NET", Forms.frmMain.Text)
+           End Sub)
+    End Sub
 End Class
