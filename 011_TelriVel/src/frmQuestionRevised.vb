@@ -208,6 +208,8 @@ Partial Friend Class frmQuestionRevised
 
         ' The explanation and references go below the lowest control the answers left showing.
         If pbShowExplanation Or goTest.TestOver Then
+            ' The controls of a form not yet shown all read Visible False, so a new form shows first.
+            If Not Me.Visible Then Me.Show()
             liTop = 0
             For Each lobjControl In panelTop.Controls
                 If lobjControl.Visible And lobjControl.Top + lobjControl.Height > liTop Then liTop = lobjControl.Top + lobjControl.Height

@@ -126,6 +126,7 @@ Public Class ScoreTests
             Application.DoEvents()
             Assert.True(Forms.frmQuestionRevised.Visible)
             Assert.True(Forms.frmQuestionRevised.lblExplanationHeader.Visible)
+            Assert.True(Forms.frmQuestionRevised.lblExplanationHeader.Top > Forms.frmQuestionRevised.lblEnhancedQuestion.Bottom)
 
             Forms.frmMain.mnuScore.PerformClick()
             Application.DoEvents()
