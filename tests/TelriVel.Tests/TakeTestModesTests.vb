@@ -23,24 +23,35 @@ Public Class TakeTestModesTests
             Dim sSection As String = goTest.Questions.ReturnCurrentQuestion("").CaseStudyID
             Dim iNumber As Integer = Enumerable.Range(1, goTest.Questions.Count).Last(Function(i) goTest.Questions.Item(goTest.Questions.GetIDForQuestionNumber(i, False, ""), "").CaseStudyID = sSection)
 
-            Dim oTimer As New Timer With {.Interval = 100}
-            AddHandler oTimer.Tick, Sub()
-                                        If Forms.frmMsGoTo.Visible Then
-                                            oTimer.Stop()
-                                            Forms.frmMsGoTo.txtQuestionNumber.Text = CStr(iNumber)
-                                            Forms.frmMsGoTo.optGoToNumberedQuestion.Checked = True
-                                            Forms.frmMsGoTo.btnGoTo.PerformClick()
-                                        End If
-                                    End Sub
-            oTimer.Start()
-            Forms.frmMain.NavigateGoTo()
-            Application.DoEvents()
+            Dim GoToQuestion = Sub(pChoose As Action)
+                                   Dim oTimer As New Timer With {.Interval = 100}
+                                   AddHandler oTimer.Tick, Sub()
+                                                               If Forms.frmMsGoTo.Visible Then
+                                                                   oTimer.Stop()
+                                                                   pChoose()
+                                                                   Forms.frmMsGoTo.btnGoTo.PerformClick()
+                                                               End If
+                                                           End Sub
+                                   oTimer.Start()
+                                   Forms.frmMain.NavigateGoTo()
+                                   Application.DoEvents()
+                               End Sub
 
+            ' The last question opens a case study: the move is refused with a message and the question stays.
+            TakeTestTests.AnswerNextMessageBox("OK")
+            GoToQuestion(Sub() Forms.frmMsGoTo.optGoToLastQuestion.Checked = True)
+            Assert.Equal("Question 1 of " & goTest.Questions.Count, Forms.frmQuestionRevised.lblQuestionHeader.Text)
+
+            GoToQuestion(Sub()
+                             Forms.frmMsGoTo.txtQuestionNumber.Text = CStr(iNumber)
+                             Forms.frmMsGoTo.optGoToNumberedQuestion.Checked = True
+                         End Sub)
             Assert.Equal("Question " & iNumber & " of " & goTest.Questions.Count, Forms.frmQuestionRevised.lblQuestionHeader.Text)
             Forms.frmQuestionRevised.btnPrevious.PerformClick()
             Assert.Equal("Question " & iNumber - 1 & " of " & goTest.Questions.Count, Forms.frmQuestionRevised.lblQuestionHeader.Text)
            End Sub)
     End Sub
+
     <Fact>
     Public Sub CustomModeStartsWithItsOptions()
         Ui.Run(Sub()
@@ -87,6 +98,7 @@ Public Class TakeTestModesTests
             Assert.False(Forms.frmQuestionRevised.btnPrevious.Visible)
            End Sub)
     End Sub
+
     <Fact>
     Public Sub APairedTestOpensTheVersionChosenInThePicker()
         Ui.Run(Sub()
