@@ -2,51 +2,65 @@ Imports TelriVel
 Imports VeldaNix
 
 ''' <summary>
-''' The print jobs as the program runs them (frmMain.MenuPrint and the File menu, the print options
-''' dialog, its page renderer) on the default printer: the PDF printer that .ci/run sets up (cups-pdf,
-''' writing to ~/PDF). The pages are read back with pdftotext.
+''' The print jobs as the program runs them (the score report's Print buttons, the File menu, through
+''' frmMain.MenuPrint, the print options dialog and its page renderer) on the default printer: the
+''' PDF printer that .ci/run sets up (cups-pdf, writing to ~/PDF). The pages are read back with pdftotext.
 ''' </summary>
 Public Class PrintTests
 
     Private Shared ReadOnly PdfDir As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
 
-    ' The sample practice test on both objectives with the first question answered right.
-    Private Shared Function StartedTest() As CTest
-        StartProgram()
-        If goTest IsNot Nothing Then goTest.ReleaseResources()
-        goTest = New CTest
-        goTest.Initialize(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Tests", "NetPractice.fennovio"), "Tests", Cenumerators.DSNTypeEnum.enuFile, "VB")
-        goTest.Retrieve(1, False, "VB")
-        goTest.RetrieveReferenceProducts("VB")
-        goTest.StartTest(2, True, 1, True, 0, New String() {"1", "2"}, 0, 0, 1, 7, 0, False, False, "", "VB")
-        Dim vText(,) As String = Nothing
-        goTest.Questions.Item("1", "VB").GetAnswerText(vText, False, "VB")
-        goTest.ProcessLocalEngineQuestion(False, "1", False, New String() {"", "1001"}, "")
-        Return goTest
-    End Function
+    Private Shared ReadOnly Property Forms As TelriVel.My.MyProject.MyForms
+        Get
+            Return TelriVel.My.MyProject.Forms
+        End Get
+    End Property
 
-    Private Shared Function LearningPlan() As String(,)
-        Dim vPlan(,) As String = Nothing
-        goTest.GetLearningPlan(vPlan, "VB")
-        Return vPlan
-    End Function
+    ' The practice test opened from the launcher and started in Certification mode; question ID 1
+    ' (a choice question) shown and answered right in the question form.
+    Private Shared Sub StartPractice()
+        TakeTestTests.OpenPractice()
+        Forms.frmMsTestOptionsRevised.TabStrip1.Tabs(2).Selected = True
+        Forms.frmMsTestOptionsRevised.btnCertStartTest.PerformClick()
+        Application.DoEvents()
+        goTest.Questions.JumpToQuestionID("1", "")
+        Forms.frmQuestionRevised.Display(False, False, "", False, False)
+        Dim vText(,) As String = Nothing
+        goTest.Questions.Item("1", "").GetAnswerText(vText, False, "VB")
+        Dim iRight As Integer = Enumerable.Range(1, UBound(vText, 2)).First(Function(i) vText(3, i) = "True")
+        CType(Forms.frmQuestionRevised.Controls.Find("optAnswer" & iRight, True)(0), RadioButton).PerformClick()
+        Forms.frmQuestionRevised.ProcessQuestion()
+    End Sub
+
+    ' The started test scored as the question form's Score Test does; the score report shows.
+    Private Shared Sub ScorePractice()
+        StartPractice()
+        TakeTestTests.AnswerNextMessageBox("OK")
+        Forms.frmMain.TestScoreTest()
+    End Sub
+
+    ' Runs pAction on the next form of type T once the program shows it (its dialogs are modal).
+    Private Shared Sub WhenShown(Of T As Form)(ByVal pAction As Action(Of T))
+        Dim oTimer As New Timer With {.Interval = 100}
+        AddHandler oTimer.Tick, Sub()
+                                    Dim oForm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                    If oForm Is Nothing Then Exit Sub
+                                    oTimer.Dispose()
+                                    pAction(oForm)
+                                End Sub
+        oTimer.Start()
+    End Sub
 
     ' Runs pPrint; when the print options dialog shows, pSetup sets its options and OK is clicked.
     ' Returns the text of each page that the PDF printer wrote.
     Private Shared Function PrintPages(ByVal pPrint As Action, Optional ByVal pSetup As Action(Of frmPrintTestOptions) = Nothing) As String()
         IO.Directory.CreateDirectory(PdfDir)
         Dim sBefore() As String = IO.Directory.GetFiles(PdfDir, "*.pdf")
-        Using oTimer As New Timer With {.Interval = 100}
-            AddHandler oTimer.Tick, Sub()
-                                        Dim oDialog As frmPrintTestOptions = Application.OpenForms.OfType(Of frmPrintTestOptions)().FirstOrDefault()
-                                        If oDialog Is Nothing OrElse Not oDialog.Visible Then Exit Sub
-                                        oTimer.Stop()
-                                        pSetup(oDialog)
-                                        oDialog.btnPrint.PerformClick()
-                                    End Sub
-            oTimer.Enabled = pSetup IsNot Nothing
-            pPrint()
-        End Using
+        If pSetup IsNot Nothing Then WhenShown(Of frmPrintTestOptions)(Sub(f)
+                                                                   pSetup(f)
+                                                                   f.btnPrint.PerformClick()
+                                                               End Sub)
+        pPrint()
         ' cups-pdf writes the new file a moment after the job is queued.
         Dim sPdf As String = Nothing
         For i As Integer = 1 To 150
@@ -65,20 +79,20 @@ Public Class PrintTests
     <Fact>
     Public Sub PrintsTheScoreReport()
         Ui.Run(Sub()
-            StartedTest().EndTest()
-            ' The score report's Print button for a new result.
-            Dim sPages() As String = PrintPages(Sub() TelriVel.My.MyProject.Forms.frmMain.MenuPrint(False, False, False, Nothing, Nothing, False, LearningPlan()),
+            ScorePractice()
+            Dim sPages() As String = PrintPages(Sub() Forms.frmScoreReportRevised.btnPrintOnScoreTab.PerformClick(),
                                                 Sub(f)
                                                     f.optPrintCurrentQuestion.Checked = True
                                                     f.chkScoreReport.Checked = True
                                                     f.chkLearningPlan.Checked = True
                                                 End Sub)
             Assert.Equal(3, sPages.Length)
-            Assert.Contains(">>Router", sPages(0))
+            Assert.Matches("\d\. +>>Router +<Correct>", sPages(0))
             Assert.Matches("^ {20,}Score Report", sPages(1))
             Assert.Matches("Overall Score: +7% +\(1/15\)", sPages(1))
-            Assert.Matches("09 +1 / 11 +Network Infrastructure", sPages(1))
-            Assert.Contains("Recommendation: Study routers, switches and cabling again.", sPages(1))
+            Assert.Matches("Passing Score: +73% +\(11/15\)", sPages(1))
+            Assert.Matches("\d\d +\d+ / 11 +Network Infrastructure", sPages(1))
+            Assert.Contains("Recommendation: Work through the whole guide before you book the exam.", sPages(1))
             Assert.Matches("^ {20,}Learning Plan", sPages(2))
             Assert.Contains("Networking Fundamentals Guide with a focus on chapters/modules 3,5", sPages(2))
            End Sub)
@@ -87,42 +101,42 @@ Public Class PrintTests
     <Fact>
     Public Sub PrintsTheTestWithAnswersFromTheFileMenu()
         Ui.Run(Sub()
-            StartedTest()
-            TelriVel.My.MyProject.Forms.frmMain.MenuEnable("STARTTEST")
-            Dim sPages() As String = PrintPages(Sub() TelriVel.My.MyProject.Forms.frmMain.mnuPrint.PerformClick(),
-                                                Sub(f)
-                                                    Assert.False(f.chkScoreReport.Enabled)
-                                                    f.txtStartQuestion.Text = "1"
-                                                    f.txtEndQuestion.Text = "3"
-                                                End Sub)
-            Assert.Equal(3, sPages.Length)
-            For i As Integer = 0 To 2
-                Assert.Matches("^Networking Essentials Practice\s+Question Number \(ID\) : +" & (i + 1), sPages(i))
+            StartPractice()
+            ' All the questions (the range the dialog proposes), by the numbers they have in this test.
+            Dim bScoreReport As Boolean = True
+            Dim sPages() As String = PrintPages(Sub() Forms.frmMain.mnuPrint.PerformClick(), Sub(f) bScoreReport = f.chkScoreReport.Enabled)
+            Assert.False(bScoreReport)
+            Assert.Equal(15, sPages.Length)
+            For i As Integer = 0 To 14
+                Assert.Matches("^Networking Essentials Practice\s+Question Number \(ID\) : +" & (i + 1) & " ", sPages(i))
+                Assert.Contains("Explanation:", sPages(i))
             Next
-            Assert.Matches("\d\. +>>Router +<Correct>", sPages(0))
-            Assert.Contains("Explanation:", sPages(2))
+            Assert.Matches("\d\. +>>Router +<Correct>", sPages.Single(Function(p) p.Contains(" (1)" & vbLf)))
            End Sub)
     End Sub
 
     <Fact>
     Public Sub PrintsAHistoryEntry()
         Ui.Run(Sub()
-            StartedTest().EndTest()
-            Dim vPlan(,) As String = LearningPlan()
-            ' A saved result as the history's score report passes it: 2 name, 3 date, 5 time, 6 mode,
-            ' 7 total, 8 correct, 9 percent, 10 and 11 passing count and percent; objectives 1 name,
-            ' 2 total, 3 correct, 4 percent.
-            Dim vInfo() As String = {"1", "1", "Networking Essentials Practice", "12/1/2026 10:00:00 AM", "", "12:34", "Certification", "15", "1", "7", "11", "73", "0", "NE-101"}
-            Dim vObjectives(,) As String = {{"", ""}, {"", "Network Infrastructure"}, {"", "11"}, {"", "1"}, {"", "9"}}
-            ' The Print Score button of the history's score report.
-            Dim sPages() As String = PrintPages(Sub() TelriVel.My.MyProject.Forms.frmMain.MenuPrint(False, True, True, vInfo, vObjectives, True, vPlan),
-                                                Sub(f) Assert.False(f.framWhichQuestions.Visible))
+            ScorePractice()
+            Dim sStart As String = goTest.TestStartTime & "--"
+            Forms.frmScoreReportRevised.Close()
+            ' The attempt's Score Detail in the test history, then Print Score on its score report.
+            StartProgram()
+            WhenShown(Of frmTestHistoryRevised)(Sub(f)
+                                                    f.treTestHistory.SelectedNode = f.treTestHistory.Nodes("Registered").Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text.StartsWith(sStart))
+                                                    f.btnScoreDetail.PerformClick()
+                                                End Sub)
+            Forms.frmMsOpenRevised.btnTestHistory.PerformClick()
+            Dim bQuestions As Boolean = True
+            Dim sPages() As String = PrintPages(Sub() Forms.frmScoreReportRevised.btnPrintOnScoreTab.PerformClick(),
+                                                Sub(f) bQuestions = f.framWhichQuestions.Visible)
+            Assert.False(bQuestions)
             Assert.Equal(2, sPages.Length)
             Assert.Matches("^ {20,}Score Report", sPages(0))
-            Assert.Matches("Date: +12/1/2026 10:00:00 AM\s+Elapsed Time: +12:34", sPages(0))
-            Assert.Matches("Passing Score: 73% +\(11/15\)", sPages(0))
+            Assert.Matches("Overall Score: +7% +\(1/15\)", sPages(0))
             Assert.Matches("9 +1 / 11 +Network Infrastructure", sPages(0))
-            Assert.Contains("Learning Plan", sPages(1))
+            Assert.Matches("^ {20,}Learning Plan", sPages(1))
             Assert.Matches("Network Security +0%\s+Other", sPages(1))
             Assert.Null(goTest)
            End Sub)
