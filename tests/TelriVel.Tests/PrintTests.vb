@@ -46,7 +46,12 @@ Public Class PrintTests
                                     Dim oForm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
                                     If oForm Is Nothing Then Exit Sub
                                     oTimer.Dispose()
-                                    pAction(oForm)
+                                    Try
+                                        pAction(oForm)
+                                    Catch ex As Exception
+                                        ' The test fails on what follows rather than wait on the dialog.
+                                        oForm.Close()
+                                    End Try
                                 End Sub
         oTimer.Start()
     End Sub
@@ -69,7 +74,12 @@ Public Class PrintTests
             If sPdf IsNot Nothing AndAlso New IO.FileInfo(sPdf).Length > 0 Then Exit For
         Next
         Assert.NotNull(sPdf)
-        Threading.Thread.Sleep(500)
+        ' It is written in pieces: read it once its size holds.
+        Dim lSize As Long = -1
+        Do Until New IO.FileInfo(sPdf).Length = lSize
+            lSize = New IO.FileInfo(sPdf).Length
+            Threading.Thread.Sleep(1000)
+        Loop
         Dim oInfo As New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & sPdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Dim sText As String = Diagnostics.Process.Start(oInfo).StandardOutput.ReadToEnd()
         IO.File.Delete(sPdf)
