@@ -86,7 +86,16 @@ namespace GarteZaStandIn
             e.Graphics.Clear(background ?? BackColor);
             foreach (Tuple<string, Font, Color, PointF> word in words)
                 using (Brush brush = new SolidBrush(word.Item3))
+                using (Pen pen = new Pen(word.Item3))
+                {
                     e.Graphics.DrawString(word.Item1, word.Item2, brush, word.Item4, Format);
+                    // Mono's DrawString leaves out underline and strikeout, so they are drawn here.
+                    float ascent = Ascent(word.Item2, e.Graphics), right = word.Item4.X + Measure(word.Item1, word.Item2, e.Graphics);
+                    if (word.Item2.Underline)
+                        e.Graphics.DrawLine(pen, word.Item4.X, word.Item4.Y + ascent + 1, right, word.Item4.Y + ascent + 1);
+                    if (word.Item2.Strikeout)
+                        e.Graphics.DrawLine(pen, word.Item4.X, word.Item4.Y + ascent * 2 / 3, right, word.Item4.Y + ascent * 2 / 3);
+                }
         }
 
         public string get_AccessKey()
