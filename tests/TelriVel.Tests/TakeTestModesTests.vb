@@ -23,24 +23,35 @@ Public Class TakeTestModesTests
             Dim sSection As String = goTest.Questions.ReturnCurrentQuestion("").CaseStudyID
             Dim iNumber As Integer = Enumerable.Range(1, goTest.Questions.Count).Last(Function(i) goTest.Questions.Item(goTest.Questions.GetIDForQuestionNumber(i, False, ""), "").CaseStudyID = sSection)
 
-            Dim oTimer As New Timer With {.Interval = 100}
-            AddHandler oTimer.Tick, Sub()
-                                        If Forms.frmMsGoTo.Visible Then
-                                            oTimer.Stop()
-                                            Forms.frmMsGoTo.txtQuestionNumber.Text = CStr(iNumber)
-                                            Forms.frmMsGoTo.optGoToNumberedQuestion.Checked = True
-                                            Forms.frmMsGoTo.btnGoTo.PerformClick()
-                                        End If
-                                    End Sub
-            oTimer.Start()
-            Forms.frmMain.NavigateGoTo()
-            Application.DoEvents()
+            Dim GoToQuestion = Sub(pChoose As Action)
+                                   Dim oTimer As New Timer With {.Interval = 100}
+                                   AddHandler oTimer.Tick, Sub()
+                                                               If Forms.frmMsGoTo.Visible Then
+                                                                   oTimer.Stop()
+                                                                   pChoose()
+                                                                   Forms.frmMsGoTo.btnGoTo.PerformClick()
+                                                               End If
+                                                           End Sub
+                                   oTimer.Start()
+                                   Forms.frmMain.NavigateGoTo()
+                                   Application.DoEvents()
+                               End Sub
 
+            ' The last question opens a case study: the move is refused with a message and the question stays.
+            TakeTestTests.AnswerNextMessageBox("OK")
+            GoToQuestion(Sub() Forms.frmMsGoTo.optGoToLastQuestion.Checked = True)
+            Assert.Equal("Question 1 of " & goTest.Questions.Count, Forms.frmQuestionRevised.lblQuestionHeader.Text)
+
+            GoToQuestion(Sub()
+                             Forms.frmMsGoTo.txtQuestionNumber.Text = CStr(iNumber)
+                             Forms.frmMsGoTo.optGoToNumberedQuestion.Checked = True
+                         End Sub)
             Assert.Equal("Question " & iNumber & " of " & goTest.Questions.Count, Forms.frmQuestionRevised.lblQuestionHeader.Text)
             Forms.frmQuestionRevised.btnPrevious.PerformClick()
             Assert.Equal("Question " & iNumber - 1 & " of " & goTest.Questions.Count, Forms.frmQuestionRevised.lblQuestionHeader.Text)
            End Sub)
     End Sub
+
     <Fact>
     Public Sub CustomModeStartsWithItsOptions()
         Ui.Run(Sub()
@@ -85,6 +96,31 @@ Public Class TakeTestModesTests
             Forms.frmQuestionRevised.btnNext.PerformClick()
             Assert.Equal("Question 2 of 9", Forms.frmQuestionRevised.lblQuestionHeader.Text)
             Assert.False(Forms.frmQuestionRevised.btnPrevious.Visible)
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub APairedTestOpensTheVersionChosenInThePicker()
+        Ui.Run(Sub()
+            StartProgram()
+            Dim oPair As TreeNode = Forms.frmMsOpenRevised.treTestList.Nodes("Registered").Nodes.Cast(Of TreeNode).Single(Function(n) n.Name.Contains("[showdecision]"))
+            Assert.Equal("(70-305) Developing Web Applications", oPair.Text)
+            Forms.frmMsOpenRevised.treTestList.SelectedNode = oPair
+            Forms.frmMsOpenRevised.btnOK.PerformClick()
+            Forms.frmMSOpenDecisionRevised.btnExit.PerformClick()
+            Assert.True(Forms.frmMsOpenRevised.Visible)
+
+            Forms.frmMsOpenRevised.treTestList.SelectedNode = Forms.frmMsOpenRevised.treTestList.Nodes("Registered").Nodes(oPair.Name)
+            Forms.frmMsOpenRevised.btnOK.PerformClick()
+            With Forms.frmMSOpenDecisionRevised
+                Assert.Equal("(70-315) Visual C# .NET", .optTestToStart1.Text)
+                Assert.Equal("(70-305) Visual Basic .NET", .optTestToStart2.Text)
+                .optTestToStart2.Checked = True
+                .btnOK.PerformClick()
+            End With
+            Application.DoEvents()
+            Assert.True(Forms.frmMsTestOptionsRevised.Visible)
+            Assert.Contains("(70-305) Web Applications with Visual Basic .NET", Forms.frmMain.Text)
            End Sub)
     End Sub
 End Class
