@@ -157,7 +157,7 @@ Partial Friend Class frmQuestionRevised
         'FATAL ERROR
         '******************************************************************************
         With moError
-            ' Errors that HandleError accepts are passed on unchanged. The rest are raised again
+            ' Errors for which IsApplicationError holds are passed on unchanged. The rest are raised again
             ' with this class and method name.
             If .IsApplicationError(Err) Then
                 .ReRaiseErr(Err)

@@ -10,7 +10,7 @@ Partial Friend Class frmQuestionRevised
 		ClearReferences()
 		
 		Exit Sub
-' Errors for which ErrIs holds are passed on unchanged. Any other error is raised again with this
+' Errors for which IsApplicationError holds are passed on unchanged. Any other error is raised again with this
 ' class and method name.
 ErrHnd: 
 		With moError

@@ -173,7 +173,7 @@ Partial Friend Class frmQuestionRevised
 		Exit Sub
 		
 ERROR_HANDLER: 
-		' When PassErr accepts the error it is re-raised to the caller unchanged; otherwise it is
+		' When IsApplicationError holds for the error it is re-raised to the caller unchanged; otherwise it is
 		' reported under this class and procedure name and the routine exits.
 		If moError.IsApplicationError(Err) Then
 			Call moError.ReRaiseErr(Err)
