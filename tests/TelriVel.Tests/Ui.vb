@@ -37,11 +37,14 @@ Friend Module Ui
 
     Private mbStarted As Boolean
 
-    ' The program's start, on a new database the first time; with the main window up, back to a
-    ' fresh test launcher as the program goes back to it.
+    ' The program's start, on a new database and no test records (.tst) the first time; with the
+    ' main window up, back to a fresh test launcher as the program goes back to it.
     Friend Sub StartProgram()
         If Not mbStarted Then
             IO.File.Delete(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MsLocal.mdb"))
+            For Each sRecords As String In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Tests"), "*.tst")
+                IO.File.Delete(sRecords)
+            Next
             mbStarted = True
         End If
         If TelriVel.My.MyProject.Forms.frmMain.Visible Then
