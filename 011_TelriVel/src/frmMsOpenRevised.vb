@@ -166,11 +166,12 @@ ErrorHandler:
         If treTestList.SelectedNode.Parent.Name = "Demo" Then 'Means user is selecting a demo test
             ' The node name is also the test's name under the Tests folder beside the executable.
             ' Demo tests pass True and all other tests pass False.
+            giApplicationMode = AppExecutionModeEnum.enuAppNormalMode
             frmMain.RetrieveTest(My.Application.Info.DirectoryPath & "\Tests\" & treTestList.SelectedNode.Name, True)
         Else
             If treTestList.SelectedNode.Parent.Name = "ObjectiveReview" Or treTestList.SelectedNode.Parent.Name = "LessonReview" Then
                 ' The mode is set before the test or the decision screen is opened. A demo test
-                ' leaves giApplicationMode as it was.
+                ' runs in the normal mode.
                 giApplicationMode = AppExecutionModeEnum.enuAppLessonReviewMode
             Else
                 giApplicationMode = AppExecutionModeEnum.enuAppNormalMode

@@ -268,8 +268,8 @@ ErrHandler:
             pvarrScoreHistoryInfo(7) = CStr(rs.Fields("TotalQuestions").Value)
             pvarrScoreHistoryInfo(8) = CStr(rs.Fields("OverallCorrectQues").Value)
             pvarrScoreHistoryInfo(9) = CStr(rs.Fields("OverallQuePercentage").Value)
-            pvarrScoreHistoryInfo(10) = CStr(rs.Fields("PassingMinCorrectQues").Value)
-            pvarrScoreHistoryInfo(11) = CStr(rs.Fields("PassingPercentage").Value)
+            pvarrScoreHistoryInfo(10) = rs.Fields("PassingMinCorrectQues").Value & Nothing
+            pvarrScoreHistoryInfo(11) = rs.Fields("PassingPercentage").Value & Nothing
             pvarrScoreHistoryInfo(12) = CStr(rs.Fields("Passed").Value)
             pvarrScoreHistoryInfo(13) = rs.Fields("VendorTest").Value & Nothing
         End If

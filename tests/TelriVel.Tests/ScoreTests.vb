@@ -196,6 +196,35 @@ Public Class ScoreTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub TheScoreDetailOfAnAdaptiveAttemptOpensWithoutAPassingRow()
+        Ui.Run(Sub()
+            TakeTestModesTests.StartLessonReviewAdaptive()
+            TakeTestTests.AnswerNextMessageBox("OK")
+            Forms.frmQuestionRevised.btnEndTest.PerformClick()
+            Application.DoEvents()
+            Dim sStarted As String = goTest.TestStartTime
+            CloseScoredTest()
+
+            HelpMenuTests.WhenShown(Function(f) TypeOf f Is frmTestHistoryRevised,
+                                    Sub(f)
+                                        With CType(f, frmTestHistoryRevised)
+                                            .treTestHistory.SelectedNode = .treTestHistory.Nodes("LessonReview").LastNode.LastNode
+                                            .btnScoreDetail.PerformClick()
+                                        End With
+                                    End Sub)
+            Forms.frmMsOpenRevised.btnTestHistory.PerformClick()
+            Application.DoEvents()
+            With Forms.frmScoreReportRevised
+                Assert.True(.Visible)
+                Assert.Equal(sStarted, .lblDate.Text)
+                Assert.Equal("Adaptive", .lblTestMode.Text)
+                Assert.DoesNotContain("Passing Score:", Enumerable.Range(0, .grdScores.Rows).Select(Function(r) Cell(.grdScores, r, 0)))
+                .btnTakeDifferentTestOnScoreTab.PerformClick()
+            End With
+           End Sub)
+    End Sub
+
     ' The pass count is the passing score's share of the questions, raised to the next whole
     ' question: 70% of 15 is 10.5, so 11 pass and 10 fail.
     <Theory>

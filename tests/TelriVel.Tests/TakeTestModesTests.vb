@@ -76,17 +76,22 @@ Public Class TakeTestModesTests
            End Sub)
     End Sub
 
+    ' Starts the program (once) and the lesson review from the launcher in Adaptive mode.
+    Friend Shared Sub StartLessonReviewAdaptive()
+        StartProgram()
+        With Forms.frmMsOpenRevised
+            .treTestList.SelectedNode = .treTestList.Nodes("LessonReview").Nodes("__NetLessonReview.fennovio")
+            .btnOK.PerformClick()
+        End With
+        Forms.frmMsTestOptionsRevised.TabStrip1.Tabs(4).Selected = True
+        Forms.frmMsTestOptionsRevised.btnAdaptiveStartTest.PerformClick()
+        Application.DoEvents()
+    End Sub
+
     <Fact>
     Public Sub AdaptiveModeAsksForAnAnswerBeforeEachNextQuestion()
         Ui.Run(Sub()
-            StartProgram()
-            With Forms.frmMsOpenRevised
-                .treTestList.SelectedNode = .treTestList.Nodes("LessonReview").Nodes("__NetLessonReview.fennovio")
-                .btnOK.PerformClick()
-            End With
-            Forms.frmMsTestOptionsRevised.TabStrip1.Tabs(4).Selected = True
-            Forms.frmMsTestOptionsRevised.btnAdaptiveStartTest.PerformClick()
-            Application.DoEvents()
+            StartLessonReviewAdaptive()
             Assert.Equal("Question 1 of 9", Forms.frmQuestionRevised.lblQuestionHeader.Text)
 
             TakeTestTests.AnswerNextMessageBox("OK")
@@ -96,6 +101,14 @@ Public Class TakeTestModesTests
             Forms.frmQuestionRevised.btnNext.PerformClick()
             Assert.Equal("Question 2 of 9", Forms.frmQuestionRevised.lblQuestionHeader.Text)
             Assert.False(Forms.frmQuestionRevised.btnPrevious.Visible)
+
+            ' A demo test opened next runs as a normal test, not as a lesson review.
+            StartProgram()
+            With Forms.frmMsOpenRevised
+                .treTestList.SelectedNode = .treTestList.Nodes("Demo").Nodes("_NetDemo.fennovio")
+                .btnOK.PerformClick()
+            End With
+            Assert.Equal(AppExecutionModeEnum.enuAppNormalMode, giApplicationMode)
            End Sub)
     End Sub
 
