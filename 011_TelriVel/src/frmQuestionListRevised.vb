@@ -86,6 +86,9 @@ Friend Class frmQuestionListRevised
         With Me
             .WindowState = System.Windows.Forms.FormWindowState.Maximized
             .Show()
+            ' Shown again, the list is already first among the MDI children, so BringToFront alone
+            ' leaves it behind the question form that Show restores; sent back first, it comes up.
+            .SendToBack()
             .BringToFront()
         End With
 

@@ -250,6 +250,34 @@ Public Class InTestTests
            End Sub)
     End Sub
 
+    ' The colour on screen at the top left of poControl, once the windows have been drawn.
+    Private Shared Function ScreenColor(ByVal poControl As Control) As Integer
+        For i As Integer = 1 To 5
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Next
+        Using oBitmap As New Drawing.Bitmap(1, 1)
+            Using oGraphics As Drawing.Graphics = Drawing.Graphics.FromImage(oBitmap)
+                oGraphics.CopyFromScreen(poControl.PointToScreen(New Drawing.Point(1, 1)), Drawing.Point.Empty, New Drawing.Size(1, 1))
+            End Using
+            Return oBitmap.GetPixel(0, 0).ToArgb()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub QuestionListShownAgainIsInFrontOfTheQuestion()
+        Ui.Run(Sub()
+            StartAt(1, "1")
+            NextToTheList()
+            ClickListCell("2", 2)
+            NextToTheList()
+            With Forms.frmQuestionListRevised
+                Assert.True(.Visible)
+                Assert.Equal(Drawing.Color.Yellow.ToArgb(), ScreenColor(.lblCurrentQuestLegend))
+            End With
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub OptionsChangeTheTestSettings()
         Ui.Run(Sub()

@@ -199,6 +199,8 @@ Public Class ScoreTests
     <Fact>
     Public Sub TheScoreDetailOfAnAdaptiveAttemptOpensWithoutAPassingRow()
         Ui.Run(Sub()
+            ' The history finds a score by its start time, to the second: none other may share it.
+            Threading.Thread.Sleep(1000)
             TakeTestModesTests.StartLessonReviewAdaptive()
             TakeTestTests.AnswerNextMessageBox("OK")
             Forms.frmQuestionRevised.btnEndTest.PerformClick()
