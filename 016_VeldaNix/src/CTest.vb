@@ -922,8 +922,8 @@ Public Function EndTest(Optional ByRef pbScoreOnlyQuestionsTaken As Boolean = Fa
         Call GetScoreByTest(avScoreArray, iScore, False, "VB")
     End If
 
-    ' Did they pass the test?
-    If iScore >= PassingScore Then
+    ' Did they pass the test? An adaptive score is a whole percent, PassingScore is in tenths.
+    If iScore >= IIf(TestingMode = 4, PassingScore / 10, PassingScore) Then
         bPassed = True
     Else
         bPassed = False

@@ -197,26 +197,32 @@ Public Class ScoreTests
     End Sub
 
     <Fact>
-    Public Sub TheScoreDetailOfAnAdaptiveAttemptOpensWithoutAPassingRow()
+    Public Sub AnAdaptiveAttemptKeepsItsVerdictInHistoryAndItsDetailOpens()
         Ui.Run(Sub()
             ' The history finds a score by its start time, to the second: none other may share it.
             Threading.Thread.Sleep(1000)
             TakeTestModesTests.StartLessonReviewAdaptive()
+            Forms.frmQuestionRevised.optAnswer1.PerformClick()
+            Forms.frmQuestionRevised.btnNext.PerformClick()
             TakeTestTests.AnswerNextMessageBox("OK")
             Forms.frmQuestionRevised.btnEndTest.PerformClick()
             Application.DoEvents()
+            Assert.Equal("70% (PASS)", Forms.frmScoreReportRevised.lblScore.Text)
             Dim sStarted As String = goTest.TestStartTime
             CloseScoredTest()
 
+            Dim sAttempt As String = Nothing
             HelpMenuTests.WhenShown(Function(f) TypeOf f Is frmTestHistoryRevised,
                                     Sub(f)
                                         With CType(f, frmTestHistoryRevised)
                                             .treTestHistory.SelectedNode = .treTestHistory.Nodes("LessonReview").LastNode.LastNode
+                                            sAttempt = .treTestHistory.SelectedNode.Text
                                             .btnScoreDetail.PerformClick()
                                         End With
                                     End Sub)
             Forms.frmMsOpenRevised.btnTestHistory.PerformClick()
             Application.DoEvents()
+            Assert.Equal(sStarted & "--70%--PASS--Adaptive", sAttempt)
             With Forms.frmScoreReportRevised
                 Assert.True(.Visible)
                 Assert.Equal(sStarted, .lblDate.Text)
