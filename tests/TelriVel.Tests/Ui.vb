@@ -23,6 +23,12 @@ Friend Module Ui
             oThread.SetApartmentState(ApartmentState.STA)
             oThread.Start()
             moReady.WaitOne()
+            ' The loop ends, and its forms go, before the runner unloads the tests: a thread aborted
+            ' while it painted hung the unload now and then.
+            AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
+                                                                 moInvoker.BeginInvoke(New MethodInvoker(AddressOf Application.ExitThread))
+                                                                 oThread.Join(5000)
+                                                             End Sub
         End If
         Dim oError As Exception = Nothing
         moInvoker.Invoke(Sub()
