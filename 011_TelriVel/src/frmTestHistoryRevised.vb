@@ -211,6 +211,7 @@ ErrorHandler:
         Dim oTestRecord As CTestRecord
         Dim sDisplay As New System.Text.StringBuilder
         Dim oParentNode As TreeNode = Nothing
+        Dim oRootNode As TreeNode
         Dim oTest As CTest
         Dim saTestInfo() As String = Nothing
         Dim sVersion As String
@@ -240,22 +241,18 @@ ErrorHandler:
 
             End If
 
-        ElseIf Not pbDemoRoot Then
-            If Len(saTestInfo(9)) > 0 Then
-                mobjPracticeTestParentNode.Nodes().Add(psName, "(" & saTestInfo(9) & ") " & saTestInfo(3))
-                oParentNode = mobjPracticeTestParentNode.LastNode
-
-            Else
-                mobjPracticeTestParentNode.Nodes().Add(psName, saTestInfo(3))
-                oParentNode = mobjPracticeTestParentNode.LastNode
-
-            End If
-
         Else
             ' A demo test's attempts go under Demo Tests, as the launcher lists it.
-            If Len(saTestInfo(9)) > 0 Then sVersion = "(" & saTestInfo(9) & ") " Else sVersion = ""
-            mobjDemoTestParentNode.Nodes().Add(psName, sVersion & saTestInfo(3))
-            oParentNode = mobjDemoTestParentNode.LastNode
+            oRootNode = If(pbDemoRoot, mobjDemoTestParentNode, mobjPracticeTestParentNode)
+            If Len(saTestInfo(9)) > 0 Then
+                oRootNode.Nodes().Add(psName, "(" & saTestInfo(9) & ") " & saTestInfo(3))
+                oParentNode = oRootNode.LastNode
+
+            Else
+                oRootNode.Nodes().Add(psName, saTestInfo(3))
+                oParentNode = oRootNode.LastNode
+
+            End If
         End If
 
         oTest.ReleaseResources()
