@@ -10,12 +10,6 @@ Public Class HelpMenuTests
     Private Shared ReadOnly AppDir As String = AppDomain.CurrentDomain.BaseDirectory
     Private Shared ReadOnly OpenedLog As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"), "opened")
 
-    Private Shared ReadOnly Property Forms As TelriVel.My.MyProject.MyForms
-        Get
-            Return TelriVel.My.MyProject.Forms
-        End Get
-    End Property
-
     Shared Sub New()
         Dim sBin As String = IO.Path.GetDirectoryName(OpenedLog)
         IO.Directory.CreateDirectory(sBin)
@@ -36,21 +30,9 @@ Public Class HelpMenuTests
         Return If(IO.File.Exists(OpenedLog), IO.File.ReadAllText(OpenedLog).TrimEnd(), Nothing)
     End Function
 
-    ' Runs pAction on the next form that pIs picks once the program shows it (its dialogs are modal).
-    Friend Shared Sub WhenShown(ByVal pIs As Func(Of Form, Boolean), ByVal pAction As Action(Of Form))
-        Dim oTimer As New Timer With {.Interval = 100}
-        AddHandler oTimer.Tick, Sub()
-                                    Dim oForm As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso pIs(f))
-                                    If oForm Is Nothing Then Return
-                                    oTimer.Stop()
-                                    pAction(oForm)
-                                End Sub
-        oTimer.Start()
-    End Sub
-
     ' Shows the profile form through pShow and lets pFill fill it and press its buttons.
     Private Shared Sub ShowProfile(ByVal pShow As Action, ByVal pFill As Action(Of frmUserProfile))
-        WhenShown(Function(f) TypeOf f Is frmUserProfile, Sub(f) pFill(DirectCast(f, frmUserProfile)))
+        WhenShown(pFill)
         pShow()
     End Sub
 
@@ -90,9 +72,8 @@ Public Class HelpMenuTests
         Ui.Run(Sub()
                    StartProgram()
                    Dim sSplash As String = Nothing
-                   WhenShown(Function(f) TypeOf f Is frmMsSplash,
-                             Sub(f)
-                                 sSplash = DirectCast(f, frmMsSplash).RichTextBox1.Text
+                   WhenShown(Of frmMsSplash)(Sub(f)
+                                 sSplash = f.RichTextBox1.Text
                                  f.Close()
                              End Sub)
                    Forms.frmMain.mnuAbout.PerformClick()
@@ -101,11 +82,10 @@ Public Class HelpMenuTests
                    TakeTestTests.OpenPractice()
                    Dim sCaption As String = Nothing
                    Dim sInfo As String = Nothing
-                   WhenShown(Function(f) TypeOf f Is frmAbout,
-                             Sub(f)
+                   WhenShown(Of frmAbout)(Sub(f)
                                  sCaption = f.Text
-                                 sInfo = DirectCast(f, frmAbout).lblInfo1.Text
-                                 DirectCast(f, frmAbout).btnClose.PerformClick()
+                                 sInfo = f.lblInfo1.Text
+                                 f.btnClose.PerformClick()
                              End Sub)
                    Assert.True(Forms.frmMain.mnuAboutTest.Available)
                    Forms.frmMain.mnuAboutTest.PerformClick()

@@ -8,12 +8,6 @@ Imports VeldaNix
 ''' </summary>
 Public Class InTestTests
 
-    Private Shared ReadOnly Property Forms As TelriVel.My.MyProject.MyForms
-        Get
-            Return TelriVel.My.MyProject.Forms
-        End Get
-    End Property
-
     ' Starts the practice test in study (1) or certification (2) mode and shows question psID.
     Private Shared Sub StartAt(ByVal piMode As Short, ByVal psID As String)
         TakeTestTests.OpenPractice()
@@ -29,19 +23,6 @@ Public Class InTestTests
     ' Clicks a control as the mouse does (labels and grid cells have no PerformClick).
     Private Shared Sub Click(ByVal poControl As Control)
         poControl.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(poControl, New Object() {EventArgs.Empty})
-    End Sub
-
-    ' Runs poSteps on the modal form of type T once it shows (its Display waits in ShowDialog).
-    Private Shared Sub OnDialog(Of T As Form)(ByVal poSteps As Action(Of T))
-        Dim oTimer As New Timer With {.Interval = 100}
-        AddHandler oTimer.Tick, Sub()
-                                    Dim oForm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-                                    If oForm IsNot Nothing Then
-                                        oTimer.Stop()
-                                        poSteps(oForm)
-                                    End If
-                                End Sub
-        oTimer.Start()
     End Sub
 
     ' Puts an xdg-open first on the PATH that writes what it is handed to the file returned.
@@ -165,7 +146,7 @@ Public Class InTestTests
 
             ' A reference product shows in its form; its further-information link goes to the system.
             Dim sProduct As String = Nothing
-            OnDialog(Of frmReferenceProduct)(Sub(f)
+            WhenShown(Of frmReferenceProduct)(Sub(f)
                                                  sProduct = f.lblReferenceProduct.Text & "|" & f.lblISBN.Text
                                                  Click(f.lblFurtherInfoDescription)
                                                  f.btnClose.PerformClick()
@@ -283,7 +264,7 @@ Public Class InTestTests
         Ui.Run(Sub()
             StartAt(2, "1")
             Dim bCalculator As Boolean = Not gbShowCalculator
-            OnDialog(Of frmOptions)(Sub(f)
+            WhenShown(Of frmOptions)(Sub(f)
                                         f.chkDisplayCalculator.Checked = bCalculator
                                         f.optChangeAnswersNo.Checked = True
                                         f.cboAnswers.SelectedIndex = 1

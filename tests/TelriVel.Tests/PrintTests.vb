@@ -10,12 +10,6 @@ Public Class PrintTests
 
     Private Shared ReadOnly PdfDir As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
 
-    Private Shared ReadOnly Property Forms As TelriVel.My.MyProject.MyForms
-        Get
-            Return TelriVel.My.MyProject.Forms
-        End Get
-    End Property
-
     ' The practice test opened from the launcher and started in Certification mode; question ID 1
     ' (a choice question) shown and answered right in the question form.
     Private Shared Sub StartPractice()
@@ -37,23 +31,6 @@ Public Class PrintTests
         StartPractice()
         TakeTestTests.AnswerNextMessageBox("OK")
         Forms.frmMain.TestScoreTest()
-    End Sub
-
-    ' Runs pAction on the next form of type T once the program shows it (its dialogs are modal).
-    Private Shared Sub WhenShown(Of T As Form)(ByVal pAction As Action(Of T))
-        Dim oTimer As New Timer With {.Interval = 100}
-        AddHandler oTimer.Tick, Sub()
-                                    Dim oForm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-                                    If oForm Is Nothing Then Exit Sub
-                                    oTimer.Dispose()
-                                    Try
-                                        pAction(oForm)
-                                    Catch ex As Exception
-                                        ' The test fails on what follows rather than wait on the dialog.
-                                        oForm.Close()
-                                    End Try
-                                End Sub
-        oTimer.Start()
     End Sub
 
     ' Runs pPrint; when the print options dialog shows, pSetup sets its options and OK is clicked.

@@ -7,12 +7,6 @@ Imports VeldaNix
 ''' </summary>
 Public Class ScoreTests
 
-    Private Shared ReadOnly Property Forms As TelriVel.My.MyProject.MyForms
-        Get
-            Return TelriVel.My.MyProject.Forms
-        End Get
-    End Property
-
     Private Shared Function Cell(ByVal poGrid As AxMSFlexGridLib.AxMSFlexGrid, ByVal piRow As Integer, ByVal piCol As Integer) As String
         poGrid.Row = piRow
         poGrid.Col = piCol
@@ -170,14 +164,13 @@ Public Class ScoreTests
 
             Dim sDemo As String = Nothing
             Dim sPractice As String = Nothing
-            HelpMenuTests.WhenShown(Function(f) TypeOf f Is frmTestHistoryRevised,
-                                    Sub(f)
-                                        With CType(f, frmTestHistoryRevised).treTestHistory
+            WhenShown(Of frmTestHistoryRevised)(Sub(f)
+                                        With f.treTestHistory
                                             sDemo = .Nodes("Demo").Nodes(0).Text & " " & .Nodes("Demo").Nodes(0).LastNode.Text
                                             .SelectedNode = .Nodes("Registered").Nodes(0).LastNode
                                             sPractice = .SelectedNode.Text
                                         End With
-                                        CType(f, frmTestHistoryRevised).btnScoreDetail.PerformClick()
+                                        f.btnScoreDetail.PerformClick()
                                     End Sub)
             Forms.frmMsOpenRevised.btnTestHistory.PerformClick()
             Application.DoEvents()
@@ -212,9 +205,8 @@ Public Class ScoreTests
             CloseScoredTest()
 
             Dim sAttempt As String = Nothing
-            HelpMenuTests.WhenShown(Function(f) TypeOf f Is frmTestHistoryRevised,
-                                    Sub(f)
-                                        With CType(f, frmTestHistoryRevised)
+            WhenShown(Of frmTestHistoryRevised)(Sub(f)
+                                        With f
                                             .treTestHistory.SelectedNode = .treTestHistory.Nodes("LessonReview").LastNode.LastNode
                                             sAttempt = .treTestHistory.SelectedNode.Text
                                             .btnScoreDetail.PerformClick()

@@ -7,12 +7,6 @@ Imports VeldaNix
 ''' </summary>
 Public Class TakeTestModesTests
 
-    Private Shared ReadOnly Property Forms As TelriVel.My.MyProject.MyForms
-        Get
-            Return TelriVel.My.MyProject.Forms
-        End Get
-    End Property
-
     <Fact>
     Public Sub GoToShowsTheChosenQuestionAndLeavesTheFormUsable()
         Ui.Run(Sub()

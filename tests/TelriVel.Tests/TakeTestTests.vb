@@ -7,12 +7,6 @@ Imports VeldaNix
 ''' </summary>
 Public Class TakeTestTests
 
-    Private Shared ReadOnly Property Forms As TelriVel.My.MyProject.MyForms
-        Get
-            Return TelriVel.My.MyProject.Forms
-        End Get
-    End Property
-
     ' Presses a button of the next message box the program shows (they are modal).
     Friend Shared Sub AnswerNextMessageBox(ByVal psButton As String)
         Dim oTimer As New Timer With {.Interval = 100}

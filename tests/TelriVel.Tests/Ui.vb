@@ -41,6 +41,29 @@ Friend Module Ui
         If oError IsNot Nothing Then Throw New Exception(oError.Message, oError)
     End Sub
 
+    Friend ReadOnly Property Forms As TelriVel.My.MyProject.MyForms
+        Get
+            Return TelriVel.My.MyProject.Forms
+        End Get
+    End Property
+
+    ' Runs pAction on the next form of type T once the program shows it (its dialogs are modal).
+    Friend Sub WhenShown(Of T As Form)(ByVal pAction As Action(Of T))
+        Dim oTimer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler oTimer.Tick, Sub()
+                                    Dim oForm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                    If oForm Is Nothing Then Exit Sub
+                                    oTimer.Dispose()
+                                    Try
+                                        pAction(oForm)
+                                    Catch ex As Exception
+                                        ' The test fails on what follows rather than wait on the dialog.
+                                        oForm.Close()
+                                    End Try
+                                End Sub
+        oTimer.Start()
+    End Sub
+
     Private mbStarted As Boolean
 
     ' The program's start, on a new database and no test records (.tst) the first time; with the
