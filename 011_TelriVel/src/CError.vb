@@ -112,7 +112,7 @@ Friend Class CError
             lNumber = ErrorLogInfo.Number - &H80040000
         End If
 
-        sOutputMsg = "errUnanticipated" & psProcedure & "." & vbCrLf & vbCrLf & "[" & ErrorLogInfo.Source & "] [" & lNumber & "] " & ErrorLogInfo.Description
+        sOutputMsg = LoadString(ErrorCodesEnum.errUnanticipated) & psProcedure & "." & vbCrLf & vbCrLf & "[" & ErrorLogInfo.Source & "] [" & lNumber & "] " & ErrorLogInfo.Description
 
         sErrLogMsg = "Error Key: " & psKey & _
                         vbCrLf & "Error Number:" & vbTab & 1000 & _
@@ -361,7 +361,7 @@ ErrorHandler:
     ''' </summary>
     Private Function WriteToErrorFile(ByRef psErrorMsg As String, ByRef psErrorType As String) As Boolean
         Dim FileNumber As Short
-        Dim Position As Short
+        Dim Position As Long
         Dim sErrFileName As String
 
         On Error GoTo ErrorHandler
@@ -391,6 +391,7 @@ ErrorHandler:
         Return True
 
 ErrorHandler:
+        If FileNumber <> 0 Then FileClose(FileNumber)
         Return False
     End Function
 
@@ -400,7 +401,7 @@ ErrorHandler:
     ''' </summary>
     Private Function WriteToSevereErrorFile(ByRef psErrorMsg As String, ByRef psErrorType As String) As Boolean
         Dim FileNumber As Short
-        Dim Position As Short
+        Dim Position As Long
         Dim sErrFileName As String
 
         On Error GoTo ErrorHandler
@@ -429,6 +430,7 @@ ErrorHandler:
         Return True
 
 ErrorHandler:
+        If FileNumber <> 0 Then FileClose(FileNumber)
         Return False
     End Function
 

@@ -419,7 +419,7 @@ LoadStringError:
 
 
         Dim liFile As Short
-        Dim liPos As Short
+        Dim liPos As Long
         Dim lsTitle As String
         Dim lsFileName As String
 
@@ -440,7 +440,7 @@ LoadStringError:
         End If
 
         FileOpen(liFile, lsFileName, OpenMode.Append)
-        liPos = CShort(Seek(liFile))
+        liPos = Seek(liFile)
         ' WriteLine uses the VB data file format, so the date and the message text are written in
         ' delimiters rather than as plain text.
         WriteLine(liFile, Now)
@@ -450,6 +450,7 @@ LoadStringError:
         Exit Function
 
 WriteToErrorFileError:
+        If liFile <> 0 Then FileClose(liFile)
         WriteToErrorFile = False
 
     End Function

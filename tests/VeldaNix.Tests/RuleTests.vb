@@ -31,6 +31,15 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub LogsAnErrorOnceTheDaysLogPasses32KB()
+        Dim sLog As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Format(Now, "MMddyy") & ".log")
+        IO.File.WriteAllText(sLog, New String("x"c, 40000))
+        Err.Number = 5
+        Assert.Equal(-1, CInt(New CError().LogErrorMessage(Err, "RuleTests", "Log", "")))
+        Assert.Contains(vbCrLf & "An unanticipated error has occurred in the application.Log." & vbCrLf, IO.File.ReadAllText(sLog))
+    End Sub
+
+    <Fact>
     Public Sub RaisesWhenTheTestFileIsMissing()
         Dim oTest As New CTest
         Assert.ThrowsAny(Of Exception)(Sub() oTest.Initialize(IO.Path.Combine(CopySamples(), "Missing.fennovio"), "Tests", Cenumerators.DSNTypeEnum.enuFile, "VB"))
