@@ -326,7 +326,7 @@ PrepareAssessTechReferences_Error:
 	
 	Private Function PrepareQuestionOutput(ByRef poQuestion As Object) As String
 		
-		On Error Resume Next
+		On Error GoTo PrepareQuestionOutput_Error
 		
 		Dim sReturn As New StringBuilder("")
 		Dim sId As String
@@ -347,7 +347,7 @@ PrepareAssessTechReferences_Error:
 			
 			' Answers are retrieved before use so the answer list below is never built from an
 			' unloaded collection.
-			If poQuestion.Answers Is Nothing Or poQuestion.Answers.IsRetrieved = False Then
+			If poQuestion.Answers Is Nothing OrElse poQuestion.Answers.IsRetrieved = False Then
 				poQuestion.RetrieveAnswers()
 			End If
 			
