@@ -410,7 +410,7 @@ ProcErr:
 		Dim lobjSelectedOptionButton As System.Windows.Forms.RadioButton
 		Dim lintNdxOfSelectedOptionButton As Short
 		Dim lobjOptionButtonToDisplay As System.Windows.Forms.RadioButton
-		Dim lintNumOfSubscenarioCtrlRows As Short
+		Dim lintNumOfSubscenarioCtrlRows As Integer
 		
 		mintNdxOfLastSubscenarioCtrl = 0
 		' Row counting starts at 1 because the first button always sits on the first row.
