@@ -301,6 +301,8 @@ ErrHn:
 				.DisplayErrMessage(Err, CLASS_NAME, "tabstripExhibit_Click", 64)
 			End If
 		End With
+		' Resumed after the message, since the Layout handler it runs clears Err.
+		Me.ResumeLayout()
 	End Sub
 
 	Private Sub SetupPicPortals()
