@@ -652,7 +652,7 @@ ErrHandler:
 		' A printer that cannot duplex is set to one-sided printing. Any error here is ignored, so
 		' a failed duplex request never stops the print.
 		If moPrintDocument.PrinterSettings.CanDuplex Then
-			moPrintDocument.PrinterSettings.Duplex = Drawing.Printing.Duplex.Default
+			moPrintDocument.PrinterSettings.Duplex = Drawing.Printing.Duplex.Vertical
 		Else
 			moPrintDocument.PrinterSettings.Duplex = Drawing.Printing.Duplex.Simplex
 		End If
