@@ -166,9 +166,9 @@ ProcessQuestionErr:
                 ' REMOVE on an empty array fails in UBound and goes to the error handler. Only the
                 ' first matching ID is removed.
                 For i = 1 To UBound(mvAnswerArray)
-                    ' With one entry left, the array is cleared to Nothing.
+                    ' With one matching entry left, the array is cleared to Nothing.
                     If UBound(mvAnswerArray) = 1 Then
-                        mvAnswerArray = Nothing
+                        If mvAnswerArray(1) = psAnswerID Then mvAnswerArray = Nothing
                     Else
                         If mvAnswerArray(i) = psAnswerID Then
                             'when the answer to be removed is the last element in the answers array shorten the array down
