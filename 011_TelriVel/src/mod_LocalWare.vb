@@ -363,11 +363,11 @@ ErrorHandler:
 
 		Dim lsNum As String
 		Dim liPos As Short
-		Dim liParts As Short
+		Dim liParts As Double
 		Dim liNumber As Short
 
 		lsNum = psingNumber
-		liPos = InStr(1, lsNum, ".")
+		liPos = InStr(1, lsNum, System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
 
 		If liPos > 0 Then
 			' Number contains decimals
