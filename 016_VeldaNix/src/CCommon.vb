@@ -133,14 +133,14 @@ L0:
         ' Skipping equal find and replace strings keeps the loop below from finding the
         ' replacement again forever.
         If psStringToFind <> psNewString Then
-            ' A piPos of 0 means replace every occurrence, rescanning from position 1 after each
-            ' replacement. Example: "a-b-c" with "-" to "+" gives "a+b+c". piPos is ByRef and
+            ' A piPos of 0 means replace every occurrence, resuming the search just after each
+            ' inserted replacement. Example: "a-b-c" with "-" to "+" gives "a+b+c". piPos is ByRef and
             ' comes back as 0.
             If piPos = 0 Then
-                piPos = InStr(1, psString, psStringToFind)
+                If psStringToFind <> "" Then piPos = InStr(1, psString, psStringToFind)
                 Do While piPos > 0
                     psString = Mid(psString, 1, piPos - 1) & psNewString & Mid(psString, piPos + Len(psStringToFind))
-                    piPos = InStr(1, psString, psStringToFind)
+                    piPos = InStr(piPos + Len(psNewString), psString, psStringToFind)
                 Loop
             Else
                 ' A nonzero piPos is taken as the 1-based start of psStringToFind. The text there
@@ -290,24 +290,24 @@ L0:
         On Error GoTo L0
 
         Dim liCounter0 As Short
-        Dim liNumTemp As Integer
+        Dim liNumTemp As Object
         Dim lsCharTemp As String
 
-        ' Each swap restarts the whole pass with a recursive call, and the outer loop then
-        ' continues over whatever order the recursion left. Call depth therefore grows with the
-        ' number of swaps. The comparison is a late-bound Object comparison.
+        ' Each swap restarts the whole pass from the first element by resetting the loop counter,
+        ' so the sort ends only after a pass with no swaps. The comparison is a late-bound Object
+        ' comparison.
         For liCounter0 = 0 To UBound(pvInArray, 1) - 1
             If pvInArray(liCounter0) > (pvInArray(liCounter0 + 1)) Then
                 If pbArrayContainsNumbersOnly Then
                     liNumTemp = pvInArray(liCounter0)
                     pvInArray(liCounter0) = pvInArray(liCounter0 + 1)
                     pvInArray(liCounter0 + 1) = liNumTemp
-                    SortArray(pvInArray, True)
+                    liCounter0 = -1
                 Else
                     lsCharTemp = pvInArray(liCounter0)
                     pvInArray(liCounter0) = pvInArray(liCounter0 + 1)
                     pvInArray(liCounter0 + 1) = lsCharTemp
-                    SortArray(pvInArray, False)
+                    liCounter0 = -1
                 End If
             End If
         Next
@@ -467,8 +467,8 @@ L0:
         ReDim lfArray(piNum - 1)
 
         'Enter random, identically distributed values into the array
+        Randomize()
         For liCounter1 = 0 To piNum - 1
-            Randomize()
             lfArray(liCounter1) = Rnd()
         Next
 
@@ -498,9 +498,7 @@ L0:
         '-------------------------------------------------------------------------------
 
         On Error GoTo L0
-        piStart = piStart - 1
-        piEnd = piEnd + 1
-        ReturnRandomNumber = CShort(Int((piStart - piEnd + 1) * Rnd() + piEnd))
+        ReturnRandomNumber = CShort(Int((piEnd - piStart + 1) * Rnd() + piStart))
         Exit Function
 
 L0:
