@@ -124,7 +124,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
         ' *   Translate the error number to a readable message
         ' *   Load the error message to the log buffer
-        lsErrMessage = "errUnanticipated" & psProcedure & "." & vbCrLf & vbCrLf & "[" & pudtError.Source & "] [" & CStr(liError) & "] " & pudtError.Description
+        lsErrMessage = LoadString(ErrorCodesEnum.errUnanticipated) & psProcedure & "." & vbCrLf & vbCrLf & "[" & pudtError.Source & "] [" & CStr(liError) & "] " & pudtError.Description
 
         ' The header always shows the number 1000. The stripped error number appears only in the
         ' detail line.
@@ -403,7 +403,7 @@ LoadStringError:
 
     Sub WriteDebug(ByRef psDebug As String)
 
-        WriteToErrorFile(psDebug, CBool("DEBUG"))
+        WriteToErrorFile(psDebug, False)
 
     End Sub
 
