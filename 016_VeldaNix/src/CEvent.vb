@@ -41,13 +41,10 @@ Imports System.Runtime.InteropServices
         hEventLog = RegisterEventSource(CStr(Nothing), psApplication)
 
         ' Write the message in the event log
-        If ReportEvent(hEventLog, piLogType, wType, plEventID, liReserved, 1, 0, hMem, liArrEmpty) = 0 Then
-
-            ' The Win32 error code is added to vbObjectError so the raised number falls in the
-            ' application range.
-            Err.Raise(vbObjectError + GetLastError(), "Event Log Component", "ReportEvent() failed")
-
-        End If
+        Dim lbFailed As Boolean
+        Dim liLastError As Integer
+        lbFailed = (ReportEvent(hEventLog, piLogType, wType, plEventID, liReserved, 1, 0, hMem, liArrEmpty) = 0)
+        If lbFailed Then liLastError = GetLastError()
 
         ' Release the handle
         DeregisterEventSource(hEventLog)
@@ -55,15 +52,23 @@ Imports System.Runtime.InteropServices
         ' Free the allocated memory
         GlobalFree(hMem)
 
+        If lbFailed Then
+
+            ' The Win32 error code is added to vbObjectError so the raised number falls in the
+            ' application range.
+            Err.Raise(vbObjectError + liLastError, "Event Log Component", "ReportEvent() failed")
+
+        End If
+
     End Sub
 
     ''' <summary>
-    ''' Accepts log types 1, 2, 4, 8 and 10 only. The event ID must be positive, and the source and
+    ''' Accepts log types 1, 2, 4, 8 and 16 only. The event ID must be positive, and the source and
     ''' description must be non-empty. In VB, Nothing compares equal to "", so Nothing also fails.
     ''' </summary>
     Private Function OkToWrite(ByRef piLogType As Short, ByRef plEventID As Integer, ByRef psApplication As String, ByRef psDescription As String) As Boolean
 
-        If Not (piLogType = 1) And Not (piLogType = 2) And Not (piLogType = 4) And Not (piLogType = 8) And Not (piLogType = 10) Then
+        If Not (piLogType = 1) And Not (piLogType = 2) And Not (piLogType = 4) And Not (piLogType = 8) And Not (piLogType = 16) Then
 
 
             OkToWrite = False
