@@ -471,7 +471,7 @@ ErrHand:
 					Exit Function
 				End If
 				
-				If VB.Left(sKeyString, Len(psKeyName)) = psKeyName Then
+				If VB.Left(sKeyString, Len(psKeyName) + 1) = psKeyName & "=" Then
 					i = InStr(1, sKeyString, "=")
 					RetrieveRecord = VB.Mid(sKeyString, i + 1)
 					Exit Function
@@ -2287,7 +2287,7 @@ ErrHand:
 				vQuestions(13, i) = vTemp(13, i)
 				vQuestions(14, i) = vTemp(14, i)
 				vQuestions(15, i) = 0
-				vQuestions(16, i) = vTemp(16, i)
+				vQuestions(16, i) = vbNullString
 			Next 
 			vTemp = vQuestions
 			vQuestions = Nothing
@@ -2495,7 +2495,7 @@ ErrHand:
 		Call WriteSection("QuestionCaseStudyLinks")
 		
 		For i = 1 To UBound(mvCaseStudyQuestionLinksCache, 2)
-			sDL = mvCaseStudyQuestionLinksCache(3, i) & DELIMETER & mvCaseStudyQuestionLinksCache(2, i) ' QuestionId,CaseStudyID
+			sDL = mvCaseStudyQuestionLinksCache(2, i) & DELIMETER & mvCaseStudyQuestionLinksCache(3, i) ' QuestionId,CaseStudyID
 			Call poFileAccess.WriteRecord("QuestionCaseStudyLinks", mvCaseStudyQuestionLinksCache(1, i), sDL)
 		Next 
 		

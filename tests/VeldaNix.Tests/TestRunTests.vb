@@ -31,6 +31,19 @@ Public Class TestRunTests
         Assert.Equal(piQuestions, oTest.Questions.Count)
     End Sub
 
+    <Fact>
+    Public Sub StartsATestStoredInTheOlderQuestionLayout()
+        ' The older layout ends each question row two fields sooner: without the trailing 0 and XML.
+        Dim sPath As String = IO.Path.Combine(CopySamples(), "_NetDemo.fennovio")
+        Dim sText As String = IO.File.ReadAllText(sPath)
+        Dim iStart As Integer = sText.IndexOf("[Questions]")
+        Dim iEnd As Integer = sText.IndexOf("[Answers]")
+        IO.File.WriteAllText(sPath, sText.Substring(0, iStart) & sText.Substring(iStart, iEnd - iStart).Replace("<z|>0<z|>" & vbCrLf, vbCrLf) & sText.Substring(iEnd))
+        Dim oTest As CTest = LoadTest(sPath)
+        oTest.StartTest(1, True, 1, True, 0, New String() {"1"}, 0, 0, 1, 7, 0, False, False, "", "VB")
+        Assert.Equal("Type the number of layers in the OSI model.", oTest.Questions.Item("2", "VB").Question)
+    End Sub
+
     <Theory>
     <InlineData("1", "1001", "1002")>
     <InlineData("2", "1004;1005", "1004")>
