@@ -155,9 +155,9 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         IsInitialized()
-        ' This leaves the collection as Nothing rather than empty, and of the members here only
-        ' ItemExists checks for Nothing before use. IsRetrieved keeps its value.
-        mcolRecommendations = Nothing
+        ' This leaves the collection empty and clears the retrieved flag, so Retrieve loads again.
+        mcolRecommendations = New Collection
+        mbIsRetrieved = False
 
         Exit Sub
 
