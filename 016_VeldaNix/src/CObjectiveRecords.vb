@@ -337,7 +337,7 @@ IsRetrieved_Error:
         IsInitialized()
 
         'Clear the local collection
-        mcolObjectiveRecords = Nothing
+        mcolObjectiveRecords = New Collection
 
         On Error GoTo 0
         Exit Sub
