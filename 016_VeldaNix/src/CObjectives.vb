@@ -293,7 +293,7 @@ IsRetrieved_Error:
         IsInitialized()
 
         'Clear the local collection
-        mcolObjectives = Nothing
+        mcolObjectives = New Collection
 
         On Error GoTo 0
         Exit Sub
