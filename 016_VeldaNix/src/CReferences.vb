@@ -127,7 +127,7 @@ ErrorPath:
 
 		IsInitialized()
 
-		mcolReferences = Nothing
+		mcolReferences = New Collection
 
 		Exit Sub
 
