@@ -154,7 +154,7 @@ ErrorPath:
 
 		IsInitialized()
 
-		mcolScenarios = Nothing
+		mcolScenarios = New Collection
 
 		Exit Sub
 
