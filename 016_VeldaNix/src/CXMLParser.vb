@@ -99,7 +99,7 @@ ParseError:
 
         ' Only the first matching element is read, because the loop always leaves with Exit For.
         For i = 0 To wrkcollection.length - 1
-            If wrkcollection.item(i).childNodes.item(i).nodeName = "#text" Then
+            If wrkcollection.item(i).childNodes.length = 0 OrElse wrkcollection.item(i).childNodes.item(i).nodeName = "#text" Then
                 wrkstring = wrkcollection.item(i).text
             Else
                 Err.Raise(vbObjectError + 10267, My.Application.Info.AssemblyName & ".CXmlParser", "XMLelement is a group node " _
@@ -109,7 +109,7 @@ ParseError:
             Exit For
         Next
 
-        If (Left(psReturnType, 1) = "r") Then
+        If (LCase(Left(psReturnType, 1)) = "r") Then
             ' A missing tag and an empty value raise the same error number with different
             ' messages.
             If wrkcollection.length = 0 Then
