@@ -255,8 +255,8 @@ ErrorHandler:
         ReDim piReturnArray(piNum - 1)
         ReDim sngTempArray(piNum - 1)
 
+        Randomize()
         For i = 0 To piNum - 1
-            Randomize()
             sngTempArray(i) = CSng(Rnd())
         Next
 
@@ -280,11 +280,7 @@ ErrorHandler:
 
         Const ksFunctionName As String = "ReturnRandomNumber"
 
-        piStart = CShort(piStart - 1)
-        piEnd = CShort(piEnd + 1)
-
-
-        ReturnRandomNumber = CShort(Int((piStart - piEnd + 1) * Rnd() + piEnd))
+        ReturnRandomNumber = CShort(Int((piEnd - piStart + 1) * Rnd() + piStart))
 
 
         Exit Function
@@ -341,14 +337,14 @@ ErrorHandler:
         ' This guard stops the loop from replacing a match with the same text forever when
         ' both strings are equal.
         If psStringToFind <> psNewString Then
-            ' When piPos is 0, every match is replaced, rescanning from the start after each
-            ' one, and piPos ends at 0. For example, "a-b-c" with "-" and "+" gives "a+b+c". A
+            ' When piPos is 0, every match is replaced, scanning on from just after each
+            ' replacement, and piPos ends at 0. For example, "a-b-c" with "-" and "+" gives "a+b+c". A
             ' nonzero piPos replaces only the text found at that position.
             If piPos = 0 Then
-                piPos = CShort(InStr(1, psString, psStringToFind))
+                If psStringToFind <> "" Then piPos = CShort(InStr(1, psString, psStringToFind))
                 Do While piPos > 0
                     psString = Mid(psString, 1, piPos - 1) & psNewString & Mid(psString, piPos + Len(psStringToFind))
-                    piPos = CShort(InStr(1, psString, psStringToFind))
+                    piPos = CShort(InStr(piPos + Len(psNewString), psString, psStringToFind))
                 Loop
             Else
                 psString = Mid(psString, 1, piPos - 1) & psNewString & Mid(psString, piPos + Len(psStringToFind))
@@ -401,7 +397,7 @@ ErrorHandler:
         If bIsNumeric = True Then
             ' For example, "10,2,33" sorts as "2,10,33" when numeric. As text it would stay
             ' "10,2,33".
-            rsSort.Fields.Append("AnItem", DataTypeEnum.adInteger, 8)
+            rsSort.Fields.Append("AnItem", DataTypeEnum.adDouble, 8)
         Else
             'default to a string and a max of 255 charachters
             rsSort.Fields.Append("AnItem", DataTypeEnum.adVarChar, 255)
@@ -418,9 +414,8 @@ ErrorHandler:
                 .AddNew()
 
                 If bIsNumeric = True Then
-                    ' Each item goes through CShort, so a numeric item must fit in
-                    ' -32768..32767 or the error handler is reached.
-                    .Fields("AnItem").Value = CShort(astrItems(lCount))
+                    ' Each item goes through CDbl, so fractional values are kept as they are.
+                    .Fields("AnItem").Value = CDbl(astrItems(lCount))
                 Else
                     .Fields("AnItem").Value = astrItems(lCount)
                 End If

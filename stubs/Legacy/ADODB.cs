@@ -14,7 +14,7 @@ using Mono.Data.Sqlite;
 
 namespace ADODB
 {
-    public enum DataTypeEnum { adInteger = 3, adChar = 129, adVarChar = 200 }
+    public enum DataTypeEnum { adInteger = 3, adDouble = 5, adChar = 129, adVarChar = 200 }
 
     public enum CursorLocationEnum { adUseServer = 2, adUseClient = 3 }
 
@@ -188,6 +188,7 @@ namespace ADODB
             {
                 object v = value ?? DBNull.Value;
                 if (v != DBNull.Value && type == DataTypeEnum.adInteger) v = Convert.ToInt32(v);
+                else if (v != DBNull.Value && type == DataTypeEnum.adDouble) v = Convert.ToDouble(v);
                 else if (v != DBNull.Value) v = type == DataTypeEnum.adChar ? Convert.ToString(v).PadRight(size) : Convert.ToString(v);
                 owner.Current[index] = v;
             }
