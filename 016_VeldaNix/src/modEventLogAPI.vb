@@ -7,7 +7,7 @@ Friend Module modEventLogAPI
 	Public Const EVENTLOG_WARNING_TYPE As Short = &H2s
 	Public Const EVENTLOG_INFORMATION_TYPE As Short = &H4s
 	Public Const EVENTLOG_AUDIT_SUCCESS As Short = &H8s
-	Public Const EVENTLOG_AUDIT_FAILURE As Short = &HAs
+	Public Const EVENTLOG_AUDIT_FAILURE As Short = &H10s
 	Public Const GMEM_ZEROINIT As Short = &H40s
 	Public Declare Sub CopyMemory Lib "kernel32"  Alias "RtlMoveMemory"(ByRef hpvDest As Integer, ByRef hpvSource As String, ByVal cbCopy As Integer)
 	Public Declare Function GlobalAlloc Lib "kernel32" (ByVal wFlags As Integer, ByVal dwBytes As Integer) As Integer
