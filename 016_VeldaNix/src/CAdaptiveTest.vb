@@ -191,9 +191,7 @@ InitializeErr:
         On Error GoTo ClearErr
 
         Call IsInitialized()
-        ' This drops the collection itself rather than emptying it. Afterwards Count, Add, Remove
-        ' and Item fail, and ItemExists returns False.
-        mcolAdaptiveObjectives = Nothing
+        mcolAdaptiveObjectives = New Collection
         Exit Sub
 ClearErr:
         If pbRaiseErrors Then

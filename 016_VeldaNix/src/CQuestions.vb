@@ -752,17 +752,13 @@ Descend:
         End If
     End Function
 
-    ''' <summary>
-    ''' mcolQuestions becomes Nothing, not an empty collection. Count and the members that loop over
-    ''' the questions need a collection again before they can run.
-    ''' </summary>
     Public Sub Clear(Optional ByRef psParent As String = "")
         On Error GoTo Descend
 
         Call IsInitialized()
 
-        'Destroy the collection
-        mcolQuestions = Nothing
+        'Empty the collection
+        mcolQuestions = New Collection
         Exit Sub
 
         '***************************************************************
