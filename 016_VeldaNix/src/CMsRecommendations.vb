@@ -175,7 +175,7 @@ ErrHandler:
         'Returns:           The added item
         'Created:           - 04 - Login Error event has been handled.
         'Revisions:
-        '               20/03/2003 - BUG 4283 - Complete rewrite after changing
+        '               20/03/2003 - Complete rewrite after changing
         '                       VALIDATE function
         '**********************************************************************************
 
@@ -629,7 +629,7 @@ ErrHandler:
         'Created:    - 03 30/03/2000 - Changed tests for overlapping/overshooting
         '            - 04 - Login Error event has been handled.
         'Revisions:
-        '            - 05 - 19/03/2003 - BUG 4283 - Overlapping validation was not
+        '            - 05 - 19/03/2003 - Overlapping validation was not
         '                       working correctly
         '**********************************************************************************
 

@@ -282,7 +282,7 @@ LocalError:
         For j = 1 To mcolTestRecords.Count
             loTestRecord = mcolTestRecords.Item(j)
             If plTestID = loTestRecord.TestID Then
-                ' Handle Issue 1256 (End_time on test record is nothing)
+                ' A record's end time can be empty
                 If Len(Trim(loTestRecord.EndTime)) = 0 Then
                     ldteNextTime = ldteEmptyTime
                 Else
