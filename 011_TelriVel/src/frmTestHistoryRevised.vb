@@ -148,9 +148,9 @@ Friend Class frmTestHistoryRevised
                     If Microsoft.VisualBasic.Left(sFileName, 2) = "__" Then
                         'Objective Review
                         Call AddRecordsToTree(False, oTestRecords, sTestHistoryPath & sFileName, True)
-                        'All Lesson Review Categories Start with _ (Single Underscore)
+                        'All Demo Tests Start with _ (Single Underscore)
                     ElseIf Microsoft.VisualBasic.Left(sFileName, 1) = "_" Then
-                        'Lesson Review
+                        'Demo Test
                         Call AddRecordsToTree(True, oTestRecords, sTestHistoryPath & sFileName, False)
                     Else
                         'Practice Test
