@@ -410,7 +410,7 @@ ProcErr:
 		Dim lobjSelectedOptionButton As System.Windows.Forms.RadioButton
 		Dim lintNdxOfSelectedOptionButton As Short
 		Dim lobjOptionButtonToDisplay As System.Windows.Forms.RadioButton
-		Dim lintNumOfSubscenarioCtrlRows As Integer
+		Dim lintRoomLeftOnRow As Integer
 		
 		mintNdxOfLastSubscenarioCtrl = 0
 		' Row counting starts at 1 because the first button always sits on the first row.
@@ -453,12 +453,11 @@ ProcErr:
 				End If
                 .Text = lstrCaption
 				.Tag = lstrSubScenKey
-                ' Despite its name, this holds the horizontal room left on the current row, in
-                ' twips. For example, a 9000-twip tab strip less 500, with x at 500 and a previous
-                ' button of 2000, leaves 6000. When the room is less than this button's width, the
-                ' button wraps to a new row.
-                lintNumOfSubscenarioCtrlRows = PixelsToTwipsX(tabstripCaseStudy.Width) - 500 - CShort(llngSaveXPos + lintPrevWid)
-				If lintNumOfSubscenarioCtrlRows < PixelsToTwipsX(.Width) Then
+                ' The horizontal room left on the current row, in twips. For example, a 9000-twip tab
+                ' strip less 500, with x at 500 and a previous button of 2000, leaves 6000. When the
+                ' room is less than this button's width, the button wraps to a new row.
+                lintRoomLeftOnRow = PixelsToTwipsX(tabstripCaseStudy.Width) - 500 - (llngSaveXPos + lintPrevWid)
+				If lintRoomLeftOnRow < PixelsToTwipsX(.Width) Then
 					' On a wrap, y moves down by the button height plus 20 twips, and x returns to
 					' the first column.
 					lintPrevHgt = PixelsToTwipsY(.Height) + 20
