@@ -73,6 +73,6 @@ SubErr:
 		
 		Exit Sub
 SubErr: 
-		moError.DisplayErrMessage(Err, CLASS_NAME, "frmBusy_Layout", 64)
+		moError.DisplayErrMessage(Err, CLASS_NAME, "frmBusy_Layout", MsgBoxStyle.Information)
 	End Sub
 End Class

@@ -120,7 +120,7 @@ Friend Class frmCaseStudy
 
 ProcErr:
         With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
-        Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "BuildTabs", 64)
+        Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "BuildTabs", MsgBoxStyle.Information)
         End If : End With
 
     End Sub
@@ -142,7 +142,7 @@ ProcErr:
 
 ProcErr:
         With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
-            Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "frmCaseStudy_FormClosed", 64)
+            Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "frmCaseStudy_FormClosed", MsgBoxStyle.Information)
             End If : End With
     End Sub
 
@@ -177,7 +177,7 @@ ProcErr:
         Exit Sub
 		
 ProcErr: 
-		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "frmCaseStudy_Layout", 64)
+		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "frmCaseStudy_Layout", MsgBoxStyle.Information)
         End With
 	End Sub
 	
@@ -199,7 +199,7 @@ ProcErr:
 
 ProcErr:
         With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
-            Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "frmCaseStudy_Load", 64)
+            Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "frmCaseStudy_Load", MsgBoxStyle.Information)
             End If : End With
     End Sub
     Private Sub btnQuestion_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnQuestion.Click
@@ -211,7 +211,7 @@ ProcErr:
 
 ProcErr:
         With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
-            Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "btnQuestion_Click", 64)
+            Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "btnQuestion_Click", MsgBoxStyle.Information)
             End If : End With
     End Sub
 	
@@ -225,7 +225,7 @@ ProcErr:
 		Exit Sub
 		
 ProcErr: 
-		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "btnExhibits_Click", 64)
+		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "btnExhibits_Click", MsgBoxStyle.Information)
         End With
 	End Sub
 	
@@ -235,7 +235,7 @@ ProcErr:
 		Exit Sub
 		
 ProcErr: 
-		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "btnPrint_Click", 64)
+		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "btnPrint_Click", MsgBoxStyle.Information)
         End With
 	End Sub
 	
@@ -282,7 +282,7 @@ ProcErr:
 
 ProcErr:
         With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
-            Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "tabstripCaseStudy_Click", 64)
+            Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "tabstripCaseStudy_Click", MsgBoxStyle.Information)
             End If : End With
 
     End Sub
@@ -388,7 +388,7 @@ ProcErr:
 		Exit Sub
 		
 ProcErr: 
-		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "DoSubscenarioCtrlOptionClickedAction", 64)
+		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "DoSubscenarioCtrlOptionClickedAction", MsgBoxStyle.Information)
         End With
 	End Sub
 	
@@ -501,7 +501,7 @@ ProcErr:
 		Exit Sub
 		
 ProcErr: 
-		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "SetupSubScenarioOptions", 64)
+		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "SetupSubScenarioOptions", MsgBoxStyle.Information)
         End With
 	End Sub
 	
@@ -614,7 +614,7 @@ ProcErr:
 
 ProcErr:
         With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
-            Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "SaveFormatInfo", 64)
+            Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "SaveFormatInfo", MsgBoxStyle.Information)
             End If : End With
     End Sub
     ''' <summary>
@@ -691,7 +691,7 @@ ProcErr:
 		Exit Sub
 		
 ProcErr: 
-		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "ResizeRichTextbox", 64)
+		With moError: If .IsApplicationError(VB.Err) Then .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description) Else .DisplayErrMessage(VB.Err, CLASS_NAME, "ResizeRichTextbox", MsgBoxStyle.Information)
         End With
     End Sub
 	
@@ -712,7 +712,7 @@ ProcErr:
 
 ProcErr:
         With moError : If .IsApplicationError(VB.Err) Then : .DisplayApplicationMessage(VB.Err.Number, 1, 0, VB.Err.Description)
-            Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "RemoveAllFormatting", 64)
+            Else : .DisplayErrMessage(VB.Err, CLASS_NAME, "RemoveAllFormatting", MsgBoxStyle.Information)
             End If : End With
     End Sub
 

@@ -114,7 +114,7 @@ ErrHn:
 			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "BuildTabs", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "BuildTabs", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -133,7 +133,7 @@ ErrHn:
 			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "frmExhibitRevised_FormClosed", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "frmExhibitRevised_FormClosed", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -188,7 +188,7 @@ ErrHn:
 			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "frmExhibitRevised_Layout", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "frmExhibitRevised_Layout", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -214,7 +214,7 @@ ErrHn:
 			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "frmExhibitRevised_Load", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "frmExhibitRevised_Load", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -230,7 +230,7 @@ ErrHn:
 			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "btnQuestion_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "btnQuestion_Click", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -250,7 +250,7 @@ ErrHn:
 			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "btnCaseStudy_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "btnCaseStudy_Click", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -298,7 +298,7 @@ ErrHn:
 			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "tabstripExhibit_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "tabstripExhibit_Click", MsgBoxStyle.Information)
 			End If
 		End With
 		' Resumed after the message, since the Layout handler it runs clears Err.
@@ -326,7 +326,7 @@ ErrHn:
 			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "SetupPicPortals", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "SetupPicPortals", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub

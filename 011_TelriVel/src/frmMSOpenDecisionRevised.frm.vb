@@ -272,7 +272,7 @@ ErrorHandler:
 			If moError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "btnOK_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "btnOK_Click", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -299,7 +299,7 @@ ErrorHandler:
 			If moError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "btnExit_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "btnExit_Click", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -603,7 +603,7 @@ ErrorHandler:
 			If moError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "picPrivateLabel_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "picPrivateLabel_Click", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -656,7 +656,7 @@ ErrorHandler:
 			If moError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "DoTestSelectedOptionClickedAction", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "DoTestSelectedOptionClickedAction", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub

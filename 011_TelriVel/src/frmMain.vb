@@ -106,7 +106,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "MDIForm_Load", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "MDIForm_Load", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -168,7 +168,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "frmMain_FormClosing", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "frmMain_FormClosing", MsgBoxStyle.Information)
             End If
         End With
         ' Any error while asking lets the close go ahead, so a failing prompt does not keep the
@@ -222,7 +222,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "frmMain_FormClosed", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "frmMain_FormClosed", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -237,7 +237,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuAbout_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuAbout_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -252,7 +252,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuAbout_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuAbout_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -267,7 +267,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuAnswer_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuAnswer_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -278,7 +278,7 @@ ErrorHandler:
         Call Me.DoMenuShowHelpAction(2)
         Exit Sub
 ErrorHandler:
-        Call moError.DisplayErrMessage(Err, CLASS_NAME, "mnuContents_Click", 64)
+        Call moError.DisplayErrMessage(Err, CLASS_NAME, "mnuContents_Click", MsgBoxStyle.Information)
     End Sub
 
     Public Sub mnuCopyCell_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuCopyCell.Click
@@ -287,7 +287,7 @@ ErrorHandler:
         Call frmScoreReportRevised.CopyGridCellContents()
         Exit Sub
 ErrorHandler:
-        Call moError.DisplayErrMessage(Err, CLASS_NAME, "mnuCopyCell_Click", 64)
+        Call moError.DisplayErrMessage(Err, CLASS_NAME, "mnuCopyCell_Click", MsgBoxStyle.Information)
     End Sub
 
     Public Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExit.Click
@@ -296,7 +296,7 @@ ErrorHandler:
         Call Me.Close()
         Exit Sub
 ErrorHandler:
-        Call moError.DisplayErrMessage(Err, CLASS_NAME, "mnuExit_Click", 64)
+        Call moError.DisplayErrMessage(Err, CLASS_NAME, "mnuExit_Click", MsgBoxStyle.Information)
     End Sub
 
     Public Sub mnuGoTo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuGoTo.Click
@@ -309,7 +309,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuGoTo_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuGoTo_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -324,7 +324,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuLogoff_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuLogoff_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -340,7 +340,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuMsgBoardPolicy_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuMsgBoardPolicy_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -355,7 +355,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuNext_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuNext_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -370,7 +370,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuOpen_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuOpen_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -420,7 +420,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrevious_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrevious_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -462,7 +462,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrint_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrint_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -477,7 +477,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel1_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel1_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -492,7 +492,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel2_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel2_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -507,7 +507,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel3_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel3_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -522,7 +522,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel4_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel4_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -537,7 +537,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel5_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuPrivateLabel5_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -552,7 +552,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuQuestionList_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuQuestionList_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -567,7 +567,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuScore_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuScore_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -582,7 +582,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuScore_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuScore_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -597,7 +597,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuSortObjectives_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuSortObjectives_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -612,7 +612,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuSortQuestions_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuSortQuestions_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -627,7 +627,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuTestOptions_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuTestOptions_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -642,7 +642,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuUserProfile_Click", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "mnuUserProfile_Click", MsgBoxStyle.Information)
             End If
         End With
     End Sub
@@ -675,7 +675,7 @@ ErrorHandler:
             If .IsApplicationError(Err) = True Then
                 Call .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
-                Call .DisplayErrMessage(Err, CLASS_NAME, "Timer1_Timer", 64)
+                Call .DisplayErrMessage(Err, CLASS_NAME, "Timer1_Timer", MsgBoxStyle.Information)
             End If
         End With
     End Sub

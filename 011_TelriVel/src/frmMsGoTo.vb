@@ -58,7 +58,7 @@ ErrorHandler:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "btnCancel_Click", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "btnCancel_Click", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -188,7 +188,7 @@ ErrorHandler:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "btnGoTo_Click", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "btnGoTo_Click", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -231,7 +231,7 @@ ErrorHandler:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "frmMsGoTo_Layout", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "frmMsGoTo_Layout", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -250,7 +250,7 @@ ErrorHandler:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "txtQuestionID_KeyPress", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "txtQuestionID_KeyPress", MsgBoxStyle.Information)
         End If
 EventExitSub: 
         eventArgs.KeyChar = Chr(KeyAscii)
@@ -278,7 +278,7 @@ ErrorHandler:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "txtQuestionNumber_KeyPress", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "txtQuestionNumber_KeyPress", MsgBoxStyle.Information)
         End If
 EventExitSub: 
         eventArgs.KeyChar = Chr(KeyAscii)

@@ -207,7 +207,7 @@ ErrLabel:
             'Handle general errors
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "BeginTheTestSelected", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "BeginTheTestSelected", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -344,7 +344,7 @@ UnhandledErrLabel:
             'Handle general errors
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "ShowAsModifiedListing", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "ShowAsModifiedListing", MsgBoxStyle.Information)
         End If
     End Function
 
@@ -398,7 +398,7 @@ ErrLabel:
             'Handle general errors
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "btnTestHistory_Click", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "btnTestHistory_Click", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -421,7 +421,7 @@ UnhandledErrLabel:
             'Handle general errors
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "frmMsOpenRevised_FormClosed", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "frmMsOpenRevised_FormClosed", MsgBoxStyle.Information)
         End If
     End Sub
 
@@ -482,7 +482,7 @@ ErrLabel:
             'Handle general errors
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "picPrivateLabel_Click", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "picPrivateLabel_Click", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -505,7 +505,7 @@ ErrLabel:
             'Handle general errors
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "treTestList_AfterSelect", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "treTestList_AfterSelect", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -525,7 +525,7 @@ ErrLabel:
             'Handle general errors
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "treTestList_NodeMouseDoubleClick", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "treTestList_NodeMouseDoubleClick", MsgBoxStyle.Information)
         End If
 
     End Sub

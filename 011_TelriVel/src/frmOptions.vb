@@ -98,7 +98,7 @@ ErrorHandler:
 			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "btnCancel_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "btnCancel_Click", MsgBoxStyle.Information)
 			End If
 		End With
 		
@@ -117,7 +117,7 @@ ErrorHandler:
 			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "btnCancelTest_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "btnCancelTest_Click", MsgBoxStyle.Information)
 			End If
 		End With
 		
@@ -192,7 +192,7 @@ ErrorHandler:
 			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 48, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "btnChangeOptions_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "btnChangeOptions_Click", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -222,7 +222,7 @@ ErrorHandler:
 			If .IsApplicationError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "cboTimerSettings_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "cboTimerSettings_Click", MsgBoxStyle.Information)
 			End If
 		End With
 		

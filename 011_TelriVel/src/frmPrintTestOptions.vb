@@ -170,7 +170,7 @@ ErrHandler:
 			If moError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "btnCancel_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "btnCancel_Click", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -190,7 +190,7 @@ ErrHandler:
 			If moError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "btnHelp_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "btnHelp_Click", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -213,7 +213,7 @@ ErrHandler:
 			If moError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "btnPrint_Click", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "btnPrint_Click", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -249,7 +249,7 @@ ErrHandler:
 			If moError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "optPrintOtherQuestion_CheckedChanged", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "optPrintOtherQuestion_CheckedChanged", MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -270,7 +270,7 @@ ErrHandler:
 			If moError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "txtStartQuestion_KeyPress", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "txtStartQuestion_KeyPress", MsgBoxStyle.Information)
 			End If
 		End With
 EventExitSub:
@@ -295,7 +295,7 @@ ErrHandler:
 			If moError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, "txtStartQuestion_KeyPress", 64)
+				.DisplayErrMessage(Err, CLASS_NAME, "txtStartQuestion_KeyPress", MsgBoxStyle.Information)
 			End If
 		End With
 EventExitSub:

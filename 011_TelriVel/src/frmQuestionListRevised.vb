@@ -341,7 +341,7 @@ ErrHnd:
             ' Event handlers end the chain by showing the error instead of raising it.
             moError.DisplayApplicationMessage(Err().Number, 1, 0, Err().Description)
         Else
-            moError.DisplayErrMessage(Err(), CLASS_NAME, "btnEnd_Click", 64)
+            moError.DisplayErrMessage(Err(), CLASS_NAME, "btnEnd_Click", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -362,7 +362,7 @@ ErrHnd:
         If moError(Err()) Then
             moError.DisplayApplicationMessage(Err().Number, 1, 0, Err().Description)
         Else
-            moError.DisplayErrMessage(Err(), CLASS_NAME, "btnEndTest_Click", 64)
+            moError.DisplayErrMessage(Err(), CLASS_NAME, "btnEndTest_Click", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -397,7 +397,7 @@ ErrHnd:
         If moError(Err()) Then
             moError.DisplayApplicationMessage(Err().Number, 1, 0, Err().Description)
         Else
-            moError.DisplayErrMessage(Err(), CLASS_NAME, "btnNextCase_Click", 64)
+            moError.DisplayErrMessage(Err(), CLASS_NAME, "btnNextCase_Click", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -418,7 +418,7 @@ ErrHnd:
         If moError(Err()) Then
             moError.DisplayApplicationMessage(Err().Number, 1, 0, Err().Description)
         Else
-            moError.DisplayErrMessage(Err(), CLASS_NAME, "btnOptions_Click", 64)
+            moError.DisplayErrMessage(Err(), CLASS_NAME, "btnOptions_Click", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -439,7 +439,7 @@ ErrHnd:
         If moError(Err()) Then
             moError.DisplayApplicationMessage(Err().Number, 1, 0, Err().Description)
         Else
-            moError.DisplayErrMessage(Err(), CLASS_NAME, "btnReviewMarked_Click", 64)
+            moError.DisplayErrMessage(Err(), CLASS_NAME, "btnReviewMarked_Click", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -464,7 +464,7 @@ ErrHnd:
         If moError(Err()) Then
             moError.DisplayApplicationMessage(Err().Number, 1, 0, Err().Description)
         Else
-            moError.DisplayErrMessage(Err(), CLASS_NAME, "btnSortBy_Click", 64)
+            moError.DisplayErrMessage(Err(), CLASS_NAME, "btnSortBy_Click", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -575,7 +575,7 @@ ErrHnd:
         If moError(Err()) Then
             moError.DisplayApplicationMessage(Err().Number, 1, 0, Err().Description)
         Else
-            moError.DisplayErrMessage(Err(), CLASS_NAME, "frmQuestionListRevised_Layout", 64)
+            moError.DisplayErrMessage(Err(), CLASS_NAME, "frmQuestionListRevised_Layout", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -607,7 +607,7 @@ ErrHnd:
         If moError(Err()) Then
             moError.DisplayApplicationMessage(Err().Number, 1, 0, Err().Description)
         Else
-            moError.DisplayErrMessage(Err(), CLASS_NAME, "grdQuestionList_Click", 64)
+            moError.DisplayErrMessage(Err(), CLASS_NAME, "grdQuestionList_Click", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -628,7 +628,7 @@ ErrHnd:
         If moError(Err()) Then
             moError.DisplayApplicationMessage(Err().Number, 1, 0, Err().Description)
         Else
-            moError.DisplayErrMessage(Err(), CLASS_NAME, "grdQuestionList_DblClick", 64)
+            moError.DisplayErrMessage(Err(), CLASS_NAME, "grdQuestionList_DblClick", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -660,7 +660,7 @@ ErrHnd:
         If moError(Err()) Then
             moError.DisplayApplicationMessage(Err().Number, 1, 0, Err().Description)
         Else
-            moError.DisplayErrMessage(Err(), CLASS_NAME, "grdQuestionList_KeyPress", 64)
+            moError.DisplayErrMessage(Err(), CLASS_NAME, "grdQuestionList_KeyPress", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -682,7 +682,7 @@ ErrHnd:
         If moError(Err()) Then
             moError.DisplayApplicationMessage(Err().Number, 1, 0, Err().Description)
         Else
-            moError.DisplayErrMessage(Err(), CLASS_NAME, "lblCurrentQuestLegend_Click", 64)
+            moError.DisplayErrMessage(Err(), CLASS_NAME, "lblCurrentQuestLegend_Click", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -1057,7 +1057,7 @@ ErrHnd:
         If moError(Err()) Then
             moError.DisplayApplicationMessage(Err().Number, 1, 0, Err().Description)
         Else
-            moError.DisplayErrMessage(Err(), CLASS_NAME, "CheckMarkClicked", 64)
+            moError.DisplayErrMessage(Err(), CLASS_NAME, "CheckMarkClicked", MsgBoxStyle.Information)
         End If
 
     End Sub

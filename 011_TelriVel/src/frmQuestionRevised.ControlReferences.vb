@@ -319,7 +319,7 @@ Err_Handler:
             Else
                 ' This string must match the handler's name so that reports point to the right
                 ' place.
-                .DisplayErrMessage(Err, CLASS_NAME, "MsConsoleCtrl1_Leave", 64)
+                .DisplayErrMessage(Err, CLASS_NAME, "MsConsoleCtrl1_Leave", MsgBoxStyle.Information)
             End If
         End With
 
@@ -347,7 +347,7 @@ Err_Handler:
                 .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 ' This string must match the handler's name.
-                .DisplayErrMessage(Err, CLASS_NAME, "MsHotAreaCtrl1_Leave", 64)
+                .DisplayErrMessage(Err, CLASS_NAME, "MsHotAreaCtrl1_Leave", MsgBoxStyle.Information)
             End If
         End With
 
@@ -374,7 +374,7 @@ Err_Handler:
                 .DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
             Else
                 ' This string must match the handler's name.
-                .DisplayErrMessage(Err, CLASS_NAME, "MsLiveScreenCtrl1_Leave", 64)
+                .DisplayErrMessage(Err, CLASS_NAME, "MsLiveScreenCtrl1_Leave", MsgBoxStyle.Information)
             End If
         End With
 

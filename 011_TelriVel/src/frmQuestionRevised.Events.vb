@@ -80,7 +80,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "btnCaseStudy_Click", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "btnCaseStudy_Click", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -99,7 +99,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "btnEnd_Click", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "btnEnd_Click", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -116,7 +116,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "btnEndTest_Click", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "btnEndTest_Click", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -131,7 +131,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "btnExplanation_Click", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "btnExplanation_Click", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -146,7 +146,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "btnGoTo_Click", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "btnGoTo_Click", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -196,7 +196,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "btnJumpToGraphic_Click", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "btnJumpToGraphic_Click", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -211,7 +211,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "btnNext_Click", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "btnNext_Click", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -226,7 +226,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "btnOptions_Click", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "btnOptions_Click", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -241,7 +241,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "btnPrevious_Click", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "btnPrevious_Click", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -255,7 +255,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "btnPrint_Click", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "btnPrint_Click", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -280,7 +280,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "btnQuestionList_Click", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "btnQuestionList_Click", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -304,7 +304,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "MsBuildAndReorderListCtrl1_Leave", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "MsBuildAndReorderListCtrl1_Leave", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -326,7 +326,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "MsBuildListCtrl1_Leave", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "MsBuildListCtrl1_Leave", MsgBoxStyle.Information)
 		End If
 	End Sub
 	
@@ -415,7 +415,7 @@ ErrLabel:
 		If moError(Err) Then
 			moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			moError.DisplayErrMessage(Err, CLASS_NAME, "DoAnswerChkboxClickedAction", 64)
+			moError.DisplayErrMessage(Err, CLASS_NAME, "DoAnswerChkboxClickedAction", MsgBoxStyle.Information)
 		End If
 	End Sub
 	Private Sub btnCalculator_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnCalculator.Click
@@ -467,7 +467,7 @@ ErrLabel:
         If moError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "MsCreateATreeCtrl1_Leave", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "MsCreateATreeCtrl1_Leave", MsgBoxStyle.Information)
         End If
 
     End Sub
@@ -492,7 +492,7 @@ ErrLabel:
         If moError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "MsDropAndConnectCtrl1_Leave", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "MsDropAndConnectCtrl1_Leave", MsgBoxStyle.Information)
         End If
 
     End Sub

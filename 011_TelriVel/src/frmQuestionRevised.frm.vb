@@ -112,7 +112,7 @@ frmQuestionRevised_LayoutErr:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "frmQuestionRevised_Layout", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "frmQuestionRevised_Layout", MsgBoxStyle.Information)
         End If
         Exit Sub
     End Sub
@@ -266,7 +266,7 @@ LormeBexCtrl1_LeaveErr:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "LormeBexCtrl1_Leave", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "LormeBexCtrl1_Leave", MsgBoxStyle.Information)
         End If
         Exit Sub
 
@@ -371,7 +371,7 @@ DoReferenceLabelClickedActionErr:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "DoReferenceLabelClickedAction", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "DoReferenceLabelClickedAction", MsgBoxStyle.Information)
         End If
         Exit Sub
 
@@ -390,7 +390,7 @@ lblSort_ClickErr:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "lblSort_Click", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "lblSort_Click", MsgBoxStyle.Information)
         End If
         Exit Sub
 
@@ -500,7 +500,7 @@ DoAnswerOptionButtonClickedActionErr:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "DoAnswerOptionButtonClickedAction", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "DoAnswerOptionButtonClickedAction", MsgBoxStyle.Information)
         End If
         Exit Sub
 
@@ -524,7 +524,7 @@ MsReOrderListCtrl1_LeaveErr:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "MsReOrderListCtrl1_Leave", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "MsReOrderListCtrl1_Leave", MsgBoxStyle.Information)
         End If
         Exit Sub
 
@@ -547,7 +547,7 @@ MsSelectPlaceCtrl1_LeaveErr:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "MsSelectPlaceCtrl1_Leave", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "MsSelectPlaceCtrl1_Leave", MsgBoxStyle.Information)
         End If
         Exit Sub
 
@@ -568,7 +568,7 @@ txtAnswer_TextChangedErr:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "txtAnswer_TextChanged", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "txtAnswer_TextChanged", MsgBoxStyle.Information)
         End If
         Exit Sub
 

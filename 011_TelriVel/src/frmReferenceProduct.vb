@@ -200,7 +200,7 @@ ProcError:
 				' instead of raising.
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, PROCEDURE_NAME, 64)
+				.DisplayErrMessage(Err, CLASS_NAME, PROCEDURE_NAME, MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub
@@ -225,7 +225,7 @@ ProcError:
 			If moError(Err) Then
 				.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 			Else
-				.DisplayErrMessage(Err, CLASS_NAME, PROCEDURE_NAME, 64)
+				.DisplayErrMessage(Err, CLASS_NAME, PROCEDURE_NAME, MsgBoxStyle.Information)
 			End If
 		End With
 	End Sub

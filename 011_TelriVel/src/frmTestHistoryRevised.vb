@@ -409,7 +409,7 @@ ErrorHandler:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "btnClose_Click", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "btnClose_Click", MsgBoxStyle.Information)
         End If
         GoTo ExitHandler
     End Sub
@@ -429,7 +429,7 @@ ErrorHandler:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "btnPrintHistory_Click", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "btnPrintHistory_Click", MsgBoxStyle.Information)
         End If
         GoTo ExitHandler
     End Sub
@@ -484,7 +484,7 @@ ErrorHandler:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "treTestHistory_AfterSelect", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "treTestHistory_AfterSelect", MsgBoxStyle.Information)
         End If
         GoTo ExitHandler
     End Sub
@@ -560,7 +560,7 @@ ErrorHandler:
         If moError.IsApplicationError(Err) Then
             moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
         Else
-            moError.DisplayErrMessage(Err, CLASS_NAME, "ViewScoreDetail", 64)
+            moError.DisplayErrMessage(Err, CLASS_NAME, "ViewScoreDetail", MsgBoxStyle.Information)
         End If
         GoTo ExitHandler
     End Sub

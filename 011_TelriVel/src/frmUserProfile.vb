@@ -80,7 +80,7 @@ PROC_EXIT:
 		Exit Sub
 		
 PROC_ERR: 
-		moError.DisplayErrMessage(Err, CLASS_NAME, "btnCancel_Click", 64)
+		moError.DisplayErrMessage(Err, CLASS_NAME, "btnCancel_Click", MsgBoxStyle.Information)
 		GoTo PROC_EXIT
 	End Sub
 	
@@ -102,7 +102,7 @@ PROC_ERR:
 		If moError.IsApplicationError(Err) Then
 			Call moError.DisplayApplicationMessage(Err.Number, 1, 0, Err.Description)
 		Else
-			Call moError.DisplayErrMessage(Err, CLASS_NAME, "btnUpdateAccount_Click", 64)
+			Call moError.DisplayErrMessage(Err, CLASS_NAME, "btnUpdateAccount_Click", MsgBoxStyle.Information)
 		End If
 		GoTo PROC_EXIT
 	End Sub
@@ -133,7 +133,7 @@ PROC_EXIT:
 		Exit Sub
 		
 PROC_ERR: 
-		moError.DisplayErrMessage(Err, CLASS_NAME, "frmUserProfile_Load", 64)
+		moError.DisplayErrMessage(Err, CLASS_NAME, "frmUserProfile_Load", MsgBoxStyle.Information)
 		GoTo PROC_EXIT
 	End Sub
 	
@@ -291,7 +291,7 @@ PROC_EXIT:
 		Exit Sub
 		
 PROC_ERR: 
-		moError.DisplayErrMessage(Err, CLASS_NAME, "txtPassword_Enter", 64)
+		moError.DisplayErrMessage(Err, CLASS_NAME, "txtPassword_Enter", MsgBoxStyle.Information)
 		GoTo PROC_EXIT
 	End Sub
 	
@@ -307,7 +307,7 @@ PROC_EXIT:
 		Exit Sub
 		
 PROC_ERR: 
-		moError.DisplayErrMessage(Err, CLASS_NAME, "txtVerifyPassword_Enter", 64)
+		moError.DisplayErrMessage(Err, CLASS_NAME, "txtVerifyPassword_Enter", MsgBoxStyle.Information)
 		GoTo PROC_EXIT
 	End Sub
 	
