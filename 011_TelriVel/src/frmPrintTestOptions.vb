@@ -351,7 +351,7 @@ EventExitSub:
 		End If
 		
 		If optPrintOtherQuestion.Checked Then
-			If chkUnanswered.CheckState = 0 And chkCorrect.CheckState = 0 And chkIncorrect.CheckState = 0 And chkMarked.CheckState = 0 Then
+			If chkUnanswered.CheckState = System.Windows.Forms.CheckState.Unchecked And chkCorrect.CheckState = System.Windows.Forms.CheckState.Unchecked And chkIncorrect.CheckState = System.Windows.Forms.CheckState.Unchecked And chkMarked.CheckState = System.Windows.Forms.CheckState.Unchecked Then
 				Validate_Print_Options = False
 				MsgBox("Select which types of questions to print.", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Incomplete print selection")
 				chkUnanswered.Focus()
@@ -502,7 +502,7 @@ ErrHandler:
 		InitPrinter(lblnPrintLandscape)
 		
 		' If this is a duplex print request, turn it on
-		If Me.chkDuplex.CheckState = 1 Then
+		If Me.chkDuplex.CheckState = System.Windows.Forms.CheckState.Checked Then
 			SetDuplexPrintingOn()
 		End If
 		
@@ -536,10 +536,10 @@ ErrHandler:
 				End If
 				' A historical request forces the score report or learning plan on, even though
 				' those check boxes are hidden in that mode.
-				If ((.chkScoreReport.CheckState) = 1) Or mbHistoricalPrintScoreRequest Then
+				If ((.chkScoreReport.CheckState) = System.Windows.Forms.CheckState.Checked) Or mbHistoricalPrintScoreRequest Then
 					lblnPrintScoreRequest = True
 				End If
-				If ((.chkLearningPlan.CheckState) = 1) Or mbHistoricalPrintLearningPlanRequest Then
+				If ((.chkLearningPlan.CheckState) = System.Windows.Forms.CheckState.Checked) Or mbHistoricalPrintLearningPlanRequest Then
 					lblnLearningPlanRequest = True
 				End If
 				If mbHistoricalPrintScoreRequest Or mbHistoricalPrintLearningPlanRequest Then
@@ -560,7 +560,7 @@ ErrHandler:
 					Else
 						lintEndQuestion = CInt(.txtEndQuestion.Text)
 					End If
-					mstrTextToPrint = moTestPrintCollector.PrepareTestEngineTestOutput(lintTextHistoryRequest, lintStartQuestion, lintEndQuestion, (.chkUnanswered.CheckState) = 1, (.chkCorrect.CheckState) = 1, (.chkIncorrect.CheckState) = 1, (.chkMarked.CheckState) = 1, lblnPrintScoreRequest, False, lblnLearningPlanRequest)
+					mstrTextToPrint = moTestPrintCollector.PrepareTestEngineTestOutput(lintTextHistoryRequest, lintStartQuestion, lintEndQuestion, (.chkUnanswered.CheckState) = System.Windows.Forms.CheckState.Checked, (.chkCorrect.CheckState) = System.Windows.Forms.CheckState.Checked, (.chkIncorrect.CheckState) = System.Windows.Forms.CheckState.Checked, (.chkMarked.CheckState) = System.Windows.Forms.CheckState.Checked, lblnPrintScoreRequest, False, lblnLearningPlanRequest)
 				End If
 				
 				' The reader is created even for empty text, so the Close below always has an
