@@ -18,8 +18,9 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Modal = 1
         End Enum
 
-        ' Twips are 1/1440 inch; the screen's resolution gives the pixels per inch.
-        Private ReadOnly mDpi As System.Drawing.SizeF = ScreenDpi()
+        ' Twips are 1/1440 inch; the screen's resolution gives the pixels per inch. It is read on the
+        ' first conversion, so Format and the other members work without a display.
+        Private ReadOnly mDpi As New Lazy(Of System.Drawing.SizeF)(AddressOf ScreenDpi)
 
         Private Function ScreenDpi() As System.Drawing.SizeF
             Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromHwnd(IntPtr.Zero)
@@ -28,11 +29,11 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         End Function
 
         Private Function TwipsPerPixelX() As Single
-            Return 1440 / mDpi.Width
+            Return 1440 / mDpi.Value.Width
         End Function
 
         Private Function TwipsPerPixelY() As Single
-            Return 1440 / mDpi.Height
+            Return 1440 / mDpi.Value.Height
         End Function
 
         Public Function PixelsToTwipsX(ByVal X As Double) As Double
