@@ -1641,8 +1641,9 @@ ErrorHandler:
             Dim bData As Object = CopyArray(abPostData)
 
             oBrowser.Visible = True
-            ' The second argument opens the address in a new browser window.
-            oBrowser.Navigate(New Uri(psActionUrl), True)
+            ' The "_blank" target opens the address in a new browser window, posting the packed
+            ' data with the headers.
+            oBrowser.Navigate(New Uri(psActionUrl), "_blank", bData, sHeaders)
         End If
     End Sub
 End Class

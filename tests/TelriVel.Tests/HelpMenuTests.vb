@@ -102,9 +102,12 @@ Public Class HelpMenuTests
                        Assert.Equal("&About Contoso Books Training Kit Exam Prep...", .mnuAbout.Text)
                        Assert.Equal("Technical &Support", .mnuPrivateLabel2.Text)
                        Assert.False(.mnuPrivateLabel4.Available)
-                       ' No flag: the address goes to the shell; a flag: PostDataProcess opens it.
+                       ' No flag: the address goes to the shell; a flag: PostDataProcess posts the
+                       ' program's data to it, through a page that the browser stand-in opens.
                        Assert.Equal("https://www.example.com/support", Opened(Sub() .mnuPrivateLabel2.PerformClick()))
-                       Assert.Equal("https://www.example.com/update", Opened(Sub() .mnuPrivateLabel3.PerformClick()))
+                       Dim sPage As String = IO.File.ReadAllText(New Uri(Opened(Sub() .mnuPrivateLabel3.PerformClick())).LocalPath)
+                       Assert.Contains("<form method=""post"" action=""https://www.example.com/update"">", sPage)
+                       Assert.Contains("<input type=""hidden"" name=""AppExe"" value=""TelriVel"">", sPage)
                    End With
                End Sub)
     End Sub
