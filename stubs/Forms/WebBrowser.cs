@@ -20,7 +20,7 @@ namespace WindowsApi
             if (targetFrameName != "_blank")
                 return;
             StringBuilder page = new StringBuilder("<html><body onload=\"document.forms[0].submit()\"><form method=\"post\" action=\"" + WebUtility.HtmlEncode(url.AbsoluteUri) + "\">");
-            foreach (string field in Encoding.Default.GetString(postData ?? new byte[0]).Split(new[] { '&' }, StringSplitOptions.RemoveEmptyEntries))
+            foreach (string field in Encoding.Default.GetString(postData).Split(new[] { '&' }, StringSplitOptions.RemoveEmptyEntries))
             {
                 string[] pair = field.Split(new[] { '=' }, 2);
                 page.Append("<input type=\"hidden\" name=\"" + WebUtility.HtmlEncode(WebUtility.UrlDecode(pair[0])) + "\" value=\"" + WebUtility.HtmlEncode(WebUtility.UrlDecode(pair.Length > 1 ? pair[1] : "")) + "\">");
